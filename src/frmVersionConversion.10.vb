@@ -113,7 +113,7 @@ Partial Public Class frmVersionConversion
     ''' V00010100Conversion and does not depend on which rows are ticked.
     ''' </summary>
     Private Sub ktAddV00010100()
-        Call ktTableInsert("kt", "0713", "정신치료 외래본인부담 경감 항목", "")
+        Call ktTableInsert("kt", "0713", "정신치료 외래본인부담 경감 항목", "", "")
         ' Each rate is written under three codes that differ only in the digit after "ZZZ9". When
         ' a rate changes, all three must change together or they will disagree.
         Call baseJkInsert("ZZZ91279", "20180701", "ZZZ91279", "임플란트(보험) 본인부담율", 30)

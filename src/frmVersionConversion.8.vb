@@ -49,7 +49,7 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2025년 8월 1일 수가 업데이트..."
         With sprConvList.ActiveSheet
             Call spreadInsertNew("2025년 8월 1일 양방수가(삭제) 업데이트...", False)
-            Call spreadInsertNew("2025년 8월 1일 양방수가(삭제) 업데이트...", False)
+            Call spreadInsertNew("2025년 8월 1일 양방수가(신설) 업데이트...", False)
         End With
     End Sub
 

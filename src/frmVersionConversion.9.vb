@@ -25,12 +25,12 @@ Partial Public Class frmVersionConversion
         If UCase(Version) = "V00010435" Then
             ' If the connection fails, nothing is altered and the installed version is left as it
             ' was.
-            If mySqlConnection(mysqlCon, "203.0.113.10", "3108", "root", "DB_PASSWORD_PLACEHOLDER", "4") = False Then
+            If mySqlConnection(mysqlCon, My.Settings.CentralServer, "3108", "root", My.Settings.CentralRootPassword, "4") = False Then
                 Exit Sub
             End If
         Else
             ''테스트소스중 변경필요한 부분 수정 5월15일 묶어서 추가
-            If mySqlConnection(cn, If(UCase(WSREC.Local) = "M", "203.0.113.11", "203.0.113.10"), "3306", "appuser", "DB_PASSWORD_PLACEHOLDER", "3") = False Then
+            If mySqlConnection(cn, If(UCase(WSREC.Local) = "M", My.Settings.CentralServerM, My.Settings.CentralServer), "3306", "appuser", My.Settings.CentralUserPassword, "3") = False Then
                 ' The host is picked by WSREC.Local. UCase makes "m" and "M" both choose the first
                 ' address.
                 Exit Sub

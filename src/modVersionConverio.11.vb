@@ -257,9 +257,4 @@ Partial Module modVersionConverio
         End If
         dt = Nothing
     End Sub
-    Private Function sqlText(value As Object) As String
-        ' A null value becomes an empty string. Backslashes are doubled, then single quotes are
-        ' doubled, so the value fits inside a quoted SQL literal.
-        Return Replace(Replace(value & "", "\", "\\"), "'", "''")
-    End Function
 End Module

@@ -362,7 +362,7 @@ Partial Module modVersionConverio
             ' The raw inserts run in their own Transaction call, before newSugaBatch starts its
             ' separate one.
             Transaction(myCon, Sub()
-                                   Call modVersionConverio.My_EXECUTES(myCon, sInserts, WSREC.DBDir)
+                                   Call sugaTableBatchInsert(sInserts, Bar)
                                End Sub)
         End If
 

@@ -306,4 +306,25 @@ Partial Module modVersionConverio
         Call Transaction(myCon, Sub() hsugaInsert(myCon, insertList))
     End Sub
 
+    ''' <summary>
+    ''' Adds the hys, hjk and hyj items of each new fee, with the same rule as newSugaBatch.
+    ''' </summary>
+    Private Sub jungbo99doUpdate(ByVal tCon As MySql.Data.MySqlClient.MySqlConnection, ByVal suRs As List(Of sugaRecord))
+        Dim IlI As Single, IlII As Single, JaboI As Single, JaboII As Single
+        Call baseAddGasanSeek(IlI, IlII, JaboI, JaboII)
+        For Each suR As sugaRecord In suRs
+            If Trim(suR.Index) <> "1" AndAlso Not (Trim(suR.hCode) = "" Or Trim(suR.mCode) = "") Then
+                Call hNewSugaAdd(suR, IlI, IlII, JaboI, JaboII)
+            End If
+        Next
+    End Sub
+
+    Private Sub hsugaInsert(ByVal tCon As MySql.Data.MySqlClient.MySqlConnection, ByVal sqlList As List(Of String))
+        If sqlList.Count = 0 Then Exit Sub
+        Dim sSql As String = " REPLACE INTO hsuga "
+        sSql = sSql & " ( su_code, su_ymd, su_bunryu, su_kormyung, su_engmyung, su_gasan, su_susul, su_ldanga, su_danga, su_ydanga, su_jumsu, su_sanmyung, su_jang, su_sub, su_sbunryu, su_gu, su_jungji ) "
+        sSql = sSql & " VALUES " & Join(sqlList.ToArray(), ",")
+        My_EXECUTE(tCon, sSql, WSREC.DBDir)
+    End Sub
+
 End Module

@@ -203,9 +203,20 @@ Partial Module modVersionConverio
         rd.Dispose()
 
         ' The two transactions run one after the other, each through its own Transaction call.
-        Call Transaction(myCon, AddressOf transHSugaInsert)
-        Call Transaction(myCon, AddressOf transHNewSugaAdd)
+        Call Transaction(myCon, Sub() transHSugaInsert(sugaArray, Bar))
+        Call Transaction(myCon, Sub() transHNewSugaAdd(sugaCodeArray, dispMessage, lblInfo, Bar, chkName))
 
+    End Sub
+
+    Private Sub transHSugaInsert(ByVal sqlList As List(Of String), ByVal Bar As Object)
+        hsugaTableBatchInsert(sqlList, Bar)
+    End Sub
+
+    ''' <summary>
+    ''' Reprices the hys and hjk items of each changed fee; a fee with no item yet gets a new one.
+    ''' </summary>
+    Private Sub transHNewSugaAdd(ByVal suRs As List(Of sugaRecord), ByVal dispMessage As String, ByVal lblInfo As Object, ByVal Bar As Object, ByVal chkName As Object)
+        updateSugaBatch(suRs, dispMessage, lblInfo, Bar, chkName, Nothing, False, True)
     End Sub
 
     Private Sub updateSugaH(ByVal suR As sugaRecord, ByVal yCode As String, ByVal IlI As Single, ByVal IlII As Single, ByVal JaboI As Single, ByVal JaboII As Single, ByVal chkName As Object,

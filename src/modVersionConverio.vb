@@ -84,7 +84,7 @@ Partial Module modVersionConverio
     Public Sub updateVersionSave(ByVal Version As String)
         Dim myCon As New MySql.Data.MySqlClient.MySqlConnection
         ' Nothing is recorded on either side when the central connection fails.
-        If mySqlConnection(myCon, "203.0.113.10", "3108", "root", "DB_PASSWORD", "4") Then
+        If mySqlConnection(myCon, My.Settings.CentralServer, "3108", "root", My.Settings.CentralRootPassword, "4") Then
             Dim nowDate = Format(Now, "yyyyMMddHHmmss")
             Dim svrCode As String = modCommon.ServerSetupRead("01", "001")
             Dim svrJumin As String = modCommon.ServerSetupRead("01", "005")
@@ -335,8 +335,26 @@ Partial Module modVersionConverio
         tbReader.Dispose()
 
         ' The delete runs in its own Transaction call before the add.
-        modCommon.Transaction(modCommon.myCon, AddressOf sugaNAdd_Delete)
-        modCommon.Transaction(modCommon.myCon, AddressOf sugaNAdd_Add)
+        modCommon.Transaction(modCommon.myCon, Sub() sugaNAdd_Delete(c_All))
+        modCommon.Transaction(modCommon.myCon, Sub() sugaNAdd_Add(c_All, qStr, dispMessage, lblInfo, Bar))
+    End Sub
+
+    ''' <summary>
+    ''' Removes the fee rows that the new rows replace, by code and date.
+    ''' </summary>
+    Private Sub sugaNAdd_Delete(ByVal suRs As List(Of sugaRecord))
+        For Each suR As sugaRecord In suRs
+            modCommon.My_EXECUTE(modCommon.myCon, " DELETE FROM suga WHERE su_code = @code AND su_ymd = @ymd ", modCommon.WSREC.DBDir,
+                                 New MySql.Data.MySqlClient.MySqlParameter("@code", suR.Code), New MySql.Data.MySqlClient.MySqlParameter("@ymd", suR.Ymd))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Writes the new fee rows, then builds the ys, jk and yj items of each one.
+    ''' </summary>
+    Private Sub sugaNAdd_Add(ByVal suRs As List(Of sugaRecord), ByVal sqlList As List(Of String), ByVal dispMessage As String, ByVal lblInfo As Object, ByVal Bar As Object)
+        sugaTableBatchInsert(sqlList, Bar)
+        newSugaBatch(suRs, dispMessage, lblInfo, Bar)
     End Sub
 
 End Module

@@ -996,7 +996,7 @@ Module modVersionModule
         bigupDangaChange = False
         notNameChange = False
 
-        If Not mySqlConnection(conPELNODEX, "203.0.113.10", "3108", "root", "<DB_PASSWORD>", "4") Then
+        If Not mySqlConnection(conPELNODEX, My.Settings.CentralServer, "3108", "root", My.Settings.CentralRootPassword, "4") Then
             Return False
         End If
 
