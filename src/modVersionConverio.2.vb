@@ -359,7 +359,7 @@ Partial Module modVersionConverio
         osRd.Dispose()
 
         If onlyDangaChange = False Then
-            ' The raw inserts run in their own Transaction call, before newSugaBatch starts its
+            ' The raw inserts run in their own Transaction call, before updateSugaBatch starts its
             ' separate one.
             Transaction(myCon, Sub()
                                    Call sugaTableBatchInsert(sInserts, Bar)
@@ -367,7 +367,7 @@ Partial Module modVersionConverio
         End If
 
         Transaction(myCon, Sub()
-                               Call newSugaBatch(suRs, dispMessage, lblInfo, Bar)
+                               Call updateSugaBatch(suRs, dispMessage, lblInfo, Bar, chkName, chkBigup, onlyDangaChange)
                            End Sub)
     End Sub
 
