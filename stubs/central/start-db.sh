@@ -59,5 +59,5 @@ DROP DATABASE IF EXISTS cpm;      CREATE DATABASE cpm      CHARACTER SET utf8mb4
 DROP DATABASE IF EXISTS test;     CREATE DATABASE test     CHARACTER SET utf8mb4;
 SQL
 sql calvitix < "$REPO/db/local.sql"
-sql < "$HERE/seed.sql"
+for seed in "$HERE"/seed.sql "$HERE"/seed-*.sql; do [ -f "$seed" ] && sql < "$seed"; done
 echo "calvitix, suga, cpm ready on 127.0.0.1:3306 and :3108"
