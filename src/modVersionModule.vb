@@ -165,7 +165,7 @@ Module modVersionModule
                 My_EXECUTE(myCon, sSQL, WSREC.DBDir)
 
                 sSQL = " UPDATE yj SET "
-                sSQL = sSQL & " jk_bodanga = '" & jR.BoDanga & "' "
+                sSQL = sSQL & " jk_bodanga = '" & boDanga & "' "
                 sSQL = sSQL & " WHERE ys_code = '" & yjCode & "' "
                 My_EXECUTE(myCon, sSQL, WSREC.DBDir)
 
