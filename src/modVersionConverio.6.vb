@@ -332,7 +332,7 @@ Partial Module modVersionConverio
             SqlTxt = " REPLACE INTO sdr "
             SqlTxt += " ( sdr_ycode, sdr_ymd, sdr_avg, sdr_down, sdr_up, sdr_pcent, sdr_sjumsu1, sdr_sjumsu2, sdr_sjumsu3, sdr_sjumsu4, sdr_jjumsu1, sdr_jjumsu2, sdr_jjumsu3, "
             SqlTxt += " sdr_jjumsu4, sdr_myung, sdr_jumdanga, sdr_ljumdanga, sdr_mdc, sdr_hyung, sdr_oycode, sdr_omyung, sdr_yul, sdr_oavg, sdr_odown, sdr_oup, sdr_opcent, "
-            SqlTxt += " sdr_ojumsu1, sdr_ojumsu2, sdr_ojumsu3, sdr_ojumsu4, sdr_ojumdanga, sdr_oljumdanga, sdr_oyul, sdr_ajumsu1, sdr_ajumsu2, sdr_ajumsu3, sdr_ajumsu4, "
+            SqlTxt += " sdr_osjumsu1, sdr_osjumsu2, sdr_osjumsu3, sdr_osjumsu4, sdr_ojumdanga, sdr_oljumdanga, sdr_oyul, sdr_ajumsu1, sdr_ajumsu2, sdr_ajumsu3, sdr_ajumsu4, "
             SqlTxt += " sdr_gjumsu1, sdr_gjumsu2, sdr_gjumsu3, sdr_gjumsu4, sdr_jdanga1, sdr_jdanga2, sdr_jdanga3, sdr_jdanga4 ) "
             SqlTxt += " VALUES ("
             SqlTxt += " '" + EscapeSqlText(mr.yCode) + "', '" + EscapeSqlText(mr.Ymd) + "', " + CStr(mr.Avg) + ", " + CStr(mr.Down) + ", " + CStr(mr.Up) + ", " + CStr(mr.pCent) + ", " + CStr(mr.sJumsu1) + ", " + CStr(mr.sJumsu2) + ", " + CStr(mr.sJumsu3) + ", "
