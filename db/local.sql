@@ -587,3 +587,29 @@ INSERT INTO hyj (ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga,
   ('00040011', '40011', '침술-1부위',     '10', '10', 120.5, '1', '1', '20230101', '1', '0'),
   ('00040030', '40030', '안와내침술(구)', '10', '10',  95.2, '1', '1', '20230101', '1', '0'),
   ('00040031', '40031', '비강내침술(구)', '10', '10',  97.6, '1', '1', '20230101', '1', '0');
+
+-- ================================================================ J7 / J8: DRG, surgery, anaesthesia, point prices
+-- Existing rows these steps act on:
+--   V00010100 susulAdd susulcode20180701 Q2860 (jk row re-dated 20180701, jk_etc4 '1')
+--   V00010100 machiAdd sugan20180701_3   L1211 (the same, for the code's first five characters);
+--                                        L0101 untouched (its source row's 7th character is not '8')
+--   V10070190 gasanYulAdd                ZZZ92001 (2023 rate row: the 2024 row keeps its jk_ildanga)
+INSERT IGNORE INTO versionlist (vl_version, vl_etc1) VALUES
+  ('V00010100', '0'), ('V10070190', '0'), ('V10080470', '0'), ('V10080580', '0');
+
+INSERT INTO ys (ys_code, ys_hmcode, ys_yakgu, ys_sutakgu, ys_haesu, ys_ilto, ys_day, ys_etc3, ys_etc4) VALUES
+  ('Q2860', '0701', '1', '00', '1', '1', '1', '000000000000000000', '0'),
+  ('L1211', '0501', '1', '00', '1', '1', '1', '000000000000000000', '0'),
+  ('L0101', '0501', '1', '00', '1', '1', '1', '000000000000000000', '0');
+
+INSERT INTO jk (jk_code, jk_ymd, jk_ycode, jk_kormyung, jk_engmyung, jk_bogu, jk_bogasan, jk_jbgu, jk_jbgasan, jk_sjgu, jk_sjgasan, jk_bodanga, jk_jbdanga, jk_ildanga) VALUES
+  ('Q2860',    '20180101', 'Q2860',    '충수절제술',            '충수절제술',            '1', '1', '1', '1', '1', '1', 5841.2, 6425.32, 7593.56),
+  ('L1211',    '20180101', 'L1211',    '전신마취(폐쇄순환식)', '전신마취(폐쇄순환식)', '1', '1', '1', '1', '1', '1', 1480.3, 1628.33, 1924.39),
+  ('L0101',    '20180101', 'L0101',    '척수마취',              '척수마취',              '1', '1', '1', '1', '1', '1',  590.4,  649.44,  767.52),
+  ('ZZZ92001', '20230101', 'ZZZ92001', '종별가산율',            '종별가산율',            '0', '1', '0', '1', '0', '1', 20, 20, 25);
+
+INSERT INTO yj (ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga, jk_bogu, jk_bogasan, jk_ymd, ys_yakgu) VALUES
+  ('Q2860',    'Q2860',    '충수절제술',            '07', '01', 5841.2, '1', '1', '20180101', '1'),
+  ('L1211',    'L1211',    '전신마취(폐쇄순환식)', '05', '01', 1480.3, '1', '1', '20180101', '1'),
+  ('L0101',    'L0101',    '척수마취',              '05', '01',  590.4, '1', '1', '20180101', '1'),
+  ('ZZZ92001', 'ZZZ92001', '종별가산율',            '',   '10',   20,   '0', '1', '20230101', '1');
