@@ -587,3 +587,53 @@ INSERT INTO hyj (ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga,
   ('00040011', '40011', '침술-1부위',     '10', '10', 120.5, '1', '1', '20230101', '1', '0'),
   ('00040030', '40030', '안와내침술(구)', '10', '10',  95.2, '1', '1', '20230101', '1', '0'),
   ('00040031', '40031', '비강내침술(구)', '10', '10',  97.6, '1', '1', '20230101', '1', '0');
+
+-- ================================================================ J5: herbal prices and materials, tables copied whole
+-- bigupbase as the 2023 release left it (tableDataAddODBCNew "bigupbase"): bigupBaseAlter2024 adds
+-- bb_eymd, bb_hmcode, bb_hmname and then updates the table, so a site reaching V10070670 has it.
+-- Which step touches which row:
+--   V10081400 hYakgaAdd hyakga20250801   647801310 (new price 412 from 20250801), 647802020 (same
+--             price: only ys_sungbun), 647803050 (ys_etc3 place 7 '1': the site's own price, untouched)
+--   V10070670 bigupBaseAlter2024         MX1220000/20230101 gets bb_eymd 20240131
+--   V00010435 ys/yj IA400, IA401, IA410  class 0173 (ys_hmcode; yj ys_hcode 01 + ys_mcode 73)
+CREATE TABLE bigupbase (
+  bb_code   VARCHAR(20)  NOT NULL,
+  bb_ymd    VARCHAR(8)   NOT NULL,
+  bb_lclass VARCHAR(60)  NOT NULL DEFAULT '',
+  bb_mclass VARCHAR(60)  NOT NULL DEFAULT '',
+  bb_sclass VARCHAR(60)  NOT NULL DEFAULT '',
+  bb_name   VARCHAR(255) NOT NULL DEFAULT '',
+  bb_etc1   VARCHAR(255) NOT NULL DEFAULT '',
+  PRIMARY KEY (bb_code, bb_ymd)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+INSERT INTO bigupbase (bb_code, bb_ymd, bb_lclass, bb_mclass, bb_sclass, bb_name) VALUES
+  ('MX1220000', '20230101', '행위', '처치 및 수술료', '도수치료', '도수치료');
+
+INSERT IGNORE INTO versionlist (vl_version, vl_etc1) VALUES
+  ('V00010435', '0'), ('V10050240', '0'), ('V10070670', '0'), ('V10081400', '0');
+
+INSERT INTO hys (ys_code, ys_hmcode, ys_yakgu, ys_haesu, ys_ilto, ys_day, ys_sungbun, ys_notjumsu, ys_etc3) VALUES
+  ('647801310', '0301', '3', '3', '1', '1', 'H311101', '0', '00000000'),
+  ('647802020', '0301', '3', '3', '1', '1', 'H312401', '0', '00000000'),
+  ('647803050', '0301', '3', '3', '1', '1', 'H313501', '0', '00000010');
+
+INSERT INTO hjk (jk_code, jk_ymd, jk_ycode, jk_kormyung, jk_engmyung, jk_bogu, jk_bogasan, jk_jbgu, jk_jbgasan, jk_sjgu, jk_sjgasan, jk_bodanga, jk_jbdanga, jk_ildanga) VALUES
+  ('647801310', '20240801', '647801310', '갈근탕엑스과립',     '갈근탕엑스과립',     '1', '1', '1', '1', '1', '1', 398, 398, 478),
+  ('647802020', '20240801', '647802020', '소청룡탕엑스과립',   '소청룡탕엑스과립',   '1', '1', '1', '1', '1', '1', 385, 385, 462),
+  ('647803050', '20240801', '647803050', '반하사심탕엑스과립', '반하사심탕엑스과립', '1', '1', '1', '1', '1', '1', 500, 500, 600);
+
+INSERT INTO hyj (ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga, jk_bogu, jk_bogasan, jk_ymd, ys_yakgu) VALUES
+  ('647801310', '647801310', '갈근탕엑스과립',     '03', '01', 398, '1', '1', '20240801', '3'),
+  ('647802020', '647802020', '소청룡탕엑스과립',   '03', '01', 385, '1', '1', '20240801', '3'),
+  ('647803050', '647803050', '반하사심탕엑스과립', '03', '01', 500, '1', '1', '20240801', '3');
+
+INSERT INTO ys (ys_code, ys_hmcode, ys_yakgu, ys_sutakgu, ys_haesu, ys_ilto, ys_day, ys_etc3) VALUES
+  ('IA400', '0101', '1', '00', '1', '1', '1', '000000000000000000'),
+  ('IA401', '0101', '1', '00', '1', '1', '1', '000000000000000000'),
+  ('IA410', '0101', '1', '00', '1', '1', '1', '000000000000000000');
+
+INSERT INTO yj (ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga, jk_bogu, jk_bogasan, jk_ymd, ys_yakgu) VALUES
+  ('IA400', 'IA400', '수술전후 교육상담료-1회', '01', '01', 24170, '1', '1', '20190101', '1'),
+  ('IA401', 'IA401', '수술전후 교육상담료-2회', '01', '01', 16120, '1', '1', '20190101', '1'),
+  ('IA410', 'IA410', '수술전후 교육상담 관리료', '01', '01', 8060, '1', '1', '20190101', '1');
