@@ -187,13 +187,14 @@ Partial Module modVersionConverio
     Private Sub createNewTable(tbCon As MySqlConnection, dbName As String, tblName As String, Optional dstTbl As String = "")
         Dim sql As String = ""
         If Trim(dstTbl) = "" Then dstTbl = tblName
+        ' Any error from reading the definition or from the CREATE is ignored: a missing source
+        ' gives no definition (the caller's tableCheckMaria reports it), and an existing target
+        ' table is left as it is and the copy continues.
+        On Error Resume Next
         sql = createStatementSeek(tbCon, "suga", tblName, dstTbl)
         ' An empty definition means there is nothing to create. The definition is read through
         ' tbCon and run on myCon.
         If Trim(sql) = "" Then Return
-        ' Any error from the CREATE is ignored, so an existing target table is left as it is and
-        ' the copy continues.
-        On Error Resume Next
         My_EXECUTE(myCon, sql, WSREC.DBDir)
         On Error GoTo 0
     End Sub
@@ -207,6 +208,9 @@ Partial Module modVersionConverio
             My_EXECUTE(myCon, " DROP TABLE " & dstTbl & " ", WSREC.DBDir)
             On Error GoTo 0
         End If
+        ' A missing source gives no definition (the caller's tableCheck reports it); an error from
+        ' the CREATE, such as an existing target, is ignored.
+        On Error Resume Next
         sql = createStatementSeekODBC(tbCon, "suga", tblName, dstTbl)
         If Trim(sql) = "" Then Return
 
@@ -215,7 +219,6 @@ Partial Module modVersionConverio
         ' does not accept.
         sql = Replace(sql, "TYPE=MyISAM", "ENGINE=Aria DEFAULT CHARSET=utf8 PAGE_CHECKSUM=1 ROW_FORMAT=PAGE TRANSACTIONAL=0", 1)
 
-        On Error Resume Next
         My_EXECUTE(myCon, sql, WSREC.DBDir)
         On Error GoTo 0
     End Sub
