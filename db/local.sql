@@ -587,3 +587,21 @@ INSERT INTO hyj (ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga,
   ('00040011', '40011', '침술-1부위',     '10', '10', 120.5, '1', '1', '20230101', '1', '0'),
   ('00040030', '40030', '안와내침술(구)', '10', '10',  95.2, '1', '1', '20230101', '1', '0'),
   ('00040031', '40031', '비강내침술(구)', '10', '10',  97.6, '1', '1', '20230101', '1', '0');
+
+-- In-house dispensing items (pharmacy fee codes, J6): site codes ZZZ90xxx linked by jk_ycode.
+--   V00010430 pSugaUAdd psugau20190101  ZZZ90021 (Z2000) new price from 20190101; ZZZ90022 (Z3000) unchanged
+--   V10080550 pSugaUAdd psugau20250101  ZZZ90021 new price from 20250101
+-- The site named ZZZ90021 itself; the central name is '조제기본료'.
+-- The auto-insurance prices (J10, V10080700) act on rows above: jSugaUAdd jsugau20250101 on AA157 and
+-- AR102, hjSugaUAdd hjsugau20250101 on 00040011 and 00040030.
+INSERT INTO ys (ys_code, ys_hmcode, ys_yakgu, ys_ilto, ys_day, ys_etc3, ys_etc4) VALUES
+  ('ZZZ90021', '1510', '1', '1', '1', '000', '0'),
+  ('ZZZ90022', '1510', '1', '1', '1', '000', '0');
+
+INSERT INTO jk (jk_code, jk_ymd, jk_ycode, jk_kormyung, jk_engmyung, jk_bogu, jk_bogasan, jk_jbgu, jk_jbgasan, jk_sjgu, jk_sjgasan, jk_bodanga, jk_jbdanga, jk_ildanga) VALUES
+  ('ZZZ90021', '20180101', 'Z2000', '조제기본료(원내)', '조제기본료(원내)', '0', '1', '0', '1', '0', '1', 10.84, 10.84, 10.84),
+  ('ZZZ90022', '20180101', 'Z3000', '복약지도료',       '복약지도료',       '0', '1', '0', '1', '0', '1',  9.86,  9.86,  9.86);
+
+INSERT INTO yj (ys_code, jk_ycode, jk_kormyung, ys_mcode, jk_bodanga, jk_bogasan, jk_ymd, ys_yakgu, ys_etc3, ys_etc4) VALUES
+  ('ZZZ90021', 'Z2000', '조제기본료(원내)', '10', 10.84, '1', '20180101', '1', '000', '0'),
+  ('ZZZ90022', 'Z3000', '복약지도료',       '10',  9.86, '1', '20180101', '1', '000', '0');
