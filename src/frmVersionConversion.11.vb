@@ -115,7 +115,7 @@ Partial Public Class frmVersionConversion
                             pSugaNAdd(svCon, "psugan20190101", "2019년 1월 1일 약국수가(신설)", lblInfo, Bar)
                         Case "02"
                             Lbl.Text = "2019년 1월 1일 약국수가(변경) 업데이트..."
-                            pSugaUAdd(svCon, "psugau20190101", "2019년 1월 1일 양방수가(변경)", lblInfo, Bar, chkName)
+                            pSugaUAdd(svCon, "psugau20190101", "2019년 1월 1일 약국수가(변경)", lblInfo, Bar, chkName)
                         Case "03"
                             Lbl.Text = "2019년 1월 1일 한방수가(신설) 업데이트..."
                             hSugaNAdd(svCon, "hsugan20190101", "2019년 1월 1일 한방수가(신설)", lblInfo, Bar, "")

@@ -296,7 +296,7 @@ HYAKGAADD_NEXT:
                             origin = Round(CSng(sdga * ypGasan), 2, False, "")
                             limit_ = Round(CSng(sdga * skGasan), 2, False, "")
                         End If
-                        If chkName.Checked Then
+                        If Not chkName.Checked Then
                             Jjno = jkR.korMyung
                             hhcd = jkR.korMyung
                         Else
