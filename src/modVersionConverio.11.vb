@@ -161,11 +161,11 @@ Partial Module modVersionConverio
                     End If
                     If Mid(xR.Etc3, 9, 1) <> "1" Then
                         If suR.lDanga = 0 And suR.Danga = 0 And suR.yDanga = 0 And suR.Jumsu = 0 Then
-                            ' A record with all four source prices at zero sets position 9 of Etc3
-                            ' in memory. The check at the price assignment below reads that same
-                            ' in-memory value, so the current price is kept.
+                            ' A record with all four source prices at zero sets position 9 of Etc3,
+                            ' in memory and in ys. The check at the price assignment below reads the
+                            ' in-memory value, so the current price is kept, now and in later runs.
                             xR.Etc3 = Left(xR.Etc3, 8) & "1" & Mid(xR.Etc3, 10)
-                            execStr = " UPDATE hys SET "
+                            execStr = " UPDATE ys SET "
                             execStr = execStr & " ys_etc3 = '" & sqlText(xR.Etc3) & "' "
                             execStr = execStr & " WHERE ys_code = '" & sqlText(xR.Code) & "' "
                             My_EXECUTE(myCon, execStr, WSREC.DBDir)
