@@ -285,14 +285,13 @@ CREATE TABLE hys (
   PRIMARY KEY (ys_code)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Like jk, without jk_multiple and jk_etc4.., but with jk_engname (updateSugaJaboH writes it).
+-- Like jk, without jk_engname (no ALTER adds it to hjk), jk_multiple and jk_etc4..
 CREATE TABLE hjk (
   jk_code       VARCHAR(20)  NOT NULL,
   jk_ymd        VARCHAR(8)   NOT NULL,
   jk_ycode      VARCHAR(20)  NOT NULL DEFAULT '',
   jk_kormyung   VARCHAR(255) NOT NULL DEFAULT '',
   jk_engmyung   VARCHAR(255) NOT NULL DEFAULT '',
-  jk_engname    VARCHAR(255) NOT NULL DEFAULT '',
   jk_tejang     DOUBLE       NOT NULL DEFAULT 0,
   jk_bogu       VARCHAR(10)  NOT NULL DEFAULT '',
   jk_bogasan    VARCHAR(10)  NOT NULL DEFAULT '',
@@ -663,3 +662,21 @@ INSERT INTO yj (ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga, 
   ('IA400', 'IA400', '수술전후 교육상담료-1회', '01', '01', 24170, '1', '1', '20190101', '1'),
   ('IA401', 'IA401', '수술전후 교육상담료-2회', '01', '01', 16120, '1', '1', '20190101', '1'),
   ('IA410', 'IA410', '수술전후 교육상담 관리료', '01', '01', 8060, '1', '1', '20190101', '1');
+
+-- In-house dispensing items (pharmacy fee codes, J6): site codes ZZZ90xxx linked by jk_ycode.
+--   V00010430 pSugaUAdd psugau20190101  ZZZ90021 (Z2000) new price from 20190101; ZZZ90022 (Z3000) unchanged
+--   V10080550 pSugaUAdd psugau20250101  ZZZ90021 new price from 20250101
+-- The site named ZZZ90021 itself; the central name is '조제기본료'.
+-- The auto-insurance prices (J10, V10080700) act on rows above: jSugaUAdd jsugau20250101 on AA157 and
+-- AR102, hjSugaUAdd hjsugau20250101 on 00040011 and 00040030.
+INSERT INTO ys (ys_code, ys_hmcode, ys_yakgu, ys_ilto, ys_day, ys_etc3, ys_etc4) VALUES
+  ('ZZZ90021', '1510', '1', '1', '1', '000', '0'),
+  ('ZZZ90022', '1510', '1', '1', '1', '000', '0');
+
+INSERT INTO jk (jk_code, jk_ymd, jk_ycode, jk_kormyung, jk_engmyung, jk_bogu, jk_bogasan, jk_jbgu, jk_jbgasan, jk_sjgu, jk_sjgasan, jk_bodanga, jk_jbdanga, jk_ildanga) VALUES
+  ('ZZZ90021', '20180101', 'Z2000', '조제기본료(원내)', '조제기본료(원내)', '0', '1', '0', '1', '0', '1', 10.84, 10.84, 10.84),
+  ('ZZZ90022', '20180101', 'Z3000', '복약지도료',       '복약지도료',       '0', '1', '0', '1', '0', '1',  9.86,  9.86,  9.86);
+
+INSERT INTO yj (ys_code, jk_ycode, jk_kormyung, ys_mcode, jk_bodanga, jk_bogasan, jk_ymd, ys_yakgu, ys_etc3, ys_etc4) VALUES
+  ('ZZZ90021', 'Z2000', '조제기본료(원내)', '10', 10.84, '1', '20180101', '1', '000', '0'),
+  ('ZZZ90022', 'Z3000', '복약지도료',       '10',  9.86, '1', '20180101', '1', '000', '0');
