@@ -466,16 +466,14 @@ CREATE TABLE vcodeinsk (
   PRIMARY KEY (vis_gubun, vis_vcode, vis_skcode)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- DRG separately paid items (mediListAdd copies the source row's column list). The code itself
--- names only ml_index, ml_ymd, ml_eymd and ml_sungbun; ml_code and ml_myung complete the row.
+-- DRG separately paid items (mediListAdd copies the source row's column list): the columns the
+-- code names (ml_index, ml_sungbun, ml_ymd, ml_eymd).
 CREATE TABLE medilist (
   ml_index   VARCHAR(2)   NOT NULL,
-  ml_code    VARCHAR(20)  NOT NULL,
+  ml_sungbun VARCHAR(20)  NOT NULL,
   ml_ymd     VARCHAR(8)   NOT NULL,
   ml_eymd    VARCHAR(8)   NOT NULL DEFAULT '',
-  ml_sungbun VARCHAR(20)  NOT NULL DEFAULT '',
-  ml_myung   VARCHAR(255) NOT NULL DEFAULT '',
-  PRIMARY KEY (ml_index, ml_code, ml_ymd)
+  PRIMARY KEY (ml_index, ml_sungbun, ml_ymd)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
 -- Medical-aid institutions (jhAdd selects exactly these nine columns).
@@ -587,3 +585,20 @@ INSERT INTO hyj (ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga,
   ('00040011', '40011', '침술-1부위',     '10', '10', 120.5, '1', '1', '20230101', '1', '0'),
   ('00040030', '40030', '안와내침술(구)', '10', '10',  95.2, '1', '1', '20230101', '1', '0'),
   ('00040031', '40031', '비강내침술(구)', '10', '10',  97.6, '1', '1', '20230101', '1', '0');
+
+-- ================================================================ J9 reference lists: existing rows
+-- Rows an earlier release left here, which the J9 steps (stubs/central/seed-j9.sql) act on:
+--   V10070330 jhAdd        35111000 renamed 전북특별자치도 …
+--   V10070350 skNAdd       U07.1/20200101 renamed in sk and hsk
+--   V10080030 brAdd        V810 renamed;  vCodeInSkAdd: every vis_gubun '0' row replaced, ('2', …) kept
+--   V10080010 vCodeInSkAdd (per symbol) V810's rows replaced, ('0', V193, C16) kept
+--   V10080580 ghAdd        20240101 kept beside the 2025 rows
+INSERT INTO jh (jh_saupkiho, jh_saupmyung, jh_yuhyung, jh_hal) VALUES
+  ('35111000', '전라북도 전주시 완산구', '1', '1');
+INSERT INTO sk (sk_code, sk_ymd, sk_kormyung, sk_engmyung) VALUES
+  ('U07.1', '20200101', '코로나바이러스감염증-19', 'COVID-19');
+INSERT INTO hsk SELECT * FROM sk;
+INSERT INTO br (br_code, br_myung, br_mcode) VALUES ('V810', '중증치매 산정특례', 'V');
+INSERT INTO vcodeinsk (vis_gubun, vis_vcode, vis_skcode) VALUES
+  ('0', 'V810', 'F03'), ('0', 'V193', 'C16'), ('2', 'J06.9', 'J00');
+INSERT INTO gh (gh_ymd, gh_myung) VALUES ('20240101', '신정');
