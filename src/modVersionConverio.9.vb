@@ -345,11 +345,13 @@ Partial Module modVersionConverio
                 If aRecordCount Mod 3000 = 0 OrElse aRecordCount = aDupCount Then
                     InsertQuery = " REPLACE INTO sk " & insertLayout & " VALUES " & Join(aRecordList.ToArray(), ",")
 
-                    My_EXECUTE(myCon, InsertQuery, WSREC.DBDir)
+                    ' A batch with no row for sk (or hsk) sends nothing there: an empty VALUES
+                    ' list is a syntax error.
+                    If aRecordList.Count > 0 Then My_EXECUTE(myCon, InsertQuery, WSREC.DBDir)
 
                     ' hRecordList is filled in every case but is written only when HanbangYn is
                     ' set. It is cleared at each flush either way.
-                    If WSREC.HanbangYn = True Then
+                    If WSREC.HanbangYn = True AndAlso hRecordList.Count > 0 Then
                         InsertQuery = " REPLACE INTO hsk " & insertLayout & " VALUES " & Join(hRecordList.ToArray(), ",")
 
                         My_EXECUTE(myCon, InsertQuery, WSREC.DBDir)
