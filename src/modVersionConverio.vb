@@ -55,7 +55,10 @@ Partial Module modVersionConverio
 
         reCmd.Connection = tCon
         If UCase(tCon.Database) <> UCase(DBNm) Then
-            tCon.ChangeDatabase(DBNm)
+            ' USE rather than tCon.ChangeDatabase, as in Odbc_Reader: under Mono with the MariaDB
+            ' ODBC driver, ChangeDatabase fails now and then with HY001.
+            reCmd.CommandText = "USE `" & Replace(DBNm, "`", "``") & "`"
+            reCmd.ExecuteNonQuery()
         End If
         reCmd.CommandText = SQuery
         reAdapt.SelectCommand = reCmd
