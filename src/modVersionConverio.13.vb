@@ -441,9 +441,9 @@ Partial Module modVersionConverio
         ' All insert statements run in one transaction after the reader is closed. The record list
         ' is kept for the second pass.
         If tHanbang Then
-            Transaction(myCon, Sub() batchSqlExcecute(upExecutes))
+            Transaction(myCon, Sub() hsugaTableBatchInsert(upExecutes, Bar))
         Else
-            Transaction(myCon, Sub() batchSqlExcecute(upExecutes))
+            Transaction(myCon, Sub() sugaTableBatchInsert(upExecutes, Bar))
         End If
 
         Dim upLists As New List(Of String)
@@ -464,9 +464,9 @@ Partial Module modVersionConverio
             ' Only records with a price and no yDanga get their options recomputed.
             If sRecord.Danga > 0 And sRecord.yDanga = 0 Then
                 updateSugaOption(sRecord, upLists, tHanbang)
-                ' A batch is sent once it holds more than 3000 statements, or at the last record.
-                ' If the last record is not eligible, any leftovers are sent after the loop.
-                If upLists.Count > 3000 Or i = toCount - 1 Then
+                ' A batch is sent once it holds more than 3000 statements; the rest, if any, is
+                ' sent after the loop.
+                If upLists.Count > 3000 Then
                     Transaction(myCon, Sub() batchSqlExcecute(upLists))
                     upLists.Clear()
                 End If
