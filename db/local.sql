@@ -587,3 +587,13 @@ INSERT INTO hyj (ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga,
   ('00040011', '40011', '침술-1부위',     '10', '10', 120.5, '1', '1', '20230101', '1', '0'),
   ('00040030', '40030', '안와내침술(구)', '10', '10',  95.2, '1', '1', '20230101', '1', '0'),
   ('00040031', '40031', '비강내침술(구)', '10', '10',  97.6, '1', '1', '20230101', '1', '0');
+
+-- ================================================================ J11: base rows
+-- Implant co-payment rate (%) of insured patients, 50 from 20160701. V00010100 (ktAddV00010100,
+-- run whatever is ticked) writes the 2018-07-01 rate 30 beside it (jk) and over it (yj).
+INSERT INTO ys (ys_code, ys_hmcode, ys_yakgu, ys_haesu, ys_ilto, ys_day, ys_etc3, ys_etc4) VALUES
+  ('ZZZ91279', '1510', '1', '1', '1', '1', '000', '1');
+INSERT INTO jk (jk_code, jk_ymd, jk_ycode, jk_kormyung, jk_engmyung, jk_bogu, jk_bogasan, jk_jbgu, jk_jbgasan, jk_sjgu, jk_sjgasan, jk_bodanga, jk_jbdanga, jk_ildanga) VALUES
+  ('ZZZ91279', '20160701', 'ZZZ91279', '임플란트(보험) 본인부담율', '임플란트(보험) 본인부담율', '0', '1', '0', '1', '0', '1', 50, 50, 50);
+INSERT INTO yj (ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga, jk_bogasan, jk_ymd, ys_yakgu, ys_etc3, ys_etc4) VALUES
+  ('ZZZ91279', 'ZZZ91279', '임플란트(보험) 본인부담율', '', '10', 50, '1', '20160701', '1', '000', '1');
