@@ -695,3 +695,13 @@ INSERT INTO br (br_code, br_myung, br_mcode) VALUES ('V810', '중증치매 산�
 INSERT INTO vcodeinsk (vis_gubun, vis_vcode, vis_skcode) VALUES
   ('0', 'V810', 'F03'), ('0', 'V193', 'C16'), ('2', 'J06.9', 'J00');
 INSERT INTO gh (gh_ymd, gh_myung) VALUES ('20240101', '신정');
+
+-- ================================================================ J11: base rows
+-- Implant co-payment rate (%) of insured patients, 50 from 20160701. V00010100 (ktAddV00010100,
+-- run whatever is ticked) writes the 2018-07-01 rate 30 beside it (jk) and over it (yj).
+INSERT INTO ys (ys_code, ys_hmcode, ys_yakgu, ys_haesu, ys_ilto, ys_day, ys_etc3, ys_etc4) VALUES
+  ('ZZZ91279', '1510', '1', '1', '1', '1', '000', '1');
+INSERT INTO jk (jk_code, jk_ymd, jk_ycode, jk_kormyung, jk_engmyung, jk_bogu, jk_bogasan, jk_jbgu, jk_jbgasan, jk_sjgu, jk_sjgasan, jk_bodanga, jk_jbdanga, jk_ildanga) VALUES
+  ('ZZZ91279', '20160701', 'ZZZ91279', '임플란트(보험) 본인부담율', '임플란트(보험) 본인부담율', '0', '1', '0', '1', '0', '1', 50, 50, 50);
+INSERT INTO yj (ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga, jk_bogasan, jk_ymd, ys_yakgu, ys_etc3, ys_etc4) VALUES
+  ('ZZZ91279', 'ZZZ91279', '임플란트(보험) 본인부담율', '', '10', 50, '1', '20160701', '1', '000', '1');
