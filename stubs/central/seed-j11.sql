@@ -14,52 +14,8 @@ USE suga;
 
 -- ------------------------------------------------------------ V10080670 (2025-01-01 again)
 -- 2025 layout: everything sugaOptionUpdate reads.
-CREATE TABLE sugau20250101_I (
-  su_code      VARCHAR(20)  NOT NULL,
-  su_ymd       VARCHAR(8)   NOT NULL,
-  su_bunryu    VARCHAR(255) NOT NULL DEFAULT '',
-  su_kormyung  VARCHAR(255) NOT NULL DEFAULT '',
-  su_engmyung  VARCHAR(255) NOT NULL DEFAULT '',
-  su_gasan     VARCHAR(10)  NOT NULL DEFAULT '1',
-  su_susul     VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_ldanga    DOUBLE       NOT NULL DEFAULT 0,
-  su_danga     DOUBLE       NOT NULL DEFAULT 0,
-  su_ydanga    DOUBLE       NOT NULL DEFAULT 0,
-  su_jumsu     DOUBLE       NOT NULL DEFAULT 0,
-  su_sanmyung  VARCHAR(255) NOT NULL DEFAULT '',
-  su_jang      VARCHAR(255) NOT NULL DEFAULT '',
-  su_sub       VARCHAR(255) NOT NULL DEFAULT '',
-  su_sbunryu   VARCHAR(255) NOT NULL DEFAULT '',
-  su_hcode     VARCHAR(10)  NOT NULL DEFAULT '',
-  su_mcode     VARCHAR(10)  NOT NULL DEFAULT '',
-  su_gu        VARCHAR(10)  NOT NULL DEFAULT '1',
-  su_multiple  VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_index     VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_gindex    VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_gonghyu   VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_simya     VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_nai       VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_noin      VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_ilban     VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_hyungbu   VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_sunghyung VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_neuro     VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_check     VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_ldrg      VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_wdrg      VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_change    VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_er        VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_drg       VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_notjabo   VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_quality   VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_hmchange  VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_xray      VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_spcode    VARCHAR(10)  NOT NULL DEFAULT '',
-  su_np        VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_hemo      VARCHAR(10)  NOT NULL DEFAULT '0',
-  su_child     VARCHAR(10)  NOT NULL DEFAULT '0',
-  PRIMARY KEY (su_code, su_ymd)
-) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+-- The same layout as seed.sql's sugan20250801 (seed.sql is loaded first).
+CREATE TABLE sugau20250101_I LIKE sugan20250801;
 CREATE TABLE sugau20250101_II  LIKE sugau20250101_I;
 CREATE TABLE sugau20250101_III LIKE sugau20250101_I;
 CREATE TABLE sugau20250101_3   LIKE sugau20250101_I;
