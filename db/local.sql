@@ -285,13 +285,14 @@ CREATE TABLE hys (
   PRIMARY KEY (ys_code)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
--- Like jk, without jk_engname (no ALTER adds it to hjk), jk_multiple and jk_etc4..
+-- Like jk, without jk_multiple and jk_etc4.., but with jk_engname (updateSugaJaboH writes it; no ALTER adds it to hjk).
 CREATE TABLE hjk (
   jk_code       VARCHAR(20)  NOT NULL,
   jk_ymd        VARCHAR(8)   NOT NULL,
   jk_ycode      VARCHAR(20)  NOT NULL DEFAULT '',
   jk_kormyung   VARCHAR(255) NOT NULL DEFAULT '',
   jk_engmyung   VARCHAR(255) NOT NULL DEFAULT '',
+  jk_engname    VARCHAR(255) NOT NULL DEFAULT '',
   jk_tejang     DOUBLE       NOT NULL DEFAULT 0,
   jk_bogu       VARCHAR(10)  NOT NULL DEFAULT '',
   jk_bogasan    VARCHAR(10)  NOT NULL DEFAULT '',

@@ -209,13 +209,14 @@ Partial Module modVersionConverio
                         hjkR.sjGu = suR.Gu
                     End If
 
-                    ' A name change also copies the Korean name into the English name column.
+                    ' A name change also copies the Korean name into the English name columns.
                     If chkName.Checked Or (Trim(suR.Check) = "1" And Not notNameChange) Then
                         hjkR.korMyung = suR.korMyung
                         If Trim(suR.Sanmyung) <> "" Then
                             hjkR.korMyung = suR.korMyung & "(" & suR.Sanmyung & ")"
                         End If
                         hjkR.engMyung = suR.korMyung
+                        hjkR.engName = hjkR.engMyung
                     End If
 
                     'Xray 출력 체크
@@ -226,11 +227,11 @@ Partial Module modVersionConverio
                     ' The row is written with the new fee date as jk_ymd, so each conversion adds
                     ' a dated price row instead of editing the earlier one.
                     iSQL = " REPLACE INTO hjk "
-                    iSQL = iSQL & " ( jk_code, jk_ymd, jk_ycode, jk_kormyung, jk_engmyung, jk_tejang, jk_bogu, jk_bogasan, jk_jbgu, jk_jbgasan, jk_sjgu, jk_sjgasan, jk_gHcheck, jk_smcheck, "
+                    iSQL = iSQL & " ( jk_code, jk_ymd, jk_ycode, jk_kormyung, jk_engmyung, jk_engname, jk_tejang, jk_bogu, jk_bogasan, jk_jbgu, jk_jbgasan, jk_sjgu, jk_sjgasan, jk_gHcheck, jk_smcheck, "
                     iSQL = iSQL & " jk_naicheck, jk_xraycheck, jk_macheck, jk_ycodecheck, jk_bodanga, jk_bokdanga, jk_bosdanga, jk_jbdanga, jk_jbkdanga, jk_jbsdanga, jk_ildanga, "
                     iSQL = iSQL & " jk_noincheck, jk_extend, jk_daeche, jk_username, jk_addPct, jk_minusPct, jk_dur, jk_age, jk_agedanwi, jk_etc1, jk_etc2, jk_etc3 ) "
                     iSQL = iSQL & " VALUES ( "
-                    iSQL = iSQL & " '" & sqlText(hjkR.Code) & "', '" & sqlText(suR.Ymd) & "', '" & sqlText(hjkR.yCode) & "', '" & sqlText(hjkR.korMyung) & "', '" & sqlText(hjkR.engMyung) & "', '" & sqlText(hjkR.Tejang) & "', '" & sqlText(hjkR.boGu) & "', '" & sqlText(hjkR.boGasan) & "', "
+                    iSQL = iSQL & " '" & sqlText(hjkR.Code) & "', '" & sqlText(suR.Ymd) & "', '" & sqlText(hjkR.yCode) & "', '" & sqlText(hjkR.korMyung) & "', '" & sqlText(hjkR.engMyung) & "', '" & sqlText(hjkR.engName) & "', '" & sqlText(hjkR.Tejang) & "', '" & sqlText(hjkR.boGu) & "', '" & sqlText(hjkR.boGasan) & "', "
                     iSQL = iSQL & " '" & sqlText(hjkR.jbGu) & "', '" & sqlText(hjkR.jbGasan) & "', '" & sqlText(hjkR.sjGu) & "', '" & sqlText(hjkR.sjGasan) & "', '" & sqlText(hjkR.GhCheck) & "', '" & sqlText(hjkR.SmCheck) & "', '" & sqlText(hjkR.NaiCheck) & "', "
                     iSQL = iSQL & " '" & sqlText(hjkR.XrayCheck) & "', '" & sqlText(hjkR.MaCheck) & "', '" & sqlText(hjkR.yCodeCheck) & "', '" & sqlText(hjkR.BoDanga) & "', '0', '0', '" & sqlText(hjkR.jbDanga) & "', '0', '0', '" & sqlText(hjkR.IlDanga) & "', "
                     iSQL = iSQL & " '" & sqlText(hjkR.NoinCheck) & "', '" & sqlText(hjkR.Extend) & "', '" & sqlText(hjkR.Daeche) & "', '" & sqlText(hjkR.Username) & "', '" & sqlText(hjkR.AddPct) & "', '" & sqlText(hjkR.MinusPct) & "', '" & sqlText(hjkR.Dur) & "', "

@@ -34,14 +34,16 @@ Public Class j6Tests
     <Fact>
     Public Sub J10_AutoInsurancePricesChangeOnlyTheAutoInsurancePrice()
         Open("V10080700")
+        Screen.chkName.Checked = True
         Tick("02", "03")
         Start()
         Assert.Empty(Messages)
         ' 03 jSugaUAdd
         Assert.Equal("24.8 26.9 32.24", Value("SELECT CONCAT_WS(' ', jk_bodanga, jk_jbdanga, jk_ildanga) FROM jk WHERE jk_code = 'AA157' AND jk_ymd = '20250101'"))
         Assert.Equal("20250101", Value("SELECT jk_ymd FROM yj WHERE ys_code = 'AA157'"))
-        ' 02 hjSugaUAdd: a changed price gets a new row, an unchanged one none.
-        Assert.Equal("120.5 131.2", Value("SELECT CONCAT_WS(' ', jk_bodanga, jk_jbdanga) FROM hjk WHERE jk_code = '00040011' AND jk_ymd = '20250101'"))
+        ' 02 hjSugaUAdd: a changed price gets a new row, an unchanged one none; 명칭 변환 copies the
+        ' Korean name into the English name columns.
+        Assert.Equal("120.5 131.2 침술-1부위", Value("SELECT CONCAT_WS(' ', jk_bodanga, jk_jbdanga, jk_engname) FROM hjk WHERE jk_code = '00040011' AND jk_ymd = '20250101'"))
         Assert.Equal("20250101", Value("SELECT jk_ymd FROM hyj WHERE ys_code = '00040011'"))
         Assert.Equal("1", Value("SELECT COUNT(*) FROM hjk WHERE jk_code = '00040030'"))
     End Sub

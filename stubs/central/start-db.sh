@@ -2,7 +2,8 @@
 # Stand-in for the central update server (databases suga, cpm) plus the site's local database
 # (calvitix), on this machine: one MariaDB on 127.0.0.1 answering on 3306 (local database,
 # central over ODBC as appuser) and 3108 (central as root). Each run drops and recreates the
-# databases calvitix, suga, cpm and test, and loads db/local.sql and stubs/central/seed.sql.
+# databases calvitix, suga, cpm and test, and loads db/local.sql, stubs/central/seed.sql and every
+# stubs/central/seed-*.sql.
 # Accounts: calvi/calvi, appuser/central, root/central (TCP). Run as root.
 set -euo pipefail
 
