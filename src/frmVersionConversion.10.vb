@@ -101,7 +101,7 @@ Partial Public Class frmVersionConversion
                             Call sugaDAdd(svCon, "sugad20180701_6", "2018년 7월 1일 양방수가(삭제)", lblInfo, Bar, False)
                         Case "18"
                             Lbl.Text = "2018년 7월 1일 양방수가(신설) 업데이트..."
-                            Call sugaUAdd(svCon, "sugan20180701_6", "2018년 7월 1일 양방수가(신설)", lblInfo, Bar, chkName, chkBigup)
+                            Call sugaNAdd(svCon, "sugan20180701_6", "2018년 7월 1일 양방수가(신설)", lblInfo, Bar)
                     End Select
                 End If
             Next j

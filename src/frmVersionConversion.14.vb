@@ -158,7 +158,7 @@ Partial Public Class frmVersionConversion
 
     End Sub
     ''' <summary>
-    ''' Version 2.0365 step: empties medilist, then loads DRG codes, infectious-disease codes and
+    ''' Version 2.0365 step: loads DRG codes (emptying medilist first), infectious-disease codes and
     ''' December 2019 herbal drug prices from the ticked rows.
     ''' </summary>
     Private Sub V00020365Conversion(ByVal svCon As Odbc.OdbcConnection)
@@ -170,8 +170,6 @@ Partial Public Class frmVersionConversion
         'DRG상병및코드(감염병 분류), 감염병상병, 한약제제 약가, 보험코드 변경
 
         Dim strSQL As String = " DELETE FROM medilist "
-
-        My_EXECUTE(myCon, strSQL, WSREC.DBDir)
 
         With sprConvList.ActiveSheet
 
@@ -186,6 +184,7 @@ Partial Public Class frmVersionConversion
                         Case "01"
                             Lbl.Text = "DRG상병및코드 업데이트..."
                             '2020-01-01, DRG상병및코드(감염병 분류)
+                            My_EXECUTE(myCon, strSQL, WSREC.DBDir)
                             mediListAdd(svCon, "medilist20191201", "DRG상병및코드", lblInfo, Bar, "")
                         Case "02"
                             Lbl.Text = "감염병상병 업데이트..."
@@ -290,7 +289,7 @@ Partial Public Class frmVersionConversion
         ' The help text in these br rows is stored with vbCrLf breaks, so each numbered option
         ' shows on its own line.
         brTableInsert("07MT048", "응급의료센터구분코드", "", "0", "", "9(1)", "동일 의료기관이 두 개 이상의 응급의료 센터를" & vbCrLf & "지정받은 경우 주된 진료를 받은 응급의료 센터를 기재" & vbCrLf & "  1.중앙응급의료센터" & vbCrLf & "  2.권역응급의료센터" & vbCrLf & "  3.지역응급의료센터" & vbCrLf & "  4.소아전문응급의료센터" & vbCrLf & "  5.화상전문응급의료센터" & vbCrLf & "  6.권역외상센터" & vbCrLf & "  7.외상전문응급의료센터", "")
-        brTableInsert("07MT060", "인공수정체 제외금액 유형", "", "0", "", "9(1)", "인공수정체 제외금액이 있는" & vbCrLf & "경우에는 아래의 제외유형 기재" & vbCrLf & "   1. 연성인공수정체, 단안제외" & vbCrLf & "   2. 연성인공수정체, 양안제외" & vbCrLf & "   3. 경성인공수정체, 단안제외" & vbCrLf & "   3. 경성인공수정체, 양안제외", "")
+        brTableInsert("07MT060", "인공수정체 제외금액 유형", "", "0", "", "9(1)", "인공수정체 제외금액이 있는" & vbCrLf & "경우에는 아래의 제외유형 기재" & vbCrLf & "   1. 연성인공수정체, 단안제외" & vbCrLf & "   2. 연성인공수정체, 양안제외" & vbCrLf & "   3. 경성인공수정체, 단안제외" & vbCrLf & "   4. 경성인공수정체, 양안제외", "")
         brTableInsert("07MT062", "가정전문간호사방문일수", "", "0", "", "9(4)/X(10)/9(2)", "1개월(1주일)동안 각 가정전문간호사별" & vbCrLf & "방문일수 합/면허번호/방문일수/면허번호/방문일수...순으로 기재", "")
         brTableInsert("07MT063", "요양병원입원중진료의뢰", "", "0", "", "9(8)/ccyymmdd", "요양병원에 입원중인 환자가 산정특례대상" & vbCrLf & " 상병명으로 다른 요양기관에 진료의뢰 한 경우," & vbCrLf & "   요양기관기호/의뢰일자를 기재" & vbCrLf & "  의뢰한요양병원=>의뢰받은 요양기관기호" & vbCrLf & "  의뢰받은 요양기관=>의뢰한요양병원기호", "")
         brTableInsert("07JS015", "요양시설가정간호", "", "0", "", "9(11)", "가정간호를 요양시설에서 제공하는 경우" & vbCrLf & "요양시설 기호를 기재", "")

@@ -140,20 +140,20 @@ Partial Public Class frmVersionConversion
 
                             Case "07"
                                 Lbl.Text = "2022년 1월 1일 양방수가(변경) 첫번째 업데이트..."
-                                sugaUAdd(svCon, "sugau20220101_I", "2022년 1월 1일 양방수가(신설) 첫번째", lblInfo, Bar, chkName, chkBigup, "", False)
+                                sugaUAdd(svCon, "sugau20220101_I", "2022년 1월 1일 양방수가(변경) 첫번째", lblInfo, Bar, chkName, chkBigup, "", False)
                             Case "08"
                                 Lbl.Text = "2022년 1월 1일 양방수가(변경) 두번째 업데이트..."
-                                sugaUAdd(svCon, "sugau20220101_II", "2022년 1월 1일 양방수가(신설) 두번째", lblInfo, Bar, chkName, chkBigup, "", False)
+                                sugaUAdd(svCon, "sugau20220101_II", "2022년 1월 1일 양방수가(변경) 두번째", lblInfo, Bar, chkName, chkBigup, "", False)
 
                             Case "09"
                                 Lbl.Text = "2022년 1월 1일 양방수가(변경) 세번째 업데이트..."
-                                sugaUAdd(svCon, "sugau20220101_III", "2022년 1월 1일 양방수가(신설) 세번째", lblInfo, Bar, chkName, chkBigup, "", False)
+                                sugaUAdd(svCon, "sugau20220101_III", "2022년 1월 1일 양방수가(변경) 세번째", lblInfo, Bar, chkName, chkBigup, "", False)
                             Case "10"
                                 Lbl.Text = "2022년 1월 1일 양방수가(변경) 네번째 업데이트..."
-                                sugaUAdd(svCon, "sugau20220101_IV", "2022년 1월 1일 양방수가(신설) 네번째", lblInfo, Bar, chkName, chkBigup, "", False)
+                                sugaUAdd(svCon, "sugau20220101_IV", "2022년 1월 1일 양방수가(변경) 네번째", lblInfo, Bar, chkName, chkBigup, "", False)
                             Case "11"
                                 Lbl.Text = "2022년 1월 1일 양방수가(변경) 다섯번째 업데이트..."
-                                sugaUAdd(svCon, "sugau20220101_V", "2022년 1월 1일 양방수가(신설) 다섯번째", lblInfo, Bar, chkName, chkBigup, "", False)
+                                sugaUAdd(svCon, "sugau20220101_V", "2022년 1월 1일 양방수가(변경) 다섯번째", lblInfo, Bar, chkName, chkBigup, "", False)
                         End Select
                     End If
 
@@ -248,7 +248,7 @@ Partial Public Class frmVersionConversion
                                 Lbl.Text = "2022년 1월 1일 자보양방수가(변경) 업데이트..."
                                 ' The table argument here is jsugau20220101, while hjsugau20220101
                                 ' goes to hjSugaUAdd in case "02".
-                                jSugaUAdd(svCon, "jsugau20220101", "2022년 1월 1일 자보한방수가(변경)", lblInfo, Bar, chkName, chkBigup)
+                                jSugaUAdd(svCon, "jsugau20220101", "2022년 1월 1일 자보양방수가(변경)", lblInfo, Bar, chkName, chkBigup)
                             Case "04"
                                 Lbl.Text = "2022년 1월 1일 한방수가(신설) 3차 업데이트..."
                                 hSugaNAdd(svCon, "hsugan20220101_3", "2022년 1월 1일 한방수가(신설) 3차", lblInfo, Bar, "")

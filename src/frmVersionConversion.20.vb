@@ -352,7 +352,7 @@ Partial Public Class frmVersionConversion
                             Lbl.Text = "2022년 6월 6일 한방수가(삭제) 업데이트..."
                             ' VB names are case-insensitive, so hsugaDAdd is the same routine
                             ' as the hSugaDAdd called elsewhere.
-                            hsugaDAdd(svCon, "hsugad20220606", "2022년 6월 6일 양방수가(삭제)", Me.lblInfo, Me.Bar, False)
+                            hsugaDAdd(svCon, "hsugad20220606", "2022년 6월 6일 한방수가(삭제)", Me.lblInfo, Me.Bar, False)
                         Case "02"
                             Lbl.Text = "2022년 6월 6일 양방수가(삭제) 업데이트..."
                             sugaDAdd(svCon, "sugad20220606", "2022년 6월 6일 양방수가(삭제)", Me.lblInfo, Me.Bar, False)

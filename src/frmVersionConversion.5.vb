@@ -473,7 +473,7 @@ Partial Public Class frmVersionConversion
     End Sub
 
     Private Sub V00022040Setting()
-        lblConvInfo.Text = "2021년 2월 16일 적용 수가 업데이트"
+        lblConvInfo.Text = "2021년 3월 1일 적용 수가 업데이트"
 
         With sprConvList.ActiveSheet
             spreadInsertNew(0, "2021년 3월 1일 양방수가(삭제) 업데이트...", False)

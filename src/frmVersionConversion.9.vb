@@ -16,8 +16,8 @@ Partial Public Class frmVersionConversion
     Public Sub versionConversion()
         Dim cn As OdbcConnection = Nothing
         Dim mysqlCon As MySqlConnection = Nothing
-        ' Both early exits below return while pnlTop is still disabled, so no shared changes run,
-        ' no version is saved and the form does not close.
+        ' Both early exits below enable pnlTop again and close an automatic run, as the end does;
+        ' no shared changes run and no version is saved.
         pnlTop.Enabled = False
         ' Only V00010435 connects through a MySqlConnection, on port 3108 and with "4" as the last
         ' argument. Every other version uses the ODBC connection cn. The two branches must agree
@@ -26,6 +26,8 @@ Partial Public Class frmVersionConversion
             ' If the connection fails, nothing is altered and the installed version is left as it
             ' was.
             If mySqlConnection(mysqlCon, My.Settings.CentralServer, "3108", "root", My.Settings.CentralRootPassword, "4") = False Then
+                pnlTop.Enabled = True
+                If notAuto = False Then Me.Close()
                 Exit Sub
             End If
         Else
@@ -33,6 +35,8 @@ Partial Public Class frmVersionConversion
             If mySqlConnection(cn, If(UCase(WSREC.Local) = "M", My.Settings.CentralServerM, My.Settings.CentralServer), "3306", "appuser", My.Settings.CentralUserPassword, "3") = False Then
                 ' The host is picked by WSREC.Local. UCase makes "m" and "M" both choose the first
                 ' address.
+                pnlTop.Enabled = True
+                If notAuto = False Then Me.Close()
                 Exit Sub
             End If
         End If

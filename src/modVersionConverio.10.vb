@@ -106,7 +106,8 @@ Partial Module modVersionConverio
         Dim tcnt As Long = arrSuga.Count
 
         Dim listYak As Data.DataTable
-
+        ' Drugs whose ys_hmcode this run has already kept in ys_etc15.
+        Dim keptHmcode As New HashSet(Of String)
 
         For jj = 0 To tcnt - 1
 
@@ -150,9 +151,9 @@ Partial Module modVersionConverio
 
                     sWhere = " UPDATE ys SET "
                     ' The current ys_hmcode is kept in ys_etc15 before being overwritten with
-                    ' hCode and mCode joined. If a drug matches several fee records, ys_etc15 ends
-                    ' up holding the value written by the previous record, not the first one.
-                    sWhere = sWhere & " ys_etc15 = '" & MySqlHelper.EscapeString(sPHmcode) & "', "
+                    ' hCode and mCode joined. If a drug matches several fee records, only the first
+                    ' keeps it, so ys_etc15 holds the drug's code from before the run.
+                    If keptHmcode.Add(sPcode) Then sWhere = sWhere & " ys_etc15 = '" & MySqlHelper.EscapeString(sPHmcode) & "', "
                     sWhere = sWhere & " ys_hmcode = '" & MySqlHelper.EscapeString(suRec.hCode & suRec.mCode) & "' "
                     sWhere = sWhere & " WHERE ys_code = '" & MySqlHelper.EscapeString(sPcode) & "' "
                     Call My_EXECUTE(myCon, sWhere, WSREC.DBDir)

@@ -152,8 +152,8 @@ Partial Module modVersionConverio
                     xR.Etc3 = ysCheckSeek(xR.Etc3, 18)
                     If Trim(suR.gIndex) = "1" Or Trim(suR.Np) = "1" Then
                         ' Positions 12 and 13 receive gIndex and Np. Each must be exactly one
-                        ' character, or every later flag position shifts.
-                        xR.Etc3 = Left(xR.Etc3, 11) & suR.gIndex & suR.Np & Mid(xR.Etc3, 14)
+                        ' character, or every later flag position shifts: a blank gIndex is "0".
+                        xR.Etc3 = Left(xR.Etc3, 11) & ysCheckSeek(suR.gIndex, 1) & suR.Np & Mid(xR.Etc3, 14)
                         execStr = " UPDATE ys SET "
                         execStr = execStr & " ys_etc3 = '" & sqlText(xR.Etc3) & "' "
                         execStr = execStr & " WHERE ys_code = '" & sqlText(xR.Code) & "' "

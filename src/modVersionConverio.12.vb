@@ -299,13 +299,13 @@ NextProcess:
         Count = 0
 
         ' The column list is taken from the first row, so every row must have the same columns.
-        strtmp01 = TableLayout(dataTMP.Rows(0))
+        strtmp01 = " REPLACE INTO " & dstTbl & " " & TableLayout(dataTMP.Rows(0)) & " VALUES "
         For Each dataTMPRow As DataRow In dataTMP.Rows
             Application.DoEvents()
             Count = Count + 1
             strTmp02 = " ( " & TableInsert(dataTMPRow) & " ) "
             uStr.Add(strTmp02)
-            lblInfo.Text = dispMessage & " ( " & massCount & " / " & Count & " ) "
+            lblInfo.Text = dispMessage & " ( " & Count & " / " & massCount & " ) "
             ' Rows are sent 3000 per statement, and the remainder goes when the last row is
             ' reached. Example: 7500 rows go as 3000, 3000 and 1500.
             If (Count > 0 AndAlso Count Mod 3000 = 0) OrElse Count = massCount Then
@@ -364,7 +364,7 @@ NextProcess:
             Count = Count + 1
             strTmp02 = TableInsertNew(dataTMPRow, "")
             uStr.Add(strTmp02)
-            lblInfo.Text = dispMessage & " ( " & massCount & " / " & Count & " ) "
+            lblInfo.Text = dispMessage & " ( " & Count & " / " & massCount & " ) "
             ' Same batching as above: 3000 rows per statement, with the remainder sent on the last
             ' row.
             If (Count > 0 AndAlso Count Mod 3000 = 0) OrElse Count = massCount Then

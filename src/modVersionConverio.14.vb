@@ -45,11 +45,11 @@ Partial Module modVersionConverio
             If tHanbang Then
                 etc3 = ysCheckSeek(etc3, 8)
                 ' Only the 8th character (Oriental) or 18th character (Western) is set to "1".
-                ' Anything after that position is dropped.
-                etc3 = Left(etc3, 7) + "1"
+                ' Anything after that position is kept as stored.
+                etc3 = Left(etc3, 7) + "1" + Mid(Trim(dr("ys_etc3") & ""), 9)
             Else
                 etc3 = ysCheckSeek(etc3, 18)
-                etc3 = Left(etc3, 17) + "1"
+                etc3 = Left(etc3, 17) + "1" + Mid(Trim(dr("ys_etc3") & ""), 19)
             End If
             upSql = $" UPDATE {sugaTable} SET "
             upSql = upSql + " ys_etc3 = '" & Replace(etc3, "'", "''") & "' "

@@ -111,8 +111,8 @@ Partial Module modVersionConverio
         ysR.Etc2 = ""
         ' Etc3 is a positional flag string: lDrg, "00", wDrg, "00", jaboNot, "000", Drg, gIndex,
         ' Np, Hemo, "000", flds. Offsets only hold while each variable part is exactly one
-        ' character. A multi-digit Drg or an empty gIndex shifts every later flag.
-        ysR.Etc3 = suR.lDrg & "00" & suR.wDrg & "00" & suR.jaboNot & "000" & suR.Drg & suR.gIndex & suR.Np & suR.Hemo & "000" & flds
+        ' character, so Drg and gIndex are cut or padded to one ("12" gives "1", "" gives "0").
+        ysR.Etc3 = suR.lDrg & "00" & suR.wDrg & "00" & suR.jaboNot & "000" & ysCheckSeek(suR.Drg, 1) & ysCheckSeek(suR.gIndex, 1) & suR.Np & suR.Hemo & "000" & flds
         ysR.Etc4 = "0"
         ysR.Etc5 = ""
         ysR.Etc6 = ""

@@ -106,7 +106,7 @@ Partial Module modVersionConverio
         Dim nNum As String
         For ix = 1 To nPos
             nNum = IIf(Mid(ysEtc3, ix, 1) <> "", Mid(ysEtc3, ix, 1), "0")
-            ysCheckSeek = IIf(Trim(ysCheckSeek) = "", nNum, ysCheckSeek & nNum)
+            ysCheckSeek = ysCheckSeek & nNum
         Next ix
 
     End Function
@@ -246,9 +246,9 @@ Partial Module modVersionConverio
                             YSR.Etc3 = ysCheckSeek(YSR.Etc3, 18)
                             ' Positions 12 to 14 are overwritten with gIndex, Np and Hemo, while 1
                             ' to 11 and 15 to 18 are kept. For example, "ABCDEFGHIJK" with flags
-                            ' 1, 0, 0 becomes "ABCDEFGHIJK1000000". This assumes each flag is
-                            ' exactly one character.
-                            YSR.Etc3 = Microsoft.VisualBasic.Left(YSR.Etc3, 11) & suR.gIndex & suR.Np & suR.Hemo & Mid(YSR.Etc3, 15, 4)
+                            ' 1, 0, 0 becomes "ABCDEFGHIJK1000000". Each flag is one character: a
+                            ' blank gIndex is written as "0".
+                            YSR.Etc3 = Microsoft.VisualBasic.Left(YSR.Etc3, 11) & ysCheckSeek(suR.gIndex, 1) & suR.Np & suR.Hemo & Mid(YSR.Etc3, 15, 4)
                             strUpdate = " UPDATE ys SET "
                             strUpdate = strUpdate & " ys_etc3 = '" & escSql(YSR.Etc3) & "' "
                             strUpdate = strUpdate & " WHERE ys_code = '" & escSql(YSR.Code) & "' "

@@ -62,8 +62,8 @@ Partial Module modVersionConverio
 
         ' Fixed-position flag string: character 1 is jaboNot, 2-5 are "0000", 6 is gIndex, 7 is
         ' "0" and 8 is pos. updateSugaH reads character 7. The positions hold only while jaboNot
-        ' and gIndex are one character each.
-        hysR.Etc3 = suR.jaboNot & "0000" & suR.gIndex & "0" & pos
+        ' and gIndex are one character each, so a blank gIndex is written as "0".
+        hysR.Etc3 = suR.jaboNot & "0000" & ysCheckSeek(suR.gIndex, 1) & "0" & pos
 
         hysR.nClass = suR.Bunryu
         hysR.lClass = suR.Jang
@@ -283,8 +283,8 @@ Partial Module modVersionConverio
                     End If
 
                     If Trim(suR.gIndex) = "1" Then
-                        hysR.Etc3 = ysCheckSeek(hysR.Etc3, 5)
-                        hysR.Etc3 = hysR.Etc3 & suR.gIndex
+                        hysR.Etc3 = ysCheckSeek(hysR.Etc3, 8)
+                        hysR.Etc3 = Left(hysR.Etc3, 5) & suR.gIndex & Mid(hysR.Etc3, 7)
                         Job1 = " UPDATE hys SET "
                         Job1 = Job1 & " ys_etc3 = '" & sqlValue(hysR.Etc3) & "' "
                         Job1 = Job1 & " WHERE ys_code = '" & sqlValue(hysR.Code) & "' "

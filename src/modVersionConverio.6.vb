@@ -337,7 +337,7 @@ Partial Module modVersionConverio
             SqlTxt += " VALUES ("
             SqlTxt += " '" + EscapeSqlText(mr.yCode) + "', '" + EscapeSqlText(mr.Ymd) + "', " + CStr(mr.Avg) + ", " + CStr(mr.Down) + ", " + CStr(mr.Up) + ", " + CStr(mr.pCent) + ", " + CStr(mr.sJumsu1) + ", " + CStr(mr.sJumsu2) + ", " + CStr(mr.sJumsu3) + ", "
             SqlTxt += " " + CStr(mr.sJumsu4) + ", " + CStr(mr.jJumsu1) + ", " + CStr(mr.jJumsu2) + ", " + CStr(mr.jJumsu3) + ", " + CStr(mr.jJumsu4) + ", '" + EscapeSqlText(mr.Myung) + "', " + CStr(mr.JumDanga) + ", " + CStr(mr.lJumDanga) + ", "
-            SqlTxt += " '" + EscapeSqlText(mr.Mdc) + "', '" + EscapeSqlText(mr.Hyung) + "', '" + EscapeSqlText(mr.oyCode) + "', '" + EscapeSqlText(mr.oMyung) + "', " + CStr(mr.Yul) + ", " + CStr(mr.oAvg) + ", " + CStr(mr.oDown) + ", " + CStr(mr.oUp) + ", " + CStr(mr.oPCent) + ", "
+            SqlTxt += " " + CStr(myVal(mr.Mdc)) + ", '" + EscapeSqlText(mr.Hyung) + "', '" + EscapeSqlText(mr.oyCode) + "', '" + EscapeSqlText(mr.oMyung) + "', " + CStr(mr.Yul) + ", " + CStr(mr.oAvg) + ", " + CStr(mr.oDown) + ", " + CStr(mr.oUp) + ", " + CStr(mr.oPCent) + ", "
             SqlTxt += " " + CStr(mr.oJumsu1) + ", " + CStr(mr.oJumsu2) + ", " + CStr(mr.oJumsu3) + ", " + CStr(mr.oJumsu4) + ", " + CStr(mr.oJumDanga) + ", " + CStr(mr.olJumDanga) + ", " + CStr(mr.oYul) + ", " + CStr(mr.aJumsu1) + ", "
             SqlTxt += " " + CStr(mr.aJumsu2) + ", " + CStr(mr.aJumsu3) + ", " + CStr(mr.aJumsu4) + ", " + CStr(mr.gJumsu1) + ", " + CStr(mr.gJumsu2) + ", " + CStr(mr.gJumsu3) + ", " + CStr(mr.gJumsu4) + ", " + CStr(mr.jDanga1) + ", "
             SqlTxt += " " + CStr(mr.jDanga2) + ", " + CStr(mr.jDanga3) + ", " + CStr(mr.jDanga4) + " ) "

@@ -62,7 +62,7 @@ Partial Module modVersionConverio
         Dim sSql As String = " REPLACE INTO suga "
         sSql = sSql & " ( su_code, su_ymd, su_bunryu, su_kormyung, su_engmyung, su_gasan, su_susul, su_ldanga, su_danga, su_ydanga, su_jumsu, su_sanmyung, su_jang, su_sub, su_sbunryu, su_gu, su_jungji, "
         sSql = sSql & " su_hcode, su_mcode, su_multiple, su_gonghyu, su_simya, su_nai, su_noin, su_ilban, su_hyungbu, su_sunghyung, su_neuro, su_ldrg, su_wdrg, su_er, su_drg, "
-        sSql = sSql & " su_notjabo, su_quality, su_xray, su_spcode, su_np ) "
+        sSql = sSql & " su_notjabo, su_quality, su_xray, su_spcode, su_np, su_hemo, su_child ) "
         sSql = sSql & " VALUES  "
         sugaSqlBase = sSql
     End Function
@@ -257,8 +257,8 @@ Partial Module modVersionConverio
             Application.DoEvents()
             rowCount = rowCount + 1
             dataRec = TableInsert(oRow)
-            ' The label shows total first, then the current row.
-            lblInfo.Text = dispMessage & " ( " & MaxRow & " / " & rowCount & " ) "
+            ' The label shows the current row, then the total.
+            lblInfo.Text = dispMessage & " ( " & rowCount & " / " & MaxRow & " ) "
             sSql = " REPLACE INTO " & dstTbl & " "
             sSql = sSql & sSet
             sSql = sSql & " VALUES ( " & dataRec & ") "
@@ -305,7 +305,7 @@ Partial Module modVersionConverio
             rowCount = rowCount + 1
             dataRec = TableInsertNew(oRow, "")
             sqlList.Add(dataRec)
-            lblInfo.Text = dispMessage & " ( " & MaxRow & " / " & rowCount & " ) "
+            lblInfo.Text = dispMessage & " ( " & rowCount & " / " & MaxRow & " ) "
             ' rowCount starts at 1, so every bundle is exactly 3000 rows with a shorter tail. With
             ' 7500 rows the bundles are 3000, 3000 and 1500.
             If (rowCount > 0 AndAlso rowCount Mod 3000 = 0) OrElse rowCount = MaxRow Then

@@ -184,13 +184,14 @@ Partial Module modVersionConverio
         Dim reStr As String = ""
         For Each dtCol In dR.Table.Columns
             Select Case dtCol.DataType.Name
-                ' Numeric columns are written bare and every other type is quoted after GetStr. A
-                ' row (1, "A") gives " 1 , 'A' ", with no parentheses, unlike TableInsertNew.
+                ' Numeric columns are written bare, a null as NULL, and every other type is quoted
+                ' after GetStr. A row (1, "A") gives " 1 , 'A' ", with no parentheses, unlike
+                ' TableInsertNew.
                 Case "Int16", "Int32", "Int64", "Single", "Double", "Decimal", "UInt16", "UInt32", "UInt64"
                     If Trim(reStr) = "" Then
-                        reStr = " " & dR(dtCol.ColumnName) & " "
+                        reStr = " " & If(IsDBNull(dR(dtCol.ColumnName)), "NULL", dR(dtCol.ColumnName)) & " "
                     Else
-                        reStr = reStr & ", " & dR(dtCol.ColumnName) & " "
+                        reStr = reStr & ", " & If(IsDBNull(dR(dtCol.ColumnName)), "NULL", dR(dtCol.ColumnName)) & " "
                     End If
                 Case Else
                     If Trim(reStr) = "" Then
@@ -216,9 +217,9 @@ Partial Module modVersionConverio
                 Select Case colType.Name
                     Case "Int16", "Int32", "Int64", "Single", "Double", "Decimal", "UInt16", "UInt32", "UInt64"
                         If Trim(reStr) = "" Then
-                            reStr = " " & dR(dtCol.ColumnName) & " "
+                            reStr = " " & If(IsDBNull(dR(dtCol.ColumnName)), "NULL", dR(dtCol.ColumnName)) & " "
                         Else
-                            reStr = reStr & ", " & dR(dtCol.ColumnName) & " "
+                            reStr = reStr & ", " & If(IsDBNull(dR(dtCol.ColumnName)), "NULL", dR(dtCol.ColumnName)) & " "
                         End If
                     Case Else
                         If Trim(reStr) = "" Then
@@ -337,9 +338,11 @@ Partial Module modVersionConverio
         tbReader.Close()
         tbReader.Dispose()
 
-        ' The delete runs in its own Transaction call before the add.
-        modCommon.Transaction(modCommon.myCon, Sub() sugaNAdd_Delete(c_All))
-        modCommon.Transaction(modCommon.myCon, Sub() sugaNAdd_Add(c_All, qStr, dispMessage, lblInfo, Bar))
+        ' The delete and the add run in one Transaction call, so a failed add keeps the old rows.
+        modCommon.Transaction(modCommon.myCon, Sub()
+                                                   sugaNAdd_Delete(c_All)
+                                                   sugaNAdd_Add(c_All, qStr, dispMessage, lblInfo, Bar)
+                                               End Sub)
     End Sub
 
     ''' <summary>

@@ -1,4 +1,5 @@
 Imports System.Data.Odbc
+Imports MySql.Data.MySqlClient
 Imports pelnodexModCommon
 
 Partial Module modVersionConverio
@@ -35,6 +36,12 @@ Partial Module modVersionConverio
         Next
         dt = Nothing
     End Sub
+    ''' <summary>
+    ''' A parameter holding value as text, as the quoted literal it stands for: Nothing gives "".
+    ''' </summary>
+    Private Function sqlParameter(ByVal name As String, ByVal value As Object) As MySqlParameter
+        Return New MySqlParameter(name, value & "")
+    End Function
     Private Sub hYakgaAlterTable()
         On Error Resume Next
         Dim iStr As String = " ALTER TABLE hyakga "
@@ -86,7 +93,7 @@ Partial Module modVersionConverio
             hyR.Initialize()
             hyR = hyaRReadFromDr(dr)
             ForValues = TableInsert(dr)
-            lblInfo.Text = dispMessage & " ( " & forTotCount & " / " & forCount & " ) " & hyR.Code & "  " & hyR.Myung
+            lblInfo.Text = dispMessage & " ( " & forCount & " / " & forTotCount & " ) " & hyR.Code & "  " & hyR.Myung
 
             Dim jysCode As String
             Dim ysCodeCheck As String
@@ -133,21 +140,34 @@ Partial Module modVersionConverio
                             sqlstr += " jk_naicheck, jk_xraycheck, jk_macheck, jk_ycodecheck, jk_bodanga, jk_bokdanga, jk_bosdanga, jk_jbdanga, jk_jbkdanga, jk_jbsdanga, jk_ildanga, "
                             sqlstr += " jk_noincheck, jk_extend, jk_daeche, jk_username, jk_addPct, jk_minusPct, jk_dur, jk_age, jk_agedanwi, jk_etc1, jk_etc2, jk_etc3 ) "
                             sqlstr += " VALUES ( "
-                            sqlstr += " '" & hjkR.Code & "', '" & hjkR.Ymd & "', '" & hjkR.yCode & "', '" & hjkR.korMyung & "', '" & hjkR.engMyung & "', '" & hjkR.Tejang & "', '" & hjkR.boGu & "', '" & hjkR.boGasan & "', "
-                            sqlstr += " '" & hjkR.jbGu & "', '" & hjkR.jbGasan & "', '" & hjkR.sjGu & "', '" & hjkR.sjGasan & "', '" & hjkR.GhCheck & "', '" & hjkR.SmCheck & "', '" & hjkR.NaiCheck & "', "
-                            sqlstr += " '" & hjkR.XrayCheck & "', '" & hjkR.MaCheck & "', '" & hjkR.yCodeCheck & "', '" & hjkR.BoDanga & "', '0', '0', '" & hjkR.jbDanga & "', '0', '0', '" & hjkR.IlDanga & "', "
-                            sqlstr += " '" & hjkR.NoinCheck & "', '" & hjkR.Extend & "', '" & hjkR.Daeche & "', '" & hjkR.Username & "', '" & hjkR.AddPct & "', '" & hjkR.MinusPct & "', '" & hjkR.Dur & "', "
-                            sqlstr += " '" & hjkR.Age & "', '" & hjkR.ageDanwi & "', '" & hjkR.Etc1 & "', '" & hjkR.Etc2 & "', '" & hjkR.Etc3 & "' ) "
-                            Call My_EXECUTE(myCon, sqlstr, WSREC.DBDir)
+                            sqlstr += " @code, @ymd, @ycode, @kormyung, @engmyung, @tejang, @bogu, @bogasan, "
+                            sqlstr += " @jbgu, @jbgasan, @sjgu, @sjgasan, @ghcheck, @smcheck, @naicheck, "
+                            sqlstr += " @xraycheck, @macheck, @ycodecheck, @bodanga, '0', '0', @jbdanga, '0', '0', @ildanga, "
+                            sqlstr += " @noincheck, @extend, @daeche, @username, @addpct, @minuspct, @dur, "
+                            sqlstr += " @age, @agedanwi, @etc1, @etc2, @etc3 ) "
+                            Call My_EXECUTE(myCon, sqlstr, WSREC.DBDir,
+                                            sqlParameter("@code", hjkR.Code), sqlParameter("@ymd", hjkR.Ymd), sqlParameter("@ycode", hjkR.yCode),
+                                            sqlParameter("@kormyung", hjkR.korMyung), sqlParameter("@engmyung", hjkR.engMyung), sqlParameter("@tejang", hjkR.Tejang),
+                                            sqlParameter("@bogu", hjkR.boGu), sqlParameter("@bogasan", hjkR.boGasan), sqlParameter("@jbgu", hjkR.jbGu),
+                                            sqlParameter("@jbgasan", hjkR.jbGasan), sqlParameter("@sjgu", hjkR.sjGu), sqlParameter("@sjgasan", hjkR.sjGasan),
+                                            sqlParameter("@ghcheck", hjkR.GhCheck), sqlParameter("@smcheck", hjkR.SmCheck), sqlParameter("@naicheck", hjkR.NaiCheck),
+                                            sqlParameter("@xraycheck", hjkR.XrayCheck), sqlParameter("@macheck", hjkR.MaCheck), sqlParameter("@ycodecheck", hjkR.yCodeCheck),
+                                            sqlParameter("@bodanga", hjkR.BoDanga), sqlParameter("@jbdanga", hjkR.jbDanga), sqlParameter("@ildanga", hjkR.IlDanga),
+                                            sqlParameter("@noincheck", hjkR.NoinCheck), sqlParameter("@extend", hjkR.Extend), sqlParameter("@daeche", hjkR.Daeche),
+                                            sqlParameter("@username", hjkR.Username), sqlParameter("@addpct", hjkR.AddPct), sqlParameter("@minuspct", hjkR.MinusPct),
+                                            sqlParameter("@dur", hjkR.Dur), sqlParameter("@age", hjkR.Age), sqlParameter("@agedanwi", hjkR.ageDanwi),
+                                            sqlParameter("@etc1", hjkR.Etc1), sqlParameter("@etc2", hjkR.Etc2), sqlParameter("@etc3", hjkR.Etc3))
 
                             sqlstr = " UPDATE hyj SET "
-                            sqlstr += " jk_kormyung = '" & hjkR.korMyung & "', "
-                            sqlstr += " jk_bodanga = '" & hjkR.BoDanga & "', "
-                            sqlstr += " jk_bogu = '" & hjkR.boGu & "', "
-                            sqlstr += " jk_bogasan = '" & hjkR.boGasan & "', "
-                            sqlstr += " jk_ymd = '" & hyR.Ymd & "' "
-                            sqlstr += " WHERE ys_code = '" & jysCode & "' "
-                            Call My_EXECUTE(myCon, sqlstr, WSREC.DBDir)
+                            sqlstr += " jk_kormyung = @kormyung, "
+                            sqlstr += " jk_bodanga = @bodanga, "
+                            sqlstr += " jk_bogu = @bogu, "
+                            sqlstr += " jk_bogasan = @bogasan, "
+                            sqlstr += " jk_ymd = @ymd "
+                            sqlstr += " WHERE ys_code = @code "
+                            Call My_EXECUTE(myCon, sqlstr, WSREC.DBDir,
+                                            sqlParameter("@kormyung", hjkR.korMyung), sqlParameter("@bodanga", hjkR.BoDanga), sqlParameter("@bogu", hjkR.boGu),
+                                            sqlParameter("@bogasan", hjkR.boGasan), sqlParameter("@ymd", hyR.Ymd), sqlParameter("@code", jysCode))
                         End If
                     End If
                 End If
@@ -318,19 +338,32 @@ HYAKGAADD_NEXT:
                         sqlstr += " jk_naicheck, jk_xraycheck, jk_macheck, jk_ycodecheck, jk_bodanga, jk_bokdanga, jk_bosdanga, jk_jbdanga, jk_jbkdanga, jk_jbsdanga, jk_ildanga, jk_noincheck, "
                         sqlstr += " jk_extend, jk_daeche, jk_username, jk_addPct, jk_minusPct, jk_dur, jk_age, jk_agedanwi, jk_etc1, jk_etc2, jk_etc3 ) "
                         sqlstr += " VALUES ( "
-                        sqlstr += " '" & jkR.Code & "', '" & JaeYmd & "', '" & jkR.yCode & "', '" & Jjno & "', '" & hhcd & "', '" & jkR.Tejang & "', '" & jkR.boGu & "', '" & jkR.boGasan & "', "
-                        sqlstr += " '" & jkR.jbGu & "', '" & jkR.jbGasan & "', '" & jkR.sjGu & "', '" & jkR.sjGasan & "', '" & jkR.GhCheck & "', '" & jkR.SmCheck & "', '" & jkR.NaiCheck & "', '" & jkR.XrayCheck & "', "
-                        sqlstr += " '" & jkR.MaCheck & "', '" & jkR.yCodeCheck & "', '" & sdga & "', '0', '0', '" & origin & "', '0', '0', '" & limit_ & "', '" & jkR.NoinCheck & "', '" & jkR.Extend & "', "
-                        sqlstr += " '" & jkR.Daeche & "', '" & jkR.Username & "', '" & jkR.AddPct & "', '" & jkR.MinusPct & "', '" & jkR.Dur & "', '" & jkR.Age & "', '" & jkR.ageDanwi & "', '" & jkR.Etc1 & "', "
-                        sqlstr += " '" & jkR.Etc2 & "', '" & jkR.Etc3 & "' ) "
-                        Call My_EXECUTE(myCon, sqlstr, WSREC.DBDir)
+                        sqlstr += " @code, @ymd, @ycode, @kormyung, @engmyung, @tejang, @bogu, @bogasan, "
+                        sqlstr += " @jbgu, @jbgasan, @sjgu, @sjgasan, @ghcheck, @smcheck, @naicheck, @xraycheck, "
+                        sqlstr += " @macheck, @ycodecheck, @bodanga, '0', '0', @jbdanga, '0', '0', @ildanga, @noincheck, @extend, "
+                        sqlstr += " @daeche, @username, @addpct, @minuspct, @dur, @age, @agedanwi, @etc1, "
+                        sqlstr += " @etc2, @etc3 ) "
+                        Call My_EXECUTE(myCon, sqlstr, WSREC.DBDir,
+                                        sqlParameter("@code", jkR.Code), sqlParameter("@ymd", JaeYmd), sqlParameter("@ycode", jkR.yCode),
+                                        sqlParameter("@kormyung", Jjno), sqlParameter("@engmyung", hhcd), sqlParameter("@tejang", jkR.Tejang),
+                                        sqlParameter("@bogu", jkR.boGu), sqlParameter("@bogasan", jkR.boGasan), sqlParameter("@jbgu", jkR.jbGu),
+                                        sqlParameter("@jbgasan", jkR.jbGasan), sqlParameter("@sjgu", jkR.sjGu), sqlParameter("@sjgasan", jkR.sjGasan),
+                                        sqlParameter("@ghcheck", jkR.GhCheck), sqlParameter("@smcheck", jkR.SmCheck), sqlParameter("@naicheck", jkR.NaiCheck),
+                                        sqlParameter("@xraycheck", jkR.XrayCheck), sqlParameter("@macheck", jkR.MaCheck), sqlParameter("@ycodecheck", jkR.yCodeCheck),
+                                        sqlParameter("@bodanga", sdga), sqlParameter("@jbdanga", origin), sqlParameter("@ildanga", limit_),
+                                        sqlParameter("@noincheck", jkR.NoinCheck), sqlParameter("@extend", jkR.Extend), sqlParameter("@daeche", jkR.Daeche),
+                                        sqlParameter("@username", jkR.Username), sqlParameter("@addpct", jkR.AddPct), sqlParameter("@minuspct", jkR.MinusPct),
+                                        sqlParameter("@dur", jkR.Dur), sqlParameter("@age", jkR.Age), sqlParameter("@agedanwi", jkR.ageDanwi),
+                                        sqlParameter("@etc1", jkR.Etc1), sqlParameter("@etc2", jkR.Etc2), sqlParameter("@etc3", jkR.Etc3))
                         sqlstr = " UPDATE yj SET "
-                        sqlstr += " jk_kormyung = '" & Jjno & "', "
-                        sqlstr += " jk_bodanga = '" & sdga & "', "
-                        sqlstr += " jk_bogasan = '" & jkR.boGasan & "', "
-                        sqlstr += " jk_ymd = '" & JaeYmd & "' "
-                        sqlstr += " WHERE ys_code = '" & ypCode & "' "
-                        Call My_EXECUTE(myCon, sqlstr, WSREC.DBDir)
+                        sqlstr += " jk_kormyung = @kormyung, "
+                        sqlstr += " jk_bodanga = @bodanga, "
+                        sqlstr += " jk_bogasan = @bogasan, "
+                        sqlstr += " jk_ymd = @ymd "
+                        sqlstr += " WHERE ys_code = @code "
+                        Call My_EXECUTE(myCon, sqlstr, WSREC.DBDir,
+                                        sqlParameter("@kormyung", Jjno), sqlParameter("@bodanga", sdga), sqlParameter("@bogasan", jkR.boGasan),
+                                        sqlParameter("@ymd", JaeYmd), sqlParameter("@code", ypCode))
                     End If
                 End If
             Next

@@ -104,6 +104,7 @@ Module modVersionModule
         Dim yjCode As String
         Dim jumsuDang As Double
         Dim boDanga As Double, jbDanga As Double, ilDanga As Double
+        Dim lastCode As String = ""
 
         Sql = " SELECT * FROM ys y, jk j "
         Sql = Sql & " WHERE ys_code = jk_code "
@@ -167,9 +168,11 @@ Module modVersionModule
                 sSQL = " UPDATE yj SET "
                 sSQL = sSQL & " jk_bodanga = '" & boDanga & "' "
                 sSQL = sSQL & " WHERE ys_code = '" & yjCode & "' "
-                My_EXECUTE(myCon, sSQL, WSREC.DBDir)
+                ' Rows come newest first: yj takes the price of the newest row of each item.
+                If yjCode <> lastCode Then My_EXECUTE(myCon, sSQL, WSREC.DBDir)
 
             End If
+            lastCode = yjCode
 
         Next
 
@@ -932,13 +935,13 @@ Module modVersionModule
                 Application.DoEvents()
 
                 sSql = " UPDATE jk SET "
-                sSql = sSql & " jk_engmyung = ( SELECT su_kormyung FROM test.sugaall WHERE su_code = jk_ycode ), "
-                sSql = sSql & " jk_engname = ( SELECT su_engmyung FROM test.sugaall WHERE su_code = jk_ycode ) "
+                sSql = sSql & " jk_engmyung = ( SELECT su_kormyung FROM test.sugaall WHERE su_code = jk_ycode ORDER BY su_ymd DESC LIMIT 1 ), "
+                sSql = sSql & " jk_engname = ( SELECT su_engmyung FROM test.sugaall WHERE su_code = jk_ycode ORDER BY su_ymd DESC LIMIT 1 ) "
                 sSql = sSql & " WHERE jk_ycode IN ( " & Join(sqlList.ToArray, ",") & " ) "
                 My_EXECUTE(myCon, sSql, WSREC.DBDir)
 
                 sSql = " UPDATE yj SET "
-                sSql = sSql & " jk_engname = ( SELECT su_engmyung FROM test.sugaall WHERE su_code = jk_ycode ) "
+                sSql = sSql & " jk_engname = ( SELECT su_engmyung FROM test.sugaall WHERE su_code = jk_ycode ORDER BY su_ymd DESC LIMIT 1 ) "
                 sSql = sSql & " WHERE jk_ycode IN ( " & Join(sqlList.ToArray, ",") & " ) "
                 My_EXECUTE(myCon, sSql, WSREC.DBDir)
 

@@ -104,7 +104,7 @@ End Function
         Dim Sql As String = ""
         If Trim(dstTbl) = "" Then dstTbl = tblName
         Sql = " SHOW CREATE TABLE " & tblName & " "
-        myDt = modVersionConverio.mySqlSelect(tCon, Sql, "suga")
+        myDt = modVersionConverio.mySqlSelect(tCon, Sql, dbName)
         ' An empty result gives "" rather than a statement, and callers must treat "" as "table
         ' not found".
         If myDt.Rows.Count = 0 Then Return ""

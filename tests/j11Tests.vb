@@ -11,12 +11,14 @@ Public Class J11Tests
     <Fact>
     Public Sub J11_FeeOptionsFlagTheItemsOfCodesWithoutACareHospitalPrice()
         Open("V10080670")
+        ' AA157's item carries a flag after place 18.
+        My_EXECUTE(myCon, "UPDATE ys SET ys_etc3 = '0000000000000000001' WHERE ys_code = 'AA157'", WSREC.DBDir)
         Tick("05", "07", "09")
         Start()
         Assert.Empty(Messages)
         ' 09: AA157 is written and its item flagged; AR101 has a care-hospital price and is left.
         Assert.Equal("1830", Value("SELECT su_danga FROM suga WHERE su_code = 'AA157' AND su_ymd = '20250101'"))
-        Assert.Equal("000000000000000001", Value("SELECT ys_etc3 FROM ys WHERE ys_code = 'AA157'"))
+        Assert.Equal("0000000000000000011", Value("SELECT ys_etc3 FROM ys WHERE ys_code = 'AA157'"))
         Assert.Equal("000000000000000000", Value("SELECT ys_etc3 FROM ys WHERE ys_code = 'AR101'"))
         Assert.Equal("0", Value("SELECT COUNT(*) FROM suga WHERE su_code = 'AR101' AND su_ymd = '20250101'"))
         ' 07: a code with no item at the site, last of its table.
@@ -42,6 +44,8 @@ Public Class J11Tests
     <Fact>
     Public Sub J11_EnglishNamesGoToThePricesAndItemsOfTheCode()
         Open("V00021660")
+        ' An older row of AA157 beside the current one.
+        My_EXECUTE(myCon, "INSERT INTO suga (su_code, su_ymd, su_kormyung, su_engmyung, su_hcode, su_mcode) VALUES ('AA157', '20180101', '외래관리료(구)', 'Outpatient care fee (old)', '01', '01')", "suga")
         Tick("01")
         Start()
         Assert.Empty(Messages)

@@ -17,12 +17,18 @@ Public Class J5Tests
 
     <Fact>
     Public Sub J5_HerbalProductCodesPreparationPricesAndWholeTablesAreLoaded()
-        Run("V10081400", "01", "02", "03")
+        Open("V10081400")
+        ' A row whose length the source leaves empty.
+        My_EXECUTE(myCon, "ALTER TABLE HiraStdFormAttr MODIFY sfa_len INT NULL", "suga")
+        My_EXECUTE(myCon, "UPDATE HiraStdFormAttr SET sfa_len = NULL WHERE sfa_attrcode = 'A003'", "suga")
+        Tick("01", "02", "03")
+        Start()
         ' 01 tableDataAddODBCNew into herbsmedbasis, 02 hYakgaAdd, 03 HiraStdFormAttr.
         Assert.Equal("3", Value("SELECT COUNT(*) FROM herbsmedbasis WHERE hmb_symd = '20250801'"))
         Assert.Equal("412", Value("SELECT ya_danga FROM hyakga WHERE ya_code = '647801310' AND ya_ymd = '20250801'"))
         Assert.Equal("412", Value("SELECT jk_bodanga FROM hjk WHERE jk_code = '647801310' AND jk_ymd = '20250801'"))
         Assert.Equal("3", Value("SELECT COUNT(*) FROM HiraStdFormAttr"))
+        Assert.Equal("A003", Value("SELECT sfa_attrcode FROM HiraStdFormAttr WHERE sfa_len IS NULL"))
 
         ' tableDataAddODBC into the tables the release creates itself.
         Run("V10050240", "01", "02", "03", "04")
@@ -33,9 +39,12 @@ Public Class J5Tests
 
     <Fact>
     Public Sub J5_PreparationPriceRepricesOnlyChangedItemsTheSiteDidNotFix()
-        Run("V10081400", "02")
+        Open("V10081400")
+        My_EXECUTE(myCon, "UPDATE hjk SET jk_username = 'Dr. O''Neil' WHERE jk_code = '647801310'", WSREC.DBDir)
+        Tick("02")
+        Start()
         ' New price: jb x1.00 (setup 010), il x1.20 (setup 011), rounded; hyj follows.
-        Assert.Equal("412|494", Value("SELECT CONCAT(jk_jbdanga, '|', jk_ildanga) FROM hjk WHERE jk_code = '647801310' AND jk_ymd = '20250801'"))
+        Assert.Equal("412|494|Dr. O'Neil", Value("SELECT CONCAT(jk_jbdanga, '|', jk_ildanga, '|', jk_username) FROM hjk WHERE jk_code = '647801310' AND jk_ymd = '20250801'"))
         Assert.Equal("412|20250801", Value("SELECT CONCAT(jk_bodanga, '|', jk_ymd) FROM hyj WHERE ys_code = '647801310'"))
         ' Same price: no new row, only the ingredient code.
         Assert.Equal("1|H312400", Value("SELECT CONCAT(COUNT(*), '|', MAX(ys_sungbun)) FROM hjk, hys WHERE jk_code = ys_code AND ys_code = '647802020'"))

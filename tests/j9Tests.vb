@@ -43,6 +43,16 @@ Public Class j9Tests
     End Sub
 
     <Fact>
+    Public Sub MediListAdd_OnlyItsOwnStepEmptiesMedilist()
+        Open("V00020365")
+        My_EXECUTE(myCon, "INSERT INTO medilist (ml_index, ml_sungbun, ml_ymd) VALUES ('7', '101301ATB', '20190101')", WSREC.DBDir)
+        Tick("02")
+        Start()
+        Assert.Equal({"변환할 감염병상병 데이터가 없습니다.!!"}, Messages)
+        Assert.Equal("7:101301ATB:20190101", List("ml_index, ml_sungbun, ml_ymd", "medilist"))
+    End Sub
+
+    <Fact>
     Public Sub JhAdd_RenamesAndAddsInstitutions()
         Run("V10070330", "01")
         Assert.Empty(Messages)
