@@ -5,10 +5,10 @@ Imports DevComponents.DotNetBar.Controls
 Imports cspModCommon
 
 Module modVersionStructure
+Public APPPATH As String
 ''' <summary>
 ''' Version is read by sugaReadFromDr and sugaReadFromRd and must be set before they run.
 ''' </summary>
-Public APPPATH As String
 Public Version As String = ""
     Public bigupDangaChange As Boolean
     Public notNameChange As Boolean
@@ -99,7 +99,6 @@ Public Function dataReaderSelect(tCon As Odbc.OdbcConnection, dbName As String, 
     Return myDt
 End Function
     Public Function createStatementSeekODBC(tCon As Odbc.OdbcConnection, dbName As String, tblName As String, Optional ByVal dstTbl As String = "") As String
-        Dim result As String
         Dim myDt As DataTable = Nothing
         Dim Sql As String = ""
         If Trim(dstTbl) = "" Then dstTbl = tblName
@@ -112,12 +111,9 @@ End Function
         ' is case-sensitive. With tblName "ys" and dstTbl "ys_bak", the column ys_code becomes
         ' ys_bak_code as well. When dstTbl is empty, the text comes back unchanged apart from
         ' Trim.
-        result = Replace(Trim(myDt.Rows(0).Item("Create Table") & ""), tblName, dstTbl)
-        myDt = Nothing
-    Return result
+        Return Replace(Trim(myDt.Rows(0).Item("Create Table") & ""), tblName, dstTbl)
 End Function
     Public Function createStatementSeek(tCon As MySql.Data.MySqlClient.MySqlConnection, dbName As String, tblName As String, Optional ByVal dstTbl As String = "") As String
-    Dim result As String
     Dim myDt As DataTable = Nothing
     Dim Sql As String = ""
     If Trim(dstTbl) = "" Then dstTbl = tblName
@@ -127,9 +123,7 @@ End Function
     If myDt.Rows.Count = 0 Then Return ""
     ' Replace swaps every occurrence of tblName in the statement text, including column and index
     ' names that contain it. For example, "jk" also rewrites jk_code.
-    result = Replace(Trim(myDt.Rows(0).Item("Create Table") & ""), tblName, dstTbl)
-    myDt = Nothing
-        Return result
+    Return Replace(Trim(myDt.Rows(0).Item("Create Table") & ""), tblName, dstTbl)
     End Function
 
     ''' <summary>
