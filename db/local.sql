@@ -586,7 +586,7 @@ INSERT INTO hyj (ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga,
   ('00040030', '40030', '안와내침술(구)', '10', '10',  95.2, '1', '1', '20230101', '1', '0'),
   ('00040031', '40031', '비강내침술(구)', '10', '10',  97.6, '1', '1', '20230101', '1', '0');
 
--- ================================================================ J7 / J8: DRG, surgery, anaesthesia, point prices
+-- ================================================================ DRG, surgery, anaesthesia, point prices
 -- Existing rows these steps act on:
 --   V00010100 susulAdd susulcode20180701 Q2860 (jk row re-dated 20180701, jk_etc4 '1')
 --   V00010100 machiAdd sugan20180701_3   L1211 (the same, for the code's first five characters);
@@ -612,7 +612,7 @@ INSERT INTO yj (ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga, 
   ('L0101',    'L0101',    '척수마취',              '05', '01',  590.4, '1', '1', '20180101', '1'),
   ('ZZZ92001', 'ZZZ92001', '종별가산율',            '',   '10',   20,   '0', '1', '20230101', '1');
 
--- ================================================================ J5: herbal prices and materials, tables copied whole
+-- ================================================================ Herbal prices and materials, tables copied whole
 -- bigupbase as the 2023 release left it (tableDataAddODBCNew "bigupbase"): bigupBaseAlter2024 adds
 -- bb_eymd, bb_hmcode, bb_hmname and then updates the table, so a site reaching V10070670 has it.
 -- Which step touches which row:
@@ -662,11 +662,11 @@ INSERT INTO yj (ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga, 
   ('IA401', 'IA401', '수술전후 교육상담료-2회', '01', '01', 16120, '1', '1', '20190101', '1'),
   ('IA410', 'IA410', '수술전후 교육상담 관리료', '01', '01', 8060, '1', '1', '20190101', '1');
 
--- In-house dispensing items (pharmacy fee codes, J6): site codes ZZZ90xxx linked by jk_ycode.
+-- In-house dispensing items (pharmacy fee codes): site codes ZZZ90xxx linked by jk_ycode.
 --   V00010430 pSugaUAdd psugau20190101  ZZZ90021 (Z2000) new price from 20190101; ZZZ90022 (Z3000) unchanged
 --   V10080550 pSugaUAdd psugau20250101  ZZZ90021 new price from 20250101
 -- The site named ZZZ90021 itself; the central name is '조제기본료'.
--- The auto-insurance prices (J10, V10080700) act on rows above: jSugaUAdd jsugau20250101 on AA157 and
+-- The auto-insurance prices (V10080700) act on rows above: jSugaUAdd jsugau20250101 on AA157 and
 -- AR102, hjSugaUAdd hjsugau20250101 on 00040011 and 00040030.
 INSERT INTO ys (ys_code, ys_hmcode, ys_yakgu, ys_ilto, ys_day, ys_etc3, ys_etc4) VALUES
   ('ZZZ90021', '1510', '1', '1', '1', '000', '0'),
@@ -680,8 +680,8 @@ INSERT INTO yj (ys_code, jk_ycode, jk_kormyung, ys_mcode, jk_bodanga, jk_bogasan
   ('ZZZ90021', 'Z2000', '조제기본료(원내)', '10', 10.84, '1', '20180101', '1', '000', '0'),
   ('ZZZ90022', 'Z3000', '복약지도료',       '10',  9.86, '1', '20180101', '1', '000', '0');
 
--- ================================================================ J9 reference lists: existing rows
--- Rows an earlier release left here, which the J9 steps (stubs/central/seed-j9.sql) act on:
+-- ================================================================ Reference lists: existing rows
+-- Rows an earlier release left here, which the reference-list steps (stubs/central/seed-reference-lists.sql) act on:
 --   V10070330 jhAdd        35111000 renamed 전북특별자치도 …
 --   V10070350 skNAdd       U07.1/20200101 renamed in sk and hsk
 --   V10080030 brAdd        V810 renamed;  vCodeInSkAdd: every vis_gubun '0' row replaced, ('2', …) kept
@@ -697,7 +697,7 @@ INSERT INTO vcodeinsk (vis_gubun, vis_vcode, vis_skcode) VALUES
   ('0', 'V810', 'F03'), ('0', 'V193', 'C16'), ('2', 'J06.9', 'J00');
 INSERT INTO gh (gh_ymd, gh_myung) VALUES ('20240101', '신정');
 
--- ================================================================ J11: base rows
+-- ================================================================ Base rows
 -- Implant co-payment rate (%) of insured patients, 50 from 20160701. V00010100 (ktAddV00010100,
 -- run whatever is ticked) writes the 2018-07-01 rate 30 beside it (jk) and over it (yj).
 INSERT INTO ys (ys_code, ys_hmcode, ys_yakgu, ys_haesu, ys_ilto, ys_day, ys_etc3, ys_etc4) VALUES

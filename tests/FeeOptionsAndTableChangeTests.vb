@@ -2,14 +2,14 @@ Imports calviTix
 Imports pelnodexModCommon
 
 ''' <summary>
-''' Fee options, classes, English names and base rows (J11), and the table changes every run makes
-''' (J12), from the start.
+''' Fee options, classes, English names and base rows, and the table changes every run makes, from
+''' the start.
 ''' </summary>
-Public Class J11Tests
+Public Class FeeOptionsAndTableChangeTests
     Inherits ScreenTest
 
     <Fact>
-    Public Sub J11_FeeOptionsFlagTheItemsOfCodesWithoutACareHospitalPrice()
+    Public Sub FeeOptionsFlagTheItemsOfCodesWithoutACareHospitalPrice()
         Open("V10080670")
         ' AA157's item carries a flag after place 18.
         My_EXECUTE(myCon, "UPDATE ys SET ys_etc3 = '0000000000000000001' WHERE ys_code = 'AA157'", WSREC.DBDir)
@@ -29,7 +29,7 @@ Public Class J11Tests
     End Sub
 
     <Fact>
-    Public Sub J11_FeeClassesGoToItemsPricedOnOrBeforeTheClassDate()
+    Public Sub FeeClassesGoToItemsPricedOnOrBeforeTheClassDate()
         Open("V10070350")
         Tick("03", "04")
         Start()
@@ -42,7 +42,7 @@ Public Class J11Tests
     End Sub
 
     <Fact>
-    Public Sub J11_EnglishNamesGoToThePricesAndItemsOfTheCode()
+    Public Sub EnglishNamesGoToThePricesAndItemsOfTheCode()
         Open("V00021660")
         ' An older row of AA157 beside the current one.
         My_EXECUTE(myCon, "INSERT INTO suga (su_code, su_ymd, su_kormyung, su_engmyung, su_hcode, su_mcode) VALUES ('AA157', '20180101', '외래관리료(구)', 'Outpatient care fee (old)', '01', '01')", "suga")
@@ -56,7 +56,7 @@ Public Class J11Tests
     End Sub
 
     <Fact>
-    Public Sub J11_BaseRowsAreWrittenWhateverIsTicked()
+    Public Sub BaseRowsAreWrittenWhateverIsTicked()
         Open("V00010100")
         Tick()
         Start()
@@ -78,7 +78,7 @@ Public Class J11Tests
     End Sub
 
     <Fact>
-    Public Sub J12_EveryRunLeavesTheColumnsTheCodeExpectsAndASecondRunChangesNothing()
+    Public Sub EveryRunLeavesTheColumnsTheCodeExpectsAndASecondRunChangesNothing()
         Const schema As String = "SELECT GROUP_CONCAT(CONCAT_WS(' ', TABLE_NAME, COLUMN_NAME, COLUMN_TYPE, IS_NULLABLE, COLUMN_DEFAULT) ORDER BY TABLE_NAME, ORDINAL_POSITION SEPARATOR ', ') FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = 'calvitix'"
         Open("V10081410")
         Tick()
@@ -96,7 +96,7 @@ Public Class J11Tests
     End Sub
 
     <Fact>
-    Public Sub J12_TheSiteOptionsAreReadFromTheCentralSiteRecordOnEveryRun()
+    Public Sub TheSiteOptionsAreReadFromTheCentralSiteRecordOnEveryRun()
         Open("V10081410")
         Tick()
         My_EXECUTE(myCon, "UPDATE cpm.cs SET cs_etc20 = '1', cs_etc21 = '1' WHERE cs_code = '12345678'", "cpm")

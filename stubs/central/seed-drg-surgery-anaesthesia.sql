@@ -1,5 +1,5 @@
 -- Stand-in for the central update server: the source tables of the DRG, surgery and anaesthesia
--- steps (jobs J7, J8). Loaded by stubs/central/start-db.sh after seed.sql.
+-- steps. Loaded by stubs/central/start-db.sh after seed.sql.
 --
 --   V00010100  01 drgAdd   sdr20180701          10 susulAdd susulcode20180701
 --              11 machiAdd sugan20180701_3 (su_hcode '05' AND 7th character of su_code '8')

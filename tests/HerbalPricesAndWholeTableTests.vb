@@ -2,10 +2,10 @@ Imports calviTix
 Imports pelnodexModCommon
 
 ''' <summary>
-''' J5: herbal preparation prices and herbal materials (hYakgaAdd, hYakjaeAdd) and tables copied
+''' Herbal preparation prices and herbal materials (hYakgaAdd, hYakjaeAdd) and tables copied
 ''' whole (tableDataAdd, tableDataAddODBC, tableDataAddODBCNew), from the start.
 ''' </summary>
-Public Class J5Tests
+Public Class HerbalPricesAndWholeTableTests
     Inherits ScreenTest
 
     Private Sub Run(ByVal release As String, ByVal ParamArray steps() As String)
@@ -16,7 +16,7 @@ Public Class J5Tests
     End Sub
 
     <Fact>
-    Public Sub J5_HerbalProductCodesPreparationPricesAndWholeTablesAreLoaded()
+    Public Sub HerbalProductCodesPreparationPricesAndWholeTablesAreLoaded()
         Open("V10081400")
         ' A row whose length the source leaves empty.
         My_EXECUTE(myCon, "ALTER TABLE HiraStdFormAttr MODIFY sfa_len INT NULL", "suga")
@@ -38,7 +38,7 @@ Public Class J5Tests
     End Sub
 
     <Fact>
-    Public Sub J5_PreparationPriceRepricesOnlyChangedItemsTheSiteDidNotFix()
+    Public Sub PreparationPriceRepricesOnlyChangedItemsTheSiteDidNotFix()
         Open("V10081400")
         My_EXECUTE(myCon, "UPDATE hjk SET jk_username = 'Dr. O''Neil' WHERE jk_code = '647801310'", WSREC.DBDir)
         Tick("02")
@@ -53,7 +53,7 @@ Public Class J5Tests
     End Sub
 
     <Fact>
-    Public Sub J5_HerbalMaterialsOf2019GetTheirGubunIn2024AndKeepTheirCodes()
+    Public Sub HerbalMaterialsOf2019GetTheirGubunIn2024AndKeepTheirCodes()
         Open("V00010435")
         My_EXECUTE(myCon, "DROP TABLE hcheop", "suga")
         Tick("01", "05")
@@ -69,7 +69,7 @@ Public Class J5Tests
     End Sub
 
     <Fact>
-    Public Sub J5_WholeTablesAreKeptOrDroppedAsAskedAndAMissingSourceIsReported()
+    Public Sub WholeTablesAreKeptOrDroppedAsAskedAndAMissingSourceIsReported()
         Open("V10070670")
         My_EXECUTE(myCon, "DROP TABLE hychimcar", "suga")
         ' Last year's matching code, which step 06 drops with its table.

@@ -3,13 +3,14 @@ Imports calviTix
 Imports pelnodexModCommon
 
 ''' <summary>
-''' The screen's own jobs (J1, J2, J13, J14, J15) and the fee-code jobs (J3, J4), from the start.
+''' The screen itself (opening a release, ticking, recording the release, closing) and the fee codes,
+''' from the start.
 ''' </summary>
-Public Class ScreenJobTests
+Public Class ScreenAndFeeCodeTests
     Inherits ScreenTest
 
     <Fact>
-    Public Sub J1_OpensTheReleaseWithItsStepsAndHidesKoreanMedicineRowsWhereTheSiteHasNone()
+    Public Sub OpensTheReleaseWithItsStepsAndHidesKoreanMedicineRowsWhereTheSiteHasNone()
         Open("V10081410")
         Assert.Equal("eClick V10081410 변환프로그램...", Screen.lblTitle.Text)
         Assert.Equal("2025년 8월 1일 수가 업데이트...", Screen.lblConvInfo.Text)
@@ -32,7 +33,7 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
-    Public Sub J2_HeaderClickUnticksThenTicksEveryStep()
+    Public Sub HeaderClickUnticksThenTicksEveryStep()
         Open("V10070060")
         Dim sheet = Screen.sprConvList.ActiveSheet
         Dim header As Rectangle = Screen.sprConvList.CellBounds(-1, 0)
@@ -45,7 +46,7 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
-    Public Sub J3_MedicalFeeCodesAreDeletedAddedAndRepriced()
+    Public Sub MedicalFeeCodesAreDeletedAddedAndRepriced()
         Open("V10070060")
         ' AL102 comes with no gIndex at all and the Np flag.
         My_EXECUTE(myCon, "UPDATE sugan20240101 SET su_gindex = '', su_np = '1' WHERE su_code = 'AL102'", "suga")
@@ -65,7 +66,7 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
-    Public Sub J3_TheNewCodeStepOf2018AddsItsCodesAndLeavesTheirBaseCodes()
+    Public Sub TheNewCodeStepOf2018AddsItsCodesAndLeavesTheirBaseCodes()
         Open("V00010100")
         ' C3811006, new, is a surcharge variant of C3811, which the site priced before 2018-07-01.
         My_EXECUTE(myCon, "CREATE TABLE sugan20180701_6 LIKE sugan20180804", "suga")
@@ -79,7 +80,7 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
-    Public Sub J4_KoreanMedicineFeeCodesAreDeletedAddedAndRepriced()
+    Public Sub KoreanMedicineFeeCodesAreDeletedAddedAndRepriced()
         Open("V10070060")
         ' 40011 now takes the gIndex flag; its item carries the option flag (place 8).
         My_EXECUTE(myCon, "UPDATE hsugau20240101 SET su_gindex = '1' WHERE su_code = '40011'", "suga")
@@ -95,7 +96,7 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
-    Public Sub J4_ItemClassCodesChangeAndTheItemKeepsItsFormerCodeOnce()
+    Public Sub ItemClassCodesChangeAndTheItemKeepsItsFormerCodeOnce()
         Open("V00030340")
         ' Two dated rows of AR101, whose item has class 0101.
         My_EXECUTE(myCon, "CREATE TABLE sugau20210722 LIKE sugan20240101", "suga")
@@ -109,7 +110,7 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
-    Public Sub J13_RecordsAKnownReleaseCentrallyAndLocally()
+    Public Sub RecordsAKnownReleaseCentrallyAndLocally()
         Open("V10081410")
         Tick()
         Start()
@@ -118,7 +119,7 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
-    Public Sub J13_DoesNotRecordAReleaseTheProgramDoesNotKnow()
+    Public Sub DoesNotRecordAReleaseTheProgramDoesNotKnow()
         Open("V99999999")
         Assert.Equal(0, Screen.sprConvList.ActiveSheet.RowCount)
         Start()
@@ -126,7 +127,7 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
-    Public Sub J14_AnAutomaticRunClosesTheScreenAndAUserRunLeavesItOpen()
+    Public Sub AnAutomaticRunClosesTheScreenAndAUserRunLeavesItOpen()
         Open("V10081410")
         Start()
         Assert.True(Screen.Visible)
@@ -139,7 +140,7 @@ Public Class ScreenJobTests
     End Sub
 
     <Fact>
-    Public Sub J15_ExitClosesTheScreen()
+    Public Sub ExitClosesTheScreen()
         Open("V10081410")
         Screen.cmdExit.PerformClick()
         Assert.True(Screen.IsDisposed)

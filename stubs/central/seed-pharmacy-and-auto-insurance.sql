@@ -1,5 +1,5 @@
 -- Stand-in for the central update server, continued: the source tables of the pharmacy fee codes
--- (J6) and of the auto-insurance prices (J10). Loaded by stubs/central/start-db.sh after seed.sql.
+-- and of the auto-insurance prices. Loaded by stubs/central/start-db.sh after seed.sql.
 --
 --   V00010430  01 pSugaNAdd psugan20190101      02 pSugaUAdd psugau20190101
 --   V10080550  01 pSugaUAdd psugau20250101

@@ -1,5 +1,5 @@
--- Stand-in for the central update server: source tables of J11 (fee options, classes, English
--- names). Loaded by stubs/central/start-db.sh after seed.sql.
+-- Stand-in for the central update server: source tables of the fee options, classes and English
+-- names. Loaded by stubs/central/start-db.sh after seed.sql.
 --   V10080670  04-12 sugaOptionUpdate  hsugan20250101_3, hsugau20250101, hsugau20250101_3 (hsuga)
 --                                      sugan20250101, sugan20250101_3, sugau20250101_I .. _III,
 --                                      sugau20250101_3 (suga); rows with su_danga > 0 AND su_ydanga = 0

@@ -2,10 +2,10 @@ Imports calviTix
 Imports pelnodexModCommon
 
 ''' <summary>
-''' J9, reference lists, from the start: each loader on the latest release that runs it
-''' (sources in stubs/central/seed-j9.sql, existing rows at the end of db/local.sql).
+''' Reference lists, from the start: each loader on the latest release that runs it
+''' (sources in stubs/central/seed-reference-lists.sql, existing rows at the end of db/local.sql).
 ''' </summary>
-Public Class j9Tests
+Public Class ReferenceListTests
     Inherits ScreenTest
 
     ''' <summary>Opens the release, ticks the steps and presses 시작.</summary>

@@ -2,13 +2,13 @@ Imports calviTix
 Imports pelnodexModCommon
 
 ''' <summary>
-''' DRG fees (J7) and surgery, anaesthesia and point-price fees (J8), from the start.
+''' DRG fees and surgery, anaesthesia and point-price fees, from the start.
 ''' </summary>
-Public Class J7J8Tests
+Public Class DrgSurgeryAndPointPriceTests
     Inherits ScreenTest
 
     <Fact>
-    Public Sub J7_DrgFeesAreCopiedIntoSdrAndDrgbase()
+    Public Sub DrgFeesAreCopiedIntoSdrAndDrgbase()
         Open("V00010100")
         Tick("01")
         Start()
@@ -28,7 +28,7 @@ Public Class J7J8Tests
     End Sub
 
     <Fact>
-    Public Sub J7_DrgAddWidensTheSdrOfAnEarlierRelease()
+    Public Sub DrgAddWidensTheSdrOfAnEarlierRelease()
         Open("V00010100")
         Tick("01")
         Start()
@@ -42,7 +42,7 @@ Public Class J7J8Tests
     End Sub
 
     <Fact>
-    Public Sub J8_SurgeryAnaesthesiaRatesAndPointPricesAreWritten()
+    Public Sub SurgeryAnaesthesiaRatesAndPointPricesAreWritten()
         Open("V00010100")
         Tick("10", "11")
         Start()
@@ -72,7 +72,7 @@ Public Class J7J8Tests
     End Sub
 
     <Fact>
-    Public Sub J8_PointPricesFrom2025SplitCareHospitalsAndGiveKoreanMedicineHospitalsTheirPrice()
+    Public Sub PointPricesFrom2025SplitCareHospitalsAndGiveKoreanMedicineHospitalsTheirPrice()
         Open("V10080470")
         My_EXECUTE(myCon, "INSERT INTO serversetup VALUES ('02', '001', '12935678')", WSREC.DBDir)
         My_EXECUTE(myCon, "INSERT INTO doctor VALUES ('H001', '박한의', '02', '80')", WSREC.DBDir)
@@ -88,7 +88,7 @@ Public Class J7J8Tests
     End Sub
 
     <Fact>
-    Public Sub J7_AMissingDrgSourceIsReportedAndTheReleaseIsStillRecorded()
+    Public Sub AMissingDrgSourceIsReportedAndTheReleaseIsStillRecorded()
         Open("V10070230")
         Tick("02")
         Start()

@@ -1,11 +1,11 @@
 ''' <summary>
-''' Pharmacy fee codes (J6) and auto-insurance prices (J10), from the start.
+''' Pharmacy fee codes and auto-insurance prices, from the start.
 ''' </summary>
-Public Class j6Tests
+Public Class PharmacyAndAutoInsuranceTests
     Inherits ScreenTest
 
     <Fact>
-    Public Sub J6_PharmacyFeeCodesMakeNewItemsAndRepriceTheSitesItems()
+    Public Sub PharmacyFeeCodesMakeNewItemsAndRepriceTheSitesItems()
         Open("V00010430")
         Tick("01", "02")
         Start()
@@ -21,7 +21,7 @@ Public Class j6Tests
     End Sub
 
     <Fact>
-    Public Sub J6_NameConversionTakesTheCentralName()
+    Public Sub NameConversionTakesTheCentralName()
         Open("V10080550")
         Screen.chkName.Checked = True
         Tick("01")
@@ -32,7 +32,7 @@ Public Class j6Tests
     End Sub
 
     <Fact>
-    Public Sub J10_AutoInsurancePricesChangeOnlyTheAutoInsurancePrice()
+    Public Sub AutoInsurancePricesChangeOnlyTheAutoInsurancePrice()
         Open("V10080700")
         Screen.chkName.Checked = True
         Tick("02", "03")
@@ -49,7 +49,7 @@ Public Class j6Tests
     End Sub
 
     <Fact>
-    Public Sub J10_AFeeWithoutPricesLocksTheItemsAutoInsurancePrice()
+    Public Sub AFeeWithoutPricesLocksTheItemsAutoInsurancePrice()
         Open("V10080700")
         Tick("03")
         Start()

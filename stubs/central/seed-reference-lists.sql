@@ -1,4 +1,4 @@
--- Stand-in for the central update server, J9 (reference lists): the source tables of database
+-- Stand-in for the central update server, reference lists: the source tables of database
 -- `suga` that these releases' steps read. Loaded by stubs/central/start-db.sh after seed.sql.
 -- Each loader copies the source row's columns as they are (skNAdd: the 20 listed sk columns in
 -- that order, plus sk_dup and sk_yh), so each layout matches its local table in db/local.sql.

@@ -1,5 +1,5 @@
 -- Stand-in for the central update server (continued): the source tables of database `suga` for the
--- herbal-material, herbal-preparation and whole-table steps (J5). Loaded by start-db.sh after seed.sql.
+-- herbal-material, herbal-preparation and whole-table steps. Loaded by start-db.sh after seed.sql.
 --
 --   V10081400  01 tableDataAddODBCNew herbsmedbasis20250801 -> herbsmedbasis
 --              02 hYakgaAdd hyakga20250801                  03 tableDataAddODBCNew HiraStdFormAttr
@@ -10,7 +10,7 @@
 --   V00010435  01-05 tableDataAdd (MySqlConnection, port 3108) hcheop, hcheoplist, hcheopbunryu,
 --              hcheopsymptom, hyakjae (2019 layout, without hyj_gubun)
 -- The whole-table loaders copy every column of the source, so a column list here is what the
--- local table gets. What each step should leave is in db/local.sql's J5 section.
+-- local table gets. What each step should leave is in db/local.sql's herbal prices section.
 
 SET NAMES utf8mb4;
 
