@@ -10,9 +10,7 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 1월 1일 수가 업데이트..."
 
         With sprConvList
-            ' Every method takes the active sheet into shSPR_Conv. The rows themselves are added
-            ' only through spreadInsertNew.
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
+            ' The rows are added only through spreadInsertNew.
 
             ' The third argument is True on every 한방 (traditional-medicine) row and False on the
             ' 양방, 약국, DRG, holiday and diagnosis rows. A new traditional-medicine step needs True
@@ -42,7 +40,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 1월 1일 수가2차, 공휴일,DRG수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             ' The holiday and DRG rows come before the fee rows and are flagged False, like the 양방
             ' rows.
@@ -64,7 +61,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 1월 1일 수가3차, 자동차보험수가, DRG별도산정항목 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 1월 1일 DRG별도산정항목 업데이트...", False)
             ' The auto-insurance (자보) 한방 row is flagged True and the 양방 one False. The flag
@@ -85,7 +81,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 1월 1일 수가4차 공상수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 1월 1일 양방수가(삭제) 4차 업데이트...", False)
             Call spreadInsertNew(1, "2022년 1월 1일 양방수가(신설) 4차 업데이트...", False)
@@ -99,7 +94,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 1월 1일 DRG수가 재 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             ' The caption is the same as row 1 of V10040430Setting. Only the heading, with 재,
             ' marks this list as a repeat of that DRG step.
@@ -113,7 +107,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 1월 26일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 1월 26일 양방수가(신설) 업데이트...", False)
 
@@ -125,7 +118,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 2월 1일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 2월 1일 양방수가(신설) 업데이트...", False)
             Call spreadInsertNew(1, "2022년 2월 1일 양방수가(변경) 업데이트...", False)
@@ -138,7 +130,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 2월 3일 수가(코로나19 재택치료) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 2월 3일 양방수가(신설) 업데이트...", False)
             Call spreadInsertNew(1, "2022년 2월 3일 양방수가(변경) 업데이트...", False)
@@ -151,7 +142,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 2월 15일 수가(두경부초음파 건강보험적용) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 2월 15일 양방수가(변경) 업데이트...", False)
 
@@ -163,7 +153,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 2월 10일 수가(코로나19 재택치료수가) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 2월 10일 양방수가(신설) 업데이트...", False)
             Call spreadInsertNew(1, "2022년 2월 10일 양방수가(변경) 업데이트...", False)
@@ -176,7 +165,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 3월 1일 수가(MRI척추수가개편) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 3월 1일 양방수가(삭제) 업데이트...", False)
             Call spreadInsertNew(1, "2022년 3월 1일 양방수가(신설) 업데이트...", False)
@@ -190,7 +178,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 3월 1일 수가 2차 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 3월 1일 한방수가(신설) 2차 업데이트...", True)
             Call spreadInsertNew(1, "2022년 3월 1일 양방수가(신설) 2차 업데이트...", False)
@@ -204,7 +191,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 3월 1일 수가 3차 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 3월 1일 한방수가(변경) 3차 업데이트...", True)
             Call spreadInsertNew(1, "2022년 3월 1일 양방수가(신설) 3차 업데이트...", False)
@@ -218,7 +204,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 3월 14일 수가(코로나19통합격리관리료) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 3월 14일 양방수가(신설) 업데이트...", False)
 
@@ -230,7 +215,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 4월 1일 수가, 한약제제 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             ' This row is dated March 1 under an April 1 heading. A row's date comes from its own
             ' caption, not from the heading.
@@ -246,7 +230,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 4월 4일 수가(코로나19확진자 대면진료관리료) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 4월 4일 한방수가(신설) 업데이트...", True)
             Call spreadInsertNew(1, "2022년 4월 4일 양방수가(삭제) 업데이트...", False)
@@ -260,7 +243,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 4월 5일 수가(노인요양시설 전담반 방문료) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 4월 5일 양방수가(신설) 업데이트...", False)
 
@@ -272,7 +254,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 4월 15일 수가(의.한협진 4단계 시범사업) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 4월 15일 한방수가(삭제) 업데이트...", True)
             Call spreadInsertNew(1, "2022년 4월 15일 한방수가(신설) 업데이트...", True)
@@ -287,7 +268,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 4월 20일 수가(코로나19 검사코드 변경) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 4월 20일 양방수가(삭제) 업데이트...", False)
             Call spreadInsertNew(1, "2022년 4월 20일 양방수가(신설) 업데이트...", False)
@@ -301,7 +281,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 4월 20일 DRG별도보상항목 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 4월 20일 DRG별도보상항목 업데이트...", False)
 
@@ -313,7 +292,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 5월 1일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 5월 1일 양방수가(삭제) 업데이트...", False)
             Call spreadInsertNew(1, "2022년 5월 1일 양방수가(신설) 업데이트...", False)
@@ -329,7 +307,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 5월 23일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 5월 23일 양방수가(삭제) 업데이트...", False)
 
@@ -341,7 +318,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 6월 1일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 6월 1일 양방수가(삭제) 업데이트...", False)
             Call spreadInsertNew(1, "2022년 6월 1일 양방수가(신설) 업데이트...", False)
@@ -354,7 +330,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 6월 6일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
 
             Call spreadInsertNew(0, "2022년 6월 6일 한방수가(삭제) 업데이트...", True)
             Call spreadInsertNew(1, "2022년 6월 6일 양방수가(삭제) 업데이트...", False)
@@ -369,7 +344,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 7월 1일 수가(식대수가변경) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             ' Here the 한방 rows come before the 양방 rows, as in most versions that list both
             ' branches for the same date.
             Call spreadInsertNew(0, "2022년 7월 1일 한방수가(신설) 업데이트...", True)
@@ -386,7 +360,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 7월 5일 한약제제 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2022년 7월 5일 한약제제 업데이트...", True)
 
         End With
@@ -397,7 +370,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 7월 23일 양방수가(삭제) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2022년 7월 23일 양방수가(삭제) 업데이트...", False)
 
         End With
@@ -408,7 +380,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 7월 22일 수가(통합격리관리료) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2022년 7월 22일 양방수가(신설) 업데이트...", False)
 
         End With
@@ -419,7 +390,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 7월 27일 수가(원스톱 진료기관 통합진료료) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2022년 7월 27일 양방수가(신설) 업데이트...", False)
 
         End With
@@ -430,7 +400,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 8월 1일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2022년 8월 1일 양방수가(삭제) 업데이트...", False)
             Call spreadInsertNew(1, "2022년 8월 1일 양방수가(신설) 업데이트...", False)
             Call spreadInsertNew(2, "2022년 8월 1일 양방수가(변경) 업데이트...", False)
@@ -443,7 +412,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 8월 1일 수가(코로나19 정신시설 기동 전담반) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2022년 8월 1일 양방수가(신설) 2차 업데이트...", False)
 
         End With
@@ -454,7 +422,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 8월 1일 수가(폐쇄병동 감염예방.관리 정책간산료) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2022년 8월 1일 양방수가(신설) 3차 업데이트...", False)
 
         End With
@@ -465,7 +432,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "한방첩약 시범사업 테이블 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             ' There are four pilot-program table rows, one for each table number 1 to 4, all
             ' flagged True.
             Call spreadInsertNew(0, "한방첩약 시범사업 테이블1 업데이트...", True)
@@ -481,7 +447,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 8월 29일 수가(장애인거주시설 의료 기동전담반 방문료) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2022년 8월 29일 양방수가(신설) 업데이트...", False)
 
         End With
@@ -492,7 +457,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "한방첩약 시범사업 테이블 재 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             ' These are the same four tables as in V10050240Setting. The captions add 재 and the
             ' flag stays True.
             Call spreadInsertNew(0, "한방첩약 시범사업 테이블1 재 업데이트...", True)
@@ -508,7 +472,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 9월 1일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2022년 9월 1일 양방수가(삭제) 업데이트...", False)
             Call spreadInsertNew(1, "2022년 9월 1일 양방수가(신설) 업데이트...", False)
             Call spreadInsertNew(2, "2022년 9월 1일 양방수가(변경) 업데이트...", False)
@@ -521,7 +484,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 10월 1일 수가, 한방첩약 시범사업 테이블 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2022년 10월 1일 항방수가(변경) 업데이트...", True)
             Call spreadInsertNew(1, "2022년 10월 1일 양방수가(신설) 업데이트...", False)
             Call spreadInsertNew(2, "2022년 10월 1일 양방수가(변경) 업데이트...", False)
@@ -540,7 +502,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 11월 1일 수가, 한방첩약 시범사업 테이블 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2022년 11월 1일 양방수가(신설) 업데이트...", False)
 
         End With
@@ -551,7 +512,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 12월 1일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2022년 12월 1일 양방수가(삭제) 업데이트...", False)
             Call spreadInsertNew(1, "2022년 12월 1일 양방수가(변경) 업데이트...", False)
 
@@ -564,7 +524,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2022년 12월 1일 수가 2차 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2022년 12월 1일 양방수가(신설) 2차 업데이트...", False)
 
         End With
@@ -575,7 +534,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 점수당단가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 점수당단가 업데이트...", False)
 
         End With
@@ -586,7 +544,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 1월 1일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             ' The first three rows are dated December 22, 2022 under a 2023 heading. The rows from
             ' index 3 onward carry January 1, 2023.
             Call spreadInsertNew(0, "2022년 12월 22일 양방수가(삭제) 업데이트...", False)
@@ -611,7 +568,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 1월 1일 수가 2차 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             ' The 2023 holiday row leads this list at index 0, as the 2022 holiday row does in
             ' V10040430Setting.
             Call spreadInsertNew(0, "2023년 공휴일 업데이트...", False)
@@ -630,7 +586,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 1월 1일 DRG수가, 자동차보험 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 DRG수가 업데이트...", False)
             Call spreadInsertNew(1, "2023년 01월 01일 한방자보수가(변경) 업데이트...", True)
             Call spreadInsertNew(2, "2023년 01월 01일 양방자보수가(변경) 업데이트...", False)
@@ -643,7 +598,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 1월 1일 수가 3차(시범사업수가) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 01월 01일 양방수가(신설) 3차 업데이트...", False)
             Call spreadInsertNew(1, "2023년 01월 01일 양방수가(변경) 3차 업데이트...", False)
 
@@ -655,7 +609,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 1월 1일 특정기호별 상병 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 01월 01일 특정기호별 상병 업데이트...", False)
 
         End With
@@ -666,7 +619,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 1월 1일 의료급여식대,공상수가,중복상병 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 01월 01일 한방수가(변경) 4차 업데이트...", True)
             Call spreadInsertNew(1, "2023년 01월 01일 양방수가(신설) 4차 업데이트...", False)
             Call spreadInsertNew(2, "2023년 01월 01일 양방수가(변경) 4차 업데이트...", False)
@@ -683,7 +635,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 1월 1일 공상수가 수정 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 01월 01일 양방수가(삭제) 5차 업데이트...", False)
             Call spreadInsertNew(1, "2023년 01월 01일 양방수가(신설) 5차 업데이트...", False)
 
@@ -695,7 +646,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 2월 1일 공상수가 수정 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 2월 1일 한약제제 업데이트...", True)
             Call spreadInsertNew(1, "2023년 2월 1일 양방수가(신설) 업데이트...", False)
 
@@ -707,7 +657,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "소아가산수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "소아가산수가 업데이트...", False)
 
         End With
@@ -718,7 +667,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 3월 1일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 3월 1일 양방수가(삭제) 업데이트...", False)
             Call spreadInsertNew(1, "2023년 3월 1일 양방수가(신설) 업데이트...", False)
 
@@ -730,7 +678,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 3월 6일 중증소아 재택의료 시범사업수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 3월 6일 양방수가(삭제) 업데이트...", False)
             Call spreadInsertNew(1, "2023년 3월 6일 양방수가(신설) 업데이트...", False)
 
@@ -742,7 +689,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "EDI사유코드 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "EDI사유코드 업데이트...", False)
 
         End With
@@ -753,7 +699,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 4월 1일 수가,한약제제 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 4월 1일 한약제제 업데이트...", True)
             Call spreadInsertNew(1, "2023년 4월 1일 한방수가(변경) 업데이트...", True)
             Call spreadInsertNew(2, "2023년 4월 1일 양방수가(삭제) 업데이트...", False)
@@ -769,7 +714,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 5월 1일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 5월 1일 양방수가(신설) 업데이트...", False)
 
         End With
@@ -780,7 +724,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 6월 1일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 6월 1일 한방수가(삭제) 업데이트...", True)
             Call spreadInsertNew(1, "2023년 6월 1일 한방수가(신설) 업데이트...", True)
             Call spreadInsertNew(2, "2023년 6월 1일 양방수가(삭제) 업데이트...", False)
@@ -795,7 +738,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 7월 1일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 7월 1일 한방수가(신설) 업데이트...", True)
             Call spreadInsertNew(1, "2023년 7월 1일 한방수가(변경) 업데이트...", True)
             Call spreadInsertNew(2, "2023년 7월 1일 양방수가(삭제) 업데이트...", False)
@@ -810,7 +752,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "의료급여 보장기관기호(강원특별자치도) 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "의료급여 보장기관기호(강원특별자치도) 업데이트...", False)
 
         End With
@@ -821,7 +762,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 7월 1일 수가 2차 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 7월 1일 양방수가(신설) 2차 업데이트...", False)
             Call spreadInsertNew(1, "2023년 7월 1일 양방수가(변경) 2차 업데이트...", False)
 
@@ -833,7 +773,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 8월 1일 수가,한약제제 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 8월 1일 한약제제 업데이트...", True)
             Call spreadInsertNew(1, "2023년 8월 1일 양방수가(신설) 업데이트...", False)
 
@@ -845,7 +784,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 9월 1일 수가(코로나19 수가 포함)  업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 9월 1일 한방수가(삭제 업데이트...", True)
             Call spreadInsertNew(1, "2023년 9월 1일 양방수가(삭제) 업데이트...", False)
             Call spreadInsertNew(2, "2023년 9월 1일 양방수가(신설) 업데이트...", False)
@@ -858,7 +796,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 8월 31일 상병,중복상병 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 8월 31일 상병(변경) 업데이트...", False)
             ' This row is dated August 1 under an August 31 heading. The row keeps its own date.
             Call spreadInsertNew(1, "2023년 8월 1일 중복상병 업데이트...", False)
@@ -871,7 +808,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 9월 1일 특정기호별상병 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 9월 1일 특정기호별상병 업데이트...", False)
 
         End With
@@ -882,7 +818,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 10월 1일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 10월 1일 양방수가(신설) 업데이트...", False)
             Call spreadInsertNew(1, "2023년 10월 1일 양방수가(변경) 업데이트...", False)
 
@@ -894,7 +829,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "건강보험공단 비급여보고 기본자료 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             ' There are four rows for the non-covered report data: base data, matching codes,
             ' keywords and keyword details, at indices 0 to 3.
             Call spreadInsertNew(0, "비급여보고(기본자료) 업데이트...", False)
@@ -911,7 +845,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "건강보험공단 비급여보고 기본자료 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "비급여보고(제외상병) 업데이트...", False)
 
         End With
@@ -921,7 +854,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 11월 1일 수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             Call spreadInsertNew(0, "2023년 11월 1일 한방수가(삭제) 업데이트...", True)
             Call spreadInsertNew(1, "2023년 11월 1일 한방수가(변경) 업데이트...", True)
             Call spreadInsertNew(2, "2023년 11월 1일 양방수가(삭제) 업데이트...", False)
@@ -936,7 +868,6 @@ Partial Public Class frmVersionConversion
         lblConvInfo.Text = "2023년 11월 20일 공상수가 업데이트..."
 
         With sprConvList
-            Dim shSPR_Conv As FarPoint.Win.Spread.SheetView = .ActiveSheet()
             ' The 공상 captions keep the new-then-change order, with new at index 0 and change at
             ' index 1.
             Call spreadInsertNew(0, "2023년 11월 20일 양방공상수가(신설) 업데이트...", False)
