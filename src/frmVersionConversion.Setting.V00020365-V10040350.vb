@@ -1,8 +1,8 @@
 Option Strict Off
 Option Explicit On
 
-Imports pelnodexVarSetup.VarSetupJob
-Imports pelnodexModComSpread.ComSpreadJob
+Imports pelnodexVarSetup.varSetup
+Imports pelnodexModComSpread.modComSpread
 
 Partial Public Class frmVersionConversion
     Inherits DevComponents.DotNetBar.OfficeForm
