@@ -24,9 +24,8 @@ Partial Public Class frmVersionConversion
             ' non-herbal row does.
             spreadInsertNew(0, "DRG상병및코드 업데이트...", False)
             spreadInsertNew(1, "감염병상병 업데이트...", False)
-            ' Herbal preparation (한약제제) rows count as herbal, so they pass True. Keep the flag in
-            ' step with the row text, because the screen uses it to mark each item as herbal or
-            ' Western.
+            ' Herbal preparation (한약제제) rows count as herbal, so they pass True. The flag hides
+            ' the row at sites without traditional Korean medicine (WSREC.HanbangYn = False).
             spreadInsertNew(2, "2019년 12월 1일 한약제제 업데이트...", True)
         End With
     End Sub

@@ -135,7 +135,7 @@ Partial Public Class frmVersionConversion
             Case "V00020870" : Call V00020870Conversion(cn)
             Case "V00020930" : Call V00020930Conversion(cn)
             ' V00020935 reuses the V00020930 step instead of having its own. The same sharing
-            ' appears for V00021170, V00050905, V10060080, V10070095, V10070620, V10080150,
+            ' appears for V00021170, V10050905, V10060080, V10070095, V10070620, V10080150,
             ' V10080190, V10080570, V10080710, V10080740, V10081030 and V10081035. Check every
             ' case that calls a step before changing that step.
             Case "V00020935" : Call V00020930Conversion(cn)

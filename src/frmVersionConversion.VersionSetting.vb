@@ -276,10 +276,8 @@ Partial Public Class frmVersionConversion
         ' flag are still set, but no setting routine runs and no error is raised.
         Select Case UCase(Version)
             Case "V00010100"
-                ' Each setting routine is called unqualified and resolves through the matching
-                ' calviTix.modV... Imports at the top of the file. Adding a release therefore needs
-                ' both an Imports line for its module and a Case here. Without the Imports the
-                ' call does not compile; without the Case the release is never dispatched.
+                ' Each setting routine is a Private Sub of this form (frmVersionConversion.Setting.*.vb).
+                ' Without a Case here a release is never dispatched.
                 V00010100Setting()
             Case "V00010110"
                 V00010110Setting()
