@@ -350,15 +350,15 @@ Partial Public Class frmVersionConversion
     ''' the list.
     ''' </summary>
     Private Sub V00010355EtcConversion()
-        Dim sQuary As String = ""
+        Dim sQuery As String = ""
 
-        sQuary = " UPDATE cs2002.pronew Set pro_dismenu = '0' "
-        sQuary = sQuary & " WHERE pro_myung = '사회사업실' "
+        sQuery = " UPDATE cs2002.pronew Set pro_dismenu = '0' "
+        sQuery = sQuery & " WHERE pro_myung = '사회사업실' "
         ' Only rows still at '1' are changed. Rows at '0' or any other value keep their value, so
         ' running this again changes nothing more.
-        sQuary = sQuary & " AND pro_dismenu = '1' "
+        sQuery = sQuery & " AND pro_dismenu = '1' "
 
-        Call My_EXECUTE(myCon, sQuary, WSREC.DBDir)
+        Call My_EXECUTE(myCon, sQuery, WSREC.DBDir)
     End Sub
 
     Private Sub V00010355Conversion(svCon As OdbcConnection)

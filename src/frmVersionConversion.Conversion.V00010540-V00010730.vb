@@ -23,14 +23,14 @@ Partial Public Class frmVersionConversion
                     ' Only ticked rows are processed. Column 0 is the check column and column 1
                     ' holds the item code.
                     If .Cells(m, 0).Value = False Then Continue For
-                    Dim sSumCheck As String = CStr(.Cells(m, 1).Value)
+                    Dim sCode As String = CStr(.Cells(m, 1).Value)
                     ' This makes the row being processed the active cell, so the sheet follows
                     ' progress while Lbl, lblInfo and Bar are updated.
                     .SetActiveCell(m, 2)
                     ' Item codes are local to each version method. "01" here is not the same
                     ' update as "01" in another version. A code with no matching Case is passed
                     ' over silently.
-                    Select Case Trim(sSumCheck)
+                    Select Case Trim(sCode)
                         Case "01"
                             Lbl.Text = "2019년 2월 18일 일차의료시범사업수가(변경) 업데이트..."
                             Call sugaUAdd(svCon, "sugau20190301_2", "2019년 2월 18일 일차의료시범사업수가(변경)", lblInfo, Bar, chkName, chkBigup, "", False)
@@ -60,9 +60,9 @@ Partial Public Class frmVersionConversion
             For m = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(m).Visible = True Then
                     If .Cells(m, 0).Value = False Then Continue For
-                    Dim sSumCheck As String = CStr(.Cells(m, 1).Value)
+                    Dim sCode As String = CStr(.Cells(m, 1).Value)
                     .SetActiveCell(m, 2)
-                    Select Case Trim(sSumCheck)
+                    Select Case Trim(sCode)
                         Case "01"
                             Lbl.Text = "2019년 3월 25일 한방수가(신설) 업데이트..."
                             Call hSugaNAdd(svCon, "hsugan20190325", "2019년 3월 25일 한방수가(신설)", lblInfo, Bar, "")
@@ -130,9 +130,9 @@ Partial Public Class frmVersionConversion
             For m = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(m).Visible = True Then
                     If .Cells(m, 0).Value = False Then Continue For
-                    Dim sSumCheck As String = CStr(.Cells(m, 1).Value)
+                    Dim sCode As String = CStr(.Cells(m, 1).Value)
                     .SetActiveCell(m, 2)
-                    Select Case Trim(sSumCheck)
+                    Select Case Trim(sCode)
                         Case "01"
                             Lbl.Text = "2019년 3월 1일 한약제제 업데이트..."
                             Call hYakgaAdd(svCon, "hyakga20190301", "2019년 3월 1일 한약제제", lblInfo, Bar, chkName)
@@ -162,9 +162,9 @@ Partial Public Class frmVersionConversion
             For m = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(m).Visible = True Then
                     If .Cells(m, 0).Value = False Then Continue For
-                    Dim sSumCheck As String = CStr(.Cells(m, 1).Value)
+                    Dim sCode As String = CStr(.Cells(m, 1).Value)
                     .SetActiveCell(m, 2)
-                    Select Case Trim(sSumCheck)
+                    Select Case Trim(sCode)
                         Case "01"
                             Lbl.Text = "2019년 4월 8일 한방수가(삭제) 업데이트..."
                             Call hsugaDAdd(svCon, "hsugad20190408", "2019년 4월 8일 한방수가(삭제)", lblInfo, Bar, False)
@@ -204,9 +204,9 @@ Partial Public Class frmVersionConversion
             For m = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(m).Visible = True Then
                     If .Cells(m, 0).Value = False Then Continue For
-                    Dim sSumCheck As String = CStr(.Cells(m, 1).Value)
+                    Dim sCode As String = CStr(.Cells(m, 1).Value)
                     .SetActiveCell(m, 2)
-                    Select Case Trim(sSumCheck)
+                    Select Case Trim(sCode)
                         Case "01"
                             Lbl.Text = "2019년 4월 1일 위탁검사업체 질가산율 업데이트..."
                             Call labSiteAdd(svCon, "labsite", "2019년 4월 1일 위탁검사업체 질가산율", lblInfo, Bar, " ls_ymd >= '20190401' ")
@@ -226,9 +226,9 @@ Partial Public Class frmVersionConversion
             For m = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(m).Visible = True Then
                     If .Cells(m, 0).Value = False Then Continue For
-                    Dim sSumCheck As String = CStr(.Cells(m, 1).Value)
+                    Dim sCode As String = CStr(.Cells(m, 1).Value)
                     .SetActiveCell(m, 2)
-                    Select Case Trim(sSumCheck)
+                    Select Case Trim(sCode)
                         Case "01"
                             Lbl.Text = "2019년 5월 1일 한방수가(신설) 업데이트..."
                             Call hSugaNAdd(svCon, "hsugan20190501", "2019년 5월 1일 한방수가(신설)", lblInfo, Bar, "")
@@ -254,9 +254,9 @@ Partial Public Class frmVersionConversion
             For m = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(m).Visible = True Then
                     If .Cells(m, 0).Value = False Then Continue For
-                    Dim sSumCheck As String = CStr(.Cells(m, 1).Value)
+                    Dim sCode As String = CStr(.Cells(m, 1).Value)
                     .SetActiveCell(m, 2)
-                    Select Case Trim(sSumCheck)
+                    Select Case Trim(sCode)
                         Case "01"
                             Lbl.Text = "DRG수가 업데이트..."
                             ' The same sdr20190101 table is loaded again by item 05 of
@@ -280,9 +280,9 @@ Partial Public Class frmVersionConversion
             For m = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(m).Visible = True Then
                     If .Cells(m, 0).Value = False Then Continue For
-                    Dim sSumCheck As String = CStr(.Cells(m, 1).Value)
+                    Dim sCode As String = CStr(.Cells(m, 1).Value)
                     .SetActiveCell(m, 2)
-                    Select Case Trim(sSumCheck)
+                    Select Case Trim(sCode)
                         Case "01"
                             Lbl.Text = "2019년 6월 1일 한방수가(변경) 업데이트..."
                             Call hSugaUAdd(svCon, "hsugau20190601", "2019년 6월 1일 한방수가(변경)", lblInfo, Bar, chkName)
@@ -311,9 +311,9 @@ Partial Public Class frmVersionConversion
             For m = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(m).Visible = True Then
                     If .Cells(m, 0).Value = False Then Continue For
-                    Dim sSumCheck As String = CStr(.Cells(m, 1).Value)
+                    Dim sCode As String = CStr(.Cells(m, 1).Value)
                     .SetActiveCell(m, 2)
-                    Select Case Trim(sSumCheck)
+                    Select Case Trim(sCode)
                         Case "01"
                             Lbl.Text = "2019년 7월 1일 산재시범사업수가(신설) 업데이트..."
                             Call sugaNAdd(svCon, "ssugan20190501", "2019년 7월 1일 산재시범사업수가(신설)", lblInfo, Bar, "")
@@ -348,9 +348,9 @@ Partial Public Class frmVersionConversion
             For m = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(m).Visible = True Then
                     If .Cells(m, 0).Value = False Then Continue For
-                    Dim sSumCheck As String = CStr(.Cells(m, 1).Value)
+                    Dim sCode As String = CStr(.Cells(m, 1).Value)
                     .SetActiveCell(m, 2)
-                    Select Case Trim(sSumCheck)
+                    Select Case Trim(sCode)
                         Case "01"
                             Lbl.Text = "2019년 7월 1일 위탁검사업체 질가산율 업데이트..."
                             ' From this version the labsite filter starts at 20190701, so only
@@ -383,9 +383,9 @@ Partial Public Class frmVersionConversion
             For m = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(m).Visible = True Then
                     If .Cells(m, 0).Value = False Then Continue For
-                    Dim sSumCheck As String = CStr(.Cells(m, 1).Value)
+                    Dim sCode As String = CStr(.Cells(m, 1).Value)
                     .SetActiveCell(m, 2)
-                    Select Case Trim(sSumCheck)
+                    Select Case Trim(sCode)
                         Case "01"
                             Lbl.Text = "2019년 7월 1일 한방수가(신설)2차 업데이트..."
                             ' The "_2" tables carry the second batch of the 1 July changes. The
@@ -422,9 +422,9 @@ Partial Public Class frmVersionConversion
             For m = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(m).Visible = True Then
                     If .Cells(m, 0).Value = False Then Continue For
-                    Dim sSumCheck As String = CStr(.Cells(m, 1).Value)
+                    Dim sCode As String = CStr(.Cells(m, 1).Value)
                     .SetActiveCell(m, 2)
-                    Select Case Trim(sSumCheck)
+                    Select Case Trim(sCode)
                         Case "01"
                             Lbl.Text = "2019년 7월 1일 위탁검사업체 질가산율 업데이트..."
                             Call labSiteAdd(svCon, "labsite", "2019년 7월 1일 위탁검사업체 질가산율", lblInfo, Bar, " ls_ymd >= '20190701' ")

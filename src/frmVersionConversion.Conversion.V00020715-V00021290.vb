@@ -29,7 +29,7 @@ Partial Public Class frmVersionConversion
         ' matched only against this sub's cases.
         Dim sp As FarPoint.Win.Spread.SheetView = Me.sprConvList.ActiveSheet
         Dim iLastRow As Integer = sp.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-        Dim strActivecol As String
+        Dim strCode As String
 
         i = 0
         ' Rows run top to bottom in sheet order, not in Select Case order. If a list puts a
@@ -45,14 +45,14 @@ Partial Public Class frmVersionConversion
                     ' lab-site update, while "01" in other subs starts a different update. An
                     ' empty cell gives Nothing, Trim turns that into an empty string, and no Case
                     ' matches.
-                    strActivecol = CType(sp.Cells(i, 1).Value, String)
+                    strCode = CType(sp.Cells(i, 1).Value, String)
                     ' Moving the active cell to column 2 of the current row is what marks progress
                     ' in the list. It moves before the update call, so if the call throws, the
                     ' active row is the one that was running.
                     sp.SetActiveCell(i, 2)
 
                     ' A code with no matching Case falls through with no update and no message.
-                    Select Case Trim(strActivecol)
+                    Select Case Trim(strCode)
                         Case "01" : '2020년 2분기 위탁검사업체 질가산율 업데이트
                             Lbl.Text = "2020년 2분기 위탁검사업체 질가산율 업데이트..."
                             ' The filter compares yyyymmdd text, which sorts the same as the
@@ -84,17 +84,17 @@ Partial Public Class frmVersionConversion
         Dim i As Integer = 0
         Dim sp As FarPoint.Win.Spread.SheetView = Me.sprConvList.ActiveSheet
         Dim iLastRow As Integer = sp.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-        Dim strActivecol As String
+        Dim strCode As String
 
         i = 0
         Do While i <= iLastRow
             If sp.Rows(i).Visible Then
                 If sp.Cells(i, 0).Value = False Then
                 Else
-                    strActivecol = CType(sp.Cells(i, 1).Value, String)
+                    strCode = CType(sp.Cells(i, 1).Value, String)
                     sp.SetActiveCell(i, 2)
 
-                    Select Case Trim(strActivecol)
+                    Select Case Trim(strCode)
                         Case "01" : '한약제제 업데이트
                             Lbl.Text = "2020년 4월 1일 한약제제 업데이트..."
                             ' chkName goes in as the control itself, so its state at this moment
@@ -120,17 +120,17 @@ Partial Public Class frmVersionConversion
         Dim i As Integer = 0
         Dim sp As FarPoint.Win.Spread.SheetView = Me.sprConvList.ActiveSheet
         Dim iLastRow As Integer = sp.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-        Dim strActivecol As String
+        Dim strCode As String
 
         i = 0
         Do While i <= iLastRow
             If sp.Rows(i).Visible Then
                 If sp.Cells(i, 0).Value = False Then
                 Else
-                    strActivecol = CType(sp.Cells(i, 1).Value, String)
+                    strCode = CType(sp.Cells(i, 1).Value, String)
                     sp.SetActiveCell(i, 2)
 
-                    Select Case Trim(strActivecol)
+                    Select Case Trim(strCode)
                         Case "01" : '2020년 4월 11일 한방수가(신설) 업데이트
                             Lbl.Text = "2020년 4월 11일 한방수가(신설) 업데이트..."
                             Call hSugaNAdd(svCon, "hsugan20200411", "2020년 4월 11일 한방수가(신설)", lblInfo, Bar, "")
@@ -164,17 +164,17 @@ Partial Public Class frmVersionConversion
         Dim i As Integer = 0
         Dim sp As FarPoint.Win.Spread.SheetView = Me.sprConvList.ActiveSheet
         Dim iLastRow As Integer = sp.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-        Dim strActivecol As String
+        Dim strCode As String
 
         i = 0
         Do While i <= iLastRow
             If sp.Rows(i).Visible Then
                 If sp.Cells(i, 0).Value = False Then
                 Else
-                    strActivecol = CType(sp.Cells(i, 1).Value, String)
+                    strCode = CType(sp.Cells(i, 1).Value, String)
                     sp.SetActiveCell(i, 2)
 
-                    Select Case Trim(strActivecol)
+                    Select Case Trim(strCode)
                         Case "01" : '2020년 5월 1일 한약제제 업데이트
                             Lbl.Text = "2020년 5월 1일 한약제제 업데이트..."
                             Call hYakgaAdd(svCon, "hyakga20200501", "2020년 5월 1일 한약제제", lblInfo, Bar, chkName)
@@ -198,7 +198,7 @@ Partial Public Class frmVersionConversion
         Dim i As Integer = 0
         Dim sp As FarPoint.Win.Spread.SheetView = Me.sprConvList.ActiveSheet
         Dim iLastRow As Integer = sp.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-        Dim strActivecol As String
+        Dim strCode As String
 
         ' This runs every time the sub runs, before any row is processed and whether or not any
         ' row is ticked.
@@ -215,10 +215,10 @@ Partial Public Class frmVersionConversion
             If sp.Rows(i).Visible Then
                 If sp.Cells(i, 0).Value = False Then
                 Else
-                    strActivecol = CType(sp.Cells(i, 1).Value, String)
+                    strCode = CType(sp.Cells(i, 1).Value, String)
                     sp.SetActiveCell(i, 2)
 
-                    Select Case Trim(strActivecol)
+                    Select Case Trim(strCode)
                         Case "01" : '2020년 5월 8일 한방수가(신설) 업데이트
                             Lbl.Text = "2020년 5월 8일 한방수가(신설) 업데이트..."
                             Call hSugaNAdd(svCon, "hsugan20200508", "2020년 5월 8일 한방수가(신설)", lblInfo, Bar, "")
@@ -242,16 +242,16 @@ Partial Public Class frmVersionConversion
         Dim i As Integer = 0
         Dim sp As FarPoint.Win.Spread.SheetView = Me.sprConvList.ActiveSheet
         Dim iLastRow As Integer = sp.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-        Dim strActivecol As String
+        Dim strCode As String
 
         i = 0
         Do While i <= iLastRow
             If sp.Rows(i).Visible Then
                 If sp.Cells(i, 0).Value = False Then
                 Else
-                    strActivecol = CType(sp.Cells(i, 1).Value, String)
+                    strCode = CType(sp.Cells(i, 1).Value, String)
                     sp.SetActiveCell(i, 2)
-                    Select Case Trim(strActivecol)
+                    Select Case Trim(strCode)
                         Case "01" : '2020년 5월 13일 양방수가(변경) 업데이트
                             Lbl.Text = "2020년 5월 8일 양방수가(변경) 업데이트..."
                             Call sugaUAdd(svCon, "sugau20200513", "2020년 5월 13일 양방수가(변경)", lblInfo, Bar, chkName, chkBigup, "", False)
@@ -271,7 +271,7 @@ Partial Public Class frmVersionConversion
         Dim i As Integer = 0
         Dim sp As FarPoint.Win.Spread.SheetView = Me.sprConvList.ActiveSheet
         Dim iLastRow As Integer = sp.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-        Dim strActivecol As String
+        Dim strCode As String
 
         ' This runs before the loop, regardless of which rows are ticked.
         Call ktTableInsert("kt", "0154", "장애인건강관리료", "", "")
@@ -281,10 +281,10 @@ Partial Public Class frmVersionConversion
             If sp.Rows(i).Visible Then
                 If sp.Cells(i, 0).Value = False Then
                 Else
-                    strActivecol = CType(sp.Cells(i, 1).Value, String)
+                    strCode = CType(sp.Cells(i, 1).Value, String)
                     sp.SetActiveCell(i, 2)
 
-                    Select Case Trim(strActivecol)
+                    Select Case Trim(strCode)
                         Case "01" : '2020년 6월 1일 양방수가(삭제) 업데이트
                             Lbl.Text = "2020년 6월 1일 양방수가(삭제) 업데이트..."
                             Call sugaDAdd(svCon, "sugad20200601", "2020년 6월 1일 양방수가(삭제)", lblInfo, Bar, False)
@@ -312,7 +312,7 @@ Partial Public Class frmVersionConversion
         Dim i As Integer = 0
         Dim sp As FarPoint.Win.Spread.SheetView = Me.sprConvList.ActiveSheet
         Dim iLastRow As Integer = sp.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-        Dim strActivecol As String
+        Dim strCode As String
 
         ' Same arguments as the insert in V00020930Conversion. A database that goes through both
         ' subs gets this call twice with the same code.
@@ -323,10 +323,10 @@ Partial Public Class frmVersionConversion
             If sp.Rows(i).Visible Then
                 If sp.Cells(i, 0).Value = False Then
                 Else
-                    strActivecol = CType(sp.Cells(i, 1).Value, String)
+                    strCode = CType(sp.Cells(i, 1).Value, String)
                     sp.SetActiveCell(i, 2)
 
-                    Select Case Trim(strActivecol)
+                    Select Case Trim(strCode)
                         Case "01" : '2020년 6월 16일 양방수가(신설) 업데이트
                             Lbl.Text = "2020년 6월 16일 양방수가(신설) 업데이트..."
                             Call sugaNAdd(svCon, "sugan20200616", "2020년 6월 16일 양방수가(신설)", lblInfo, Bar, "")
@@ -350,7 +350,7 @@ Partial Public Class frmVersionConversion
         Dim i As Integer = 0
         Dim sp As FarPoint.Win.Spread.SheetView = Me.sprConvList.ActiveSheet
         Dim iLastRow As Integer = sp.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-        Dim strActivecol As String
+        Dim strCode As String
 
         ' This runs before the loop, regardless of which rows are ticked.
         Call ktTableInsert("kt", "0168", "원격협의진찰료-자문료", "", "")
@@ -360,10 +360,10 @@ Partial Public Class frmVersionConversion
             If sp.Rows(i).Visible Then
                 If sp.Cells(i, 0).Value = False Then
                 Else
-                    strActivecol = CType(sp.Cells(i, 1).Value, String)
+                    strCode = CType(sp.Cells(i, 1).Value, String)
                     sp.SetActiveCell(i, 2)
 
-                    Select Case Trim(strActivecol)
+                    Select Case Trim(strCode)
                         Case "01" : '2020년 7월 1일 한방수가(삭제) 업데이트
                             Lbl.Text = "2020년 7월 1일 한방수가(삭제) 업데이트..."
                             Call hsugaDAdd(svCon, "hsugad20200701", "2020년 7월 1일 한방수가(신설)", lblInfo, Bar, False)
@@ -405,7 +405,7 @@ Partial Public Class frmVersionConversion
         Dim i As Integer = 0
         Dim sp As FarPoint.Win.Spread.SheetView = Me.sprConvList.ActiveSheet
         Dim iLastRow As Integer = sp.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-        Dim strActivecol As String
+        Dim strCode As String
 
         ' Same arguments as the insert in V00021005Conversion. A database that goes through both
         ' subs gets this call twice with the same code.
@@ -416,10 +416,10 @@ Partial Public Class frmVersionConversion
             If sp.Rows(i).Visible Then
                 If sp.Cells(i, 0).Value = False Then
                 Else
-                    strActivecol = CType(sp.Cells(i, 1).Value, String)
+                    strCode = CType(sp.Cells(i, 1).Value, String)
                     sp.SetActiveCell(i, 2)
 
-                    Select Case Trim(strActivecol)
+                    Select Case Trim(strCode)
                         Case "01" : '2020년 7월 1일 양방수가(변경) 2차 업데이트
                             Lbl.Text = "2020년 7월 1일 양방수가(변경) 2차 업데이트..."
                             ' The "_2" suffix names a separate source table from "sugau20200701",
@@ -442,17 +442,17 @@ Partial Public Class frmVersionConversion
         Dim i As Integer = 0
         Dim sp As FarPoint.Win.Spread.SheetView = Me.sprConvList.ActiveSheet
         Dim iLastRow As Integer = sp.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-        Dim strActivecol As String
+        Dim strCode As String
 
         i = 0
         Do While i <= iLastRow
             If sp.Rows(i).Visible Then
                 If sp.Cells(i, 0).Value = False Then
                 Else
-                    strActivecol = CType(sp.Cells(i, 1).Value, String)
+                    strCode = CType(sp.Cells(i, 1).Value, String)
                     sp.SetActiveCell(i, 2)
 
-                    Select Case Trim(strActivecol)
+                    Select Case Trim(strCode)
                         Case "01" : '2020년 7월 1일 한약제제 업데이트
                             Lbl.Text = "2020년 7월 1일 한약제제 업데이트..."
                             hYakgaAdd(svCon, "hyakga20200701", "2020년 7월 1일 한약제제", lblInfo, Bar, chkName)
@@ -475,17 +475,17 @@ Partial Public Class frmVersionConversion
         Dim i As Integer = 0
         Dim sp As FarPoint.Win.Spread.SheetView = Me.sprConvList.ActiveSheet
         Dim iLastRow As Integer = sp.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-        Dim strActivecol As String
+        Dim strCode As String
 
         i = 0
         Do While i <= iLastRow
             If sp.Rows(i).Visible Then
                 If sp.Cells(i, 0).Value = False Then
                 Else
-                    strActivecol = CType(sp.Cells(i, 1).Value, String)
+                    strCode = CType(sp.Cells(i, 1).Value, String)
                     sp.SetActiveCell(i, 2)
 
-                    Select Case Trim(strActivecol)
+                    Select Case Trim(strCode)
                         Case "01" : '2020년 8월 1일 양방수가(삭제) 업데이트
                             Lbl.Text = "2020년 8월 1일 양방수가(삭제) 업데이트..."
                             Call sugaDAdd(svCon, "sugad20200801", "2020년 8월 1일 양방수가(삭제)", lblInfo, Bar, False)
@@ -511,16 +511,16 @@ Partial Public Class frmVersionConversion
         Dim i As Integer = 0
         Dim sp As FarPoint.Win.Spread.SheetView = Me.sprConvList.ActiveSheet
         Dim iLastRow As Integer = sp.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-        Dim strActivecol As String
+        Dim strCode As String
 
         i = 0
         Do While i <= iLastRow
             If sp.Rows(i).Visible Then
                 If sp.Cells(i, 0).Value = False Then
                 Else
-                    strActivecol = CType(sp.Cells(i, 1).Value, String)
+                    strCode = CType(sp.Cells(i, 1).Value, String)
                     sp.SetActiveCell(i, 2)
-                    Select Case Trim(strActivecol)
+                    Select Case Trim(strCode)
                         Case "01" : '2020년 3분기 위탁검사업체 질가산율 업데이트
                             Lbl.Text = "2020년 3분기 위탁검사업체 질가산율 업데이트..."
                             ' Same text comparison as the second-quarter filter. '20200701' keeps
@@ -557,7 +557,7 @@ Partial Public Class frmVersionConversion
         Dim i As Integer = 0
         Dim sp As FarPoint.Win.Spread.SheetView = Me.sprConvList.ActiveSheet
         Dim iLastRow As Integer = sp.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-        Dim strActivecol As String
+        Dim strCode As String
 
         ' This runs before the loop, regardless of which rows are ticked.
         Call ktTableInsert("kt", "0142", "통합환자관리료(가정형호스피스)", "", "")
@@ -574,9 +574,9 @@ Partial Public Class frmVersionConversion
             If sp.Rows(i).Visible Then
                 If sp.Cells(i, 0).Value = False Then
                 Else
-                    strActivecol = CType(sp.Cells(i, 1).Value, String)
+                    strCode = CType(sp.Cells(i, 1).Value, String)
                     sp.SetActiveCell(i, 2)
-                    Select Case Trim(strActivecol)
+                    Select Case Trim(strCode)
                         Case "01" : '2020년 9월 1일 양방수가(삭제) 업데이트
 
                             Lbl.Text = "2020년 9월 1일 양방수가(삭제) 업데이트..."
@@ -612,16 +612,16 @@ Partial Public Class frmVersionConversion
         Dim i As Integer = 0
         Dim sp As FarPoint.Win.Spread.SheetView = Me.sprConvList.ActiveSheet
         Dim iLastRow As Integer = sp.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-        Dim strActivecol As String
+        Dim strCode As String
 
         i = 0
         Do While i <= iLastRow
             If sp.Rows(i).Visible Then
                 If sp.Cells(i, 0).Value = False Then
                 Else
-                    strActivecol = CType(sp.Cells(i, 1).Value, String)
+                    strCode = CType(sp.Cells(i, 1).Value, String)
                     sp.SetActiveCell(i, 2)
-                    Select Case Trim(strActivecol)
+                    Select Case Trim(strCode)
                         Case "01" : '2020년 9월 1일 양방수가(삭제) 업데이트
                             Lbl.Text = "2020년 9월 1일 양방수가(삭제)2차 업데이트..."
 
