@@ -12,7 +12,6 @@ Partial Public Class frmVersionConversion
     ''' </summary>
     Private Sub V00010365Conversion(ByVal svCon As System.Data.Odbc.OdbcConnection)
         Dim I As Integer = 0
-        Dim TODAY As String
         Dim objSheet As FarPoint.Win.Spread.SheetView = sprConvList.ActiveSheet
         ' The loop bound is inclusive, so the last row holding data is processed. Rows below it
         ' are never looked at, even if ticked.
@@ -31,8 +30,7 @@ Partial Public Class frmVersionConversion
                     objSheet.SetActiveCell(I, 2)
                     ' Trim lets a key stored with padding, such as " 01 ", still match its Case. A
                     ' key with no matching Case is skipped without any message.
-                    TODAY = Trim(strKey)
-                    Select Case TODAY
+                    Select Case Trim(strKey)
                         Case "01"
                             Lbl.Text = "2018년 10월 1일 DRG수가 업데이트..."
                             drgAdd(svCon, "sdr20181001", "2018년 10월 1일 DRG수가", lblInfo, Bar)
@@ -54,7 +52,6 @@ Partial Public Class frmVersionConversion
 
     Private Sub V00010405Conversion(ByVal svCon As System.Data.Odbc.OdbcConnection)
         Dim I As Integer = 0
-        Dim TODAY As String
 
         ' 2018년 12월 1일 양방수가(신설) 업데이트
         Call sugaTableAlter20181201()
@@ -70,8 +67,7 @@ Partial Public Class frmVersionConversion
                 Else
                     Dim strKey = CStr(objSheet.Cells(I, 1).Value)
                     objSheet.SetActiveCell(I, 2)
-                    TODAY = Trim(strKey)
-                    Select Case TODAY
+                    Select Case Trim(strKey)
                         Case "01"
                             Lbl.Text = "2018년 12월 1일 한방수가(삭제) 업데이트..."
                             hsugaDAdd(svCon, "hsugad20181201", "2018년 12월 1일 한방수가(삭제)", lblInfo, Bar, False)
@@ -93,7 +89,6 @@ Partial Public Class frmVersionConversion
 
     Private Sub V00010430Conversion(ByVal svCon As System.Data.Odbc.OdbcConnection)
         Dim I As Integer = 0
-        Dim TODAY As String
 
         ' 소아진정관리료 추가
         Call ktTableInsert("kt", "0172", "소아진정관리료", "", "")
@@ -108,8 +103,7 @@ Partial Public Class frmVersionConversion
                 Else
                     Dim strKey = CStr(objSheet.Cells(I, 1).Value)
                     objSheet.SetActiveCell(I, 2)
-                    TODAY = Trim(strKey)
-                    Select Case TODAY
+                    Select Case Trim(strKey)
                         Case "01"
                             Lbl.Text = "2019년 1월 1일 약국수가(신설) 업데이트..."
                             pSugaNAdd(svCon, "psugan20190101", "2019년 1월 1일 약국수가(신설)", lblInfo, Bar)
@@ -152,7 +146,6 @@ Partial Public Class frmVersionConversion
     ''' </summary>
     Private Sub V00010435Conversion(ByVal svCon As MySqlConnection)
         Dim I As Integer = 0
-        Dim TODAY As String
         Dim ks As String
 
         ' ASS 추가
@@ -184,8 +177,7 @@ Partial Public Class frmVersionConversion
                 Else
                     Dim strKey = CStr(objSheet.Cells(I, 1).Value)
                     objSheet.SetActiveCell(I, 2)
-                    TODAY = Trim(strKey)
-                    Select Case TODAY
+                    Select Case Trim(strKey)
                         Case "01"
                             Lbl.Text = "한방첩약테이블1 업데이트..."
                             tableDataAdd(svCon, "hcheop", "한방첩약테이블1", lblInfo, Bar, "")
@@ -213,7 +205,6 @@ Partial Public Class frmVersionConversion
 
     Private Sub V00010440Conversion(ByVal svCon As System.Data.Odbc.OdbcConnection)
         Dim I As Integer = 0
-        Dim TODAY As String
         Dim objSheet As FarPoint.Win.Spread.SheetView = sprConvList.ActiveSheet
         Dim nR As Integer = objSheet.GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
 
@@ -225,8 +216,7 @@ Partial Public Class frmVersionConversion
                 Else
                     Dim strKey = CStr(objSheet.Cells(I, 1).Value)
                     objSheet.SetActiveCell(I, 2)
-                    TODAY = Trim(strKey)
-                    Select Case TODAY
+                    Select Case Trim(strKey)
                         Case "01"
                             Lbl.Text = "2019년 1월 1일 DRG별도산정항목 업데이트..."
                             mediListAdd(svCon, "medilist20190101", "2019년 1월 1일 DRG별도산정항목", lblInfo, Bar, "")
@@ -245,7 +235,6 @@ Partial Public Class frmVersionConversion
 
     Private Sub V00010445Conversion(ByVal svCon As System.Data.Odbc.OdbcConnection)
         Dim I As Integer = 0
-        Dim TODAY As String
         Dim objSheet As FarPoint.Win.Spread.SheetView = sprConvList.ActiveSheet
         Dim nR As Integer = objSheet.GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
 
@@ -257,8 +246,7 @@ Partial Public Class frmVersionConversion
                 Else
                     Dim strKey = CStr(objSheet.Cells(I, 1).Value)
                     objSheet.SetActiveCell(I, 2)
-                    TODAY = Trim(strKey)
-                    Select Case TODAY
+                    Select Case Trim(strKey)
                         Case "01"
                             Lbl.Text = "2019년 1월 1일 한방수가(삭제) 2차 업데이트..."
                             hsugaDAdd(svCon, "hsugad20190101_2", "2019년 1월 1일 한방수가(삭제) 2차", lblInfo, Bar, False)
@@ -289,7 +277,6 @@ Partial Public Class frmVersionConversion
 
     Private Sub V00010450Conversion(ByVal svCon As System.Data.Odbc.OdbcConnection)
         Dim I As Integer = 0
-        Dim TODAY As String
         Dim objSheet As FarPoint.Win.Spread.SheetView = sprConvList.ActiveSheet
         Dim nR As Integer = objSheet.GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
 
@@ -301,8 +288,7 @@ Partial Public Class frmVersionConversion
                 Else
                     Dim strKey = CStr(objSheet.Cells(I, 1).Value)
                     objSheet.SetActiveCell(I, 2)
-                    TODAY = Trim(strKey)
-                    Select Case TODAY
+                    Select Case Trim(strKey)
                         Case "01"
                             Lbl.Text = "2019년 1월 1일 한약제제 업데이트..."
                             hYakgaAdd(svCon, "hyakga20190101", "2019년 1월 1일 한약제제", lblInfo, Bar, chkName)
@@ -337,7 +323,6 @@ Partial Public Class frmVersionConversion
 
     Private Sub V00010470Conversion(ByVal svCon As System.Data.Odbc.OdbcConnection)
         Dim I As Integer = 0
-        Dim TODAY As String
 
         ' 2019년 1월 1일
         ' 통합치의학과 진료과목 추가
@@ -352,8 +337,7 @@ Partial Public Class frmVersionConversion
                 Else
                     Dim strKey = CStr(objSheet.Cells(I, 1).Value)
                     objSheet.SetActiveCell(I, 2)
-                    TODAY = Trim(strKey)
-                    Select Case TODAY
+                    Select Case Trim(strKey)
                         Case "01"
                             Lbl.Text = "2019년 1월 1일 공휴일 업데이트..."
                             ghAdd(svCon, "gh2019", "2019년 1월 1일 공휴일", lblInfo, Bar)
@@ -393,7 +377,6 @@ Partial Public Class frmVersionConversion
 
     Private Sub V00010500Conversion(ByVal svCon As System.Data.Odbc.OdbcConnection)
         Dim I As Integer = 0
-        Dim TODAY As String
 
         ' 2019년 1월 11일
         ' 만성질환 관리료 항목 추가
@@ -414,8 +397,7 @@ Partial Public Class frmVersionConversion
                 Else
                     Dim strKey = CStr(objSheet.Cells(I, 1).Value)
                     objSheet.SetActiveCell(I, 2)
-                    TODAY = Trim(strKey)
-                    Select Case TODAY
+                    Select Case Trim(strKey)
                         Case "01"
                             ' 설치자 시스템 한방수가 체크
                             Lbl.Text = "한방수가체크..."
@@ -446,7 +428,6 @@ Partial Public Class frmVersionConversion
 
     Private Sub V00010510Conversion(ByVal svCon As System.Data.Odbc.OdbcConnection)
         Dim I As Integer = 0
-        Dim TODAY As String
 
         ' 2019년 2월 1일
         ' 특정기호 추가
@@ -466,8 +447,7 @@ Partial Public Class frmVersionConversion
                 Else
                     Dim strKey = CStr(objSheet.Cells(I, 1).Value)
                     objSheet.SetActiveCell(I, 2)
-                    TODAY = Trim(strKey)
-                    Select Case TODAY
+                    Select Case Trim(strKey)
                         Case "01"
                             Lbl.Text = "2019년 2월 1일 양방수가(신설) 업데이트..."
                             sugaNAdd(svCon, "sugan20190201", "2019년 2월 1일 양방수가(신설)", lblInfo, Bar, "")
