@@ -17,7 +17,6 @@ Partial Public Class frmVersionConversion
     Private Sub V00020315Conversion(ByVal svCon As Odbc.OdbcConnection)
         Dim intRow As Integer = 0
         Dim strCode As String
-        Dim strDate As String
 
         '2019-11-01적용사항
         '단순재활치료료,전문재활치료료, 기타이학요법료 기호병기, 급여확대 건초내주사(사용금지), 관절강내주사(사용금지), 피하근육주사(사용금지), 정맥내주사(사용금지),
@@ -50,7 +49,6 @@ Partial Public Class frmVersionConversion
                     ' empty cell gives Nothing, which Trim turns into "", so it matches no Case
                     ' below.
                     strCode = .Cells(intRow, 1).Value
-                    strDate = "20191201"
 
                     ' Moves the active cell to the row being loaded, so the list shows where the
                     ' run has got to.
@@ -93,7 +91,6 @@ Partial Public Class frmVersionConversion
     Private Sub V00020320Conversion(ByVal svCon As Odbc.OdbcConnection)
         Dim intRow As Integer = 0
         Dim strCode As String
-        Dim strDate As String
 
         '2019-11-01적용사항
         '단순재활치료료,전문재활치료료, 기타이학요법료 기호병기, 급여확대 건초내주사(사용금지), 관절강내주사(사용금지), 피하근육주사(사용금지), 정맥내주사(사용금지),
@@ -126,7 +123,6 @@ Partial Public Class frmVersionConversion
             For intRow = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(intRow).Visible = True AndAlso .Cells(intRow, 0).Value <> False Then
                     strCode = .Cells(intRow, 1).Value
-                    strDate = "20191201"
 
                     .SetActiveCell(intRow, 2)
 
@@ -164,7 +160,6 @@ Partial Public Class frmVersionConversion
     Private Sub V00020365Conversion(ByVal svCon As Odbc.OdbcConnection)
         Dim intRow As Integer = 0
         Dim strCode As String
-        Dim strDate As String
 
         '2020-01-01적용사항
         'DRG상병및코드(감염병 분류), 감염병상병, 한약제제 약가, 보험코드 변경
@@ -176,7 +171,6 @@ Partial Public Class frmVersionConversion
             For intRow = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(intRow).Visible = True AndAlso .Cells(intRow, 0).Value <> False Then
                     strCode = .Cells(intRow, 1).Value
-                    strDate = "20200101"
 
                     .SetActiveCell(intRow, 2)
 
@@ -206,7 +200,6 @@ Partial Public Class frmVersionConversion
     Private Sub V00020390Conversion(ByVal svCon As Odbc.OdbcConnection)
         Dim intRow As Integer = 0
         Dim strCode As String
-        Dim strDate As String
 
         '2020-01-01적용사항
         '양방, 한방, 약국수가(변경)
@@ -222,7 +215,6 @@ Partial Public Class frmVersionConversion
             For intRow = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(intRow).Visible = True AndAlso .Cells(intRow, 0).Value <> False Then
                     strCode = .Cells(intRow, 1).Value
-                    strDate = "20200101"
 
                     .SetActiveCell(intRow, 2)
 
@@ -301,7 +293,6 @@ Partial Public Class frmVersionConversion
     Private Sub V00020420Conversion(ByVal svCon As Odbc.OdbcConnection)
         Dim intRow As Integer = 0
         Dim strCode As String
-        Dim strDate As String
 
         'kt.왕진가
         '그외 의료급여에 필요한 부분과, 시범사업에 대한 부분 
@@ -313,7 +304,6 @@ Partial Public Class frmVersionConversion
             For intRow = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(intRow).Visible = True AndAlso .Cells(intRow, 0).Value <> False Then
                     strCode = .Cells(intRow, 1).Value
-                    strDate = "20200101"
 
                     .SetActiveCell(intRow, 2)
 
@@ -353,7 +343,6 @@ Partial Public Class frmVersionConversion
     Private Sub V00020425Conversion(ByVal svCon As Odbc.OdbcConnection)
         Dim intRow As Integer = 0
         Dim strCode As String
-        Dim strDate As String
 
         'point,ratio조정 변경
 
@@ -362,7 +351,6 @@ Partial Public Class frmVersionConversion
             For intRow = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(intRow).Visible = True AndAlso .Cells(intRow, 0).Value <> False Then
                     strCode = .Cells(intRow, 1).Value
-                    strDate = "20200101"
 
                     .SetActiveCell(intRow, 2)
 
@@ -386,7 +374,6 @@ Partial Public Class frmVersionConversion
     Private Sub V00020430Conversion(ByVal svCon As Odbc.OdbcConnection)
         Dim intRow As Integer = 0
         Dim strCode As String
-        Dim strDate As String
 
         '2020-01-01적용사항
         '양방, 한방, 약국수가(변경)
@@ -402,7 +389,6 @@ Partial Public Class frmVersionConversion
             For intRow = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(intRow).Visible = True AndAlso .Cells(intRow, 0).Value <> False Then
                     strCode = .Cells(intRow, 1).Value
-                    strDate = "20200101"
 
                     .SetActiveCell(intRow, 2)
 
@@ -437,7 +423,6 @@ Partial Public Class frmVersionConversion
     Private Sub V00020435Conversion(ByVal svCon As Odbc.OdbcConnection)
         Dim intRow As Integer = 0
         Dim strCode As String
-        Dim strDate As String
 
 
         With sprConvList.ActiveSheet
@@ -445,7 +430,6 @@ Partial Public Class frmVersionConversion
             For intRow = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(intRow).Visible = True AndAlso .Cells(intRow, 0).Value <> False Then
                     strCode = .Cells(intRow, 1).Value
-                    strDate = "20200101"
 
                     .SetActiveCell(intRow, 2)
 
@@ -473,7 +457,6 @@ Partial Public Class frmVersionConversion
     Private Sub V00020540Conversion(ByVal svCon As Odbc.OdbcConnection)
         Dim intRow As Integer = 0
         Dim strCode As String
-        Dim strDate As String
 
         '약가관리 및 DUR체계 개선연구 12월매뉴얼 적용(2020.01.25)
         '약가관리 및 DUR체계 개선연구 12월매뉴얼에따른 한약제제수가(변경)2차 (2020.01.25)
@@ -482,7 +465,6 @@ Partial Public Class frmVersionConversion
             For intRow = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(intRow).Visible = True AndAlso .Cells(intRow, 0).Value <> False Then
                     strCode = .Cells(intRow, 1).Value
-                    strDate = "20200201"
 
                     .SetActiveCell(intRow, 2)
 
@@ -521,7 +503,6 @@ Partial Public Class frmVersionConversion
     Private Sub V00020630Conversion(ByVal svCon As Odbc.OdbcConnection)
         Dim intRow As Integer = 0
         Dim strCode As String
-        Dim strDate As String
 
         '약가관리 및 DUR체계 개선연구 4월매뉴얼 적용(2020.03.25)
         'insurcodelist 의약품변경
@@ -531,7 +512,6 @@ Partial Public Class frmVersionConversion
             For intRow = 0 To .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
                 If .Rows(intRow).Visible = True AndAlso .Cells(intRow, 0).Value <> False Then
                     strCode = .Cells(intRow, 1).Value
-                    strDate = "20200401"
 
                     .SetActiveCell(intRow, 2)
 
