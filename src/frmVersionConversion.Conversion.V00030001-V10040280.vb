@@ -20,19 +20,18 @@ Partial Public Class frmVersionConversion
         ' is not given svCon.
         Call ktTableInsert("kt", "0916", "코로나19검사(본인부담20%)", "", "")
         With sprConvList.ActiveSheet
-            ' Despite its name, this holds a row index: the last row with data. The loop includes
-            ' that row.
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            ' The last row with data. The loop includes that row.
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
             ' Rows run top to bottom, so the list order is the order in which the loads reach the
             ' database. For example, a deletion listed above a change load runs first.
-            For Li = 0 To lastCol
+            For Li = 0 To lastRow
                 ' Hidden rows are skipped even when their box is checked, so only rows shown in
                 ' the list are applied.
                 If .Rows(Li).Visible = True Then
                     ' Column 0 is the check box. Under late binding an unset cell (Nothing)
                     ' compares equal to False, so a box that was never touched counts as
                     ' unchecked.
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     ' The active cell moves to the row about to run, so the user can see which
                     ' item was in progress if a load stops partway.
@@ -60,7 +59,7 @@ Partial Public Class frmVersionConversion
                 End If
 ' Unchecked rows jump here so the loop moves on to the next row. This label must stay just before
 ' Next.
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -75,10 +74,10 @@ ContinueNext2:
         ' twice.
         Call ktTableInsert("kt", "0916", "코로나19검사(본인부담20%)", "", "")
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -90,7 +89,7 @@ ContinueNext2:
                             Call sugaUAdd(svCon, "sugau20210501_2", "2021년 5월 1일 양방수가(변경) 2차", lblInfo, Bar, chkName, chkBigup, "", False)
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -103,10 +102,10 @@ ContinueNext2:
         '2021년 6월 1일 양방 수가 업데이트 반영
         '-------------------------------------------------------------------------------------------------------------------------- 
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -118,7 +117,7 @@ ContinueNext2:
                             Call sugaUAdd(svCon, "sugau20210601", "2021년 6월 1일 양방수가(변경)", lblInfo, Bar, chkName, chkBigup, "", False)
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -132,10 +131,10 @@ ContinueNext2:
         '2021년 7월 1일 양방 수가 업데이트 반영
         '-------------------------------------------------------------------------------------------------------------------------- 
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -158,7 +157,7 @@ ContinueNext2:
                             Call ICDAdd(svCon, "icd", "ICD코드", lblInfo, Bar)
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -172,10 +171,10 @@ ContinueNext2:
         '2021년 7월 1일 양방 수가 업데이트 2차 반영
         '-------------------------------------------------------------------------------------------------------------------------- 
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -187,7 +186,7 @@ ContinueNext2:
                             Call sugaUAdd(svCon, "sugau20210701_2", "2021년 7월 1일 양방수가(변경) 2차", lblInfo, Bar, chkName, chkBigup, "", False)
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -201,10 +200,10 @@ ContinueNext2:
         '2021년 7월 22일
         '-------------------------------------------------------------------------------------------------------------------------- 
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -213,7 +212,7 @@ ContinueNext2:
                             Call hmUpdate(svCon, "sugau20210722", "CT,MRI,PET 항목코드", lblInfo, Bar)
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -224,10 +223,10 @@ ContinueNext2:
     Private Sub V00030390Conversion(ByVal svCon As OdbcConnection)
         Dim Li As Integer = 0
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -242,7 +241,7 @@ ContinueNext2:
                             Call sugaUAdd(svCon, "sugau20210801", "2021년 8월 1일 양방수가(변경)", lblInfo, Bar, chkName, chkBigup, "", False)
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -252,10 +251,10 @@ ContinueNext2:
     Private Sub V10030440Conversion(ByVal svCon As OdbcConnection)
         Dim Li As Integer = 0
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -264,7 +263,7 @@ ContinueNext2:
                             Call sugaUAdd(svCon, "sugau20210813", "2021년 8월 13일 양방수가(변경)", lblInfo, Bar, chkName, chkBigup, "", False)
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -275,10 +274,10 @@ ContinueNext2:
     Private Sub V10030490Conversion(ByVal svCon As OdbcConnection)
         Dim Li As Integer = 0
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -293,7 +292,7 @@ ContinueNext2:
                             Call sugaUAdd(svCon, "sugau20210901", "2021년 9월 1일 양방수가(변경)", lblInfo, Bar, chkName, chkBigup, "", False)
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -303,10 +302,10 @@ ContinueNext2:
     Private Sub V10040050Conversion(ByVal svCon As OdbcConnection)
         Dim Li As Integer = 0
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -321,7 +320,7 @@ ContinueNext2:
                             Call sugaUAdd(svCon, "sugau20210930", "2021년 9월 30일 양방수가(변경)", lblInfo, Bar, chkName, chkBigup, "", False)
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -335,10 +334,10 @@ ContinueNext2:
         '-------------------------------------------------------------------------------------------------------------------------- 
         Call ktTableInsert("kt", "0175", "결핵환자재택의료관리료", "", "")
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -350,7 +349,7 @@ ContinueNext2:
                             Call sugaUAdd(svCon, "sugau20211001", "2021년 10월 1일 양방수가(변경)", lblInfo, Bar, chkName, chkBigup, "", False)
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -365,10 +364,10 @@ ContinueNext2:
         '2021년 10월 1일
         '-------------------------------------------------------------------------------------------------------------------------- 
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -377,7 +376,7 @@ ContinueNext2:
                             Call mediListAdd(svCon, "medilist20211001", "2021년 10월 1일 DRG별도 가산항목", lblInfo, Bar, "")
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -390,10 +389,10 @@ ContinueNext2:
         '2021년 10월 1일
         '-------------------------------------------------------------------------------------------------------------------------- 
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -402,7 +401,7 @@ ContinueNext2:
                             Call sugaNAdd(svCon, "sugan20211001_2", "2021년 9월 25일 재택치료 수가", lblInfo, Bar, "")
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -416,10 +415,10 @@ ContinueNext2:
         '-------------------------------------------------------------------------------------------------------------------------- 
         Call ktTableInsert("kt", "0340", "자가투여주사제", "", "")
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -428,7 +427,7 @@ ContinueNext2:
                             Call sugaNAdd(svCon, "sugan20211101", "2021년 11월 1일 양방수가(신설)", lblInfo, Bar, "")
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -441,10 +440,10 @@ ContinueNext2:
         '2022년 점수당단가
         '-------------------------------------------------------------------------------------------------------------------------- 
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -456,7 +455,7 @@ ContinueNext2:
                             Call pointPerPriceAdd("20220101", 94.2, 90.2, 78.4, 88.5, 92.6, 0)
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -467,10 +466,10 @@ ContinueNext2:
     Private Sub V10040245Conversion(ByVal svCon As OdbcConnection)
         Dim Li As Integer = 0
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -485,7 +484,7 @@ ContinueNext2:
                             Call sugaUAdd(svCon, "sugau20211201", "2021년 12월 1일 양방수가(변경)", lblInfo, Bar, chkName, chkBigup, "", False)
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -495,10 +494,10 @@ ContinueNext2:
     Private Sub V10040250Conversion(ByVal svCon As OdbcConnection)
         Dim Li As Integer = 0
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -510,7 +509,7 @@ ContinueNext2:
                             Call sugaUAdd(svCon, "sugau20211201_2", "2021년 12월 1일 양방수가(변경) 2차", lblInfo, Bar, chkName, chkBigup, "", False)
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub
@@ -520,10 +519,10 @@ ContinueNext2:
     Private Sub V10040280Conversion(ByVal svCon As OdbcConnection)
         Dim Li As Integer = 0
         With sprConvList.ActiveSheet
-            Dim lastCol As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For Li = 0 To lastCol
+            Dim lastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+            For Li = 0 To lastRow
                 If .Rows(Li).Visible = True Then
-                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext2
+                    If .Cells(Li, 0).Value = False Then GoTo ContinueNext
                     Dim svGb As String = .Cells(Li, 1).Value
                     .SetActiveCell(Li, 2)
                     Select Case Trim(svGb)
@@ -532,7 +531,7 @@ ContinueNext2:
                             Call sugaNAdd(svCon, "sugan20211201_3", "2021년 12월 1일 양방수가(신설) 3차", lblInfo, Bar, "")
                     End Select
                 End If
-ContinueNext2:
+ContinueNext:
             Next
         End With
     End Sub

@@ -16,7 +16,7 @@ Partial Public Class frmVersionConversion
     Private Sub V10050120Conversion(ByVal svCon As OdbcConnection)
         '양방수가 추가
         Dim i As Integer = 0
-        Dim sVer As String
+        Dim sSeqNo As String
 
         Dim sh As SheetView = sprConvList.ActiveSheet
         ' An empty sheet gives -1 here, so the loop body never runs.
@@ -29,11 +29,11 @@ Partial Public Class frmVersionConversion
             ElseIf sh.Cells(i, 0).Value = False Then
             Else
                 ' Trim lets a code with stray spaces still match its Case.
-                sVer = sh.Cells(i, 1).Value
+                sSeqNo = sh.Cells(i, 1).Value
                 ' Moving the active cell to the running row lets the user see which item is in
                 ' progress.
                 sh.SetActiveCell(i, 2)
-                Select Case Trim(sVer)
+                Select Case Trim(sSeqNo)
                     Case "01"                                           'sugan20220727 테이블에 추가
                         Lbl.Text = "2022년 7월 27일 양방수가(신설) 업데이트..."
                         Call sugaNAdd(svCon, "sugan20220727", "2022년 7월 27일 양방수가(신설)", lblInfo, Bar, "")
@@ -50,7 +50,7 @@ Partial Public Class frmVersionConversion
     ''' </summary>
     Private Sub V10050140Conversion(ByVal svCon As OdbcConnection)
         Dim i As Integer = 0
-        Dim sVer As String
+        Dim sSeqNo As String
 
         Dim sh As SheetView = sprConvList.ActiveSheet
         Dim lastrow As Integer = sh.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
@@ -59,9 +59,9 @@ Partial Public Class frmVersionConversion
             If sh.Rows(i).Visible = False Then
             ElseIf sh.Cells(i, 0).Value = False Then
             Else
-                sVer = sh.Cells(i, 1).Value
+                sSeqNo = sh.Cells(i, 1).Value
                 sh.SetActiveCell(i, 2)
-                Select Case Trim(sVer)
+                Select Case Trim(sSeqNo)
                     Case "01"                                           'sugad20220801 테이블에 추가
                         Lbl.Text = "2022년 8월 1일 양방수가(삭제) 업데이트..."
                         Call sugaDAdd(svCon, "sugad20220801", "2022년 8월 1일 양방수가(삭제)", lblInfo, Bar, False)
@@ -81,7 +81,7 @@ Partial Public Class frmVersionConversion
     End Sub
     Private Sub V10050150Conversion(ByVal svCon As OdbcConnection)
         Dim i As Integer = 0
-        Dim sVer As String
+        Dim sSeqNo As String
 
         Dim sh As SheetView = sprConvList.ActiveSheet
         Dim lastrow As Integer = sh.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
@@ -90,9 +90,9 @@ Partial Public Class frmVersionConversion
             If sh.Rows(i).Visible = False Then
             ElseIf sh.Cells(i, 0).Value = False Then
             Else
-                sVer = sh.Cells(i, 1).Value
+                sSeqNo = sh.Cells(i, 1).Value
                 sh.SetActiveCell(i, 2)
-                Select Case Trim(sVer)
+                Select Case Trim(sSeqNo)
                     Case "01"                                           'sugan20220801_2 테이블에 추가
                         Lbl.Text = "2022년 8월 1일 양방수가(신설) 2차 업데이트..."
                         Call sugaNAdd(svCon, "sugan20220801_2", "2022년 8월 1일 양방수가(신설) 2차", lblInfo, Bar, "")
@@ -105,7 +105,7 @@ Partial Public Class frmVersionConversion
     End Sub
     Private Sub V10050170Conversion(ByVal svCon As OdbcConnection)
         Dim i As Integer = 0
-        Dim sVer As String
+        Dim sSeqNo As String
 
         Dim sh As SheetView = sprConvList.ActiveSheet
         Dim lastrow As Integer = sh.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
@@ -114,9 +114,9 @@ Partial Public Class frmVersionConversion
             If sh.Rows(i).Visible = False Then
             ElseIf sh.Cells(i, 0).Value = False Then
             Else
-                sVer = sh.Cells(i, 1).Value
+                sSeqNo = sh.Cells(i, 1).Value
                 sh.SetActiveCell(i, 2)
-                Select Case Trim(sVer)
+                Select Case Trim(sSeqNo)
                     Case "01"                                           'sugan20220801_3 테이블에 추가
                         Lbl.Text = "2022년 8월 1일 양방수가(신설) 3차 업데이트..."
                         Call sugaNAdd(svCon, "sugan20220801_3", "2022년 8월 1일 양방수가(신설) 3차", lblInfo, Bar, "")
@@ -133,7 +133,7 @@ Partial Public Class frmVersionConversion
     ''' </summary>
     Private Sub V10050240Conversion(ByVal svCon As OdbcConnection)
         Dim i As Integer = 0
-        Dim sVer As String
+        Dim sSeqNo As String
 
         Call HerbsMedCreate(WSREC.DBDir, "herbsmed")
         Call HerbsMedBasisCreate(WSREC.DBDir, "herbsmedbasis")
@@ -146,9 +146,9 @@ Partial Public Class frmVersionConversion
             If sh.Rows(i).Visible = False Then
             ElseIf sh.Cells(i, 0).Value = False Then
             Else
-                sVer = sh.Cells(i, 1).Value
+                sSeqNo = sh.Cells(i, 1).Value
                 sh.SetActiveCell(i, 2)
-                Select Case Trim(sVer)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "한방첩약 시범사업 테이블1 업데이트..."
                         ' Each fill targets one of the tables created above. An unticked item
@@ -173,7 +173,7 @@ Partial Public Class frmVersionConversion
     End Sub
     Private Sub V10050260Conversion(ByVal svCon As OdbcConnection)
         Dim i As Integer = 0
-        Dim sVer As String
+        Dim sSeqNo As String
 
         Dim sh As SheetView = sprConvList.ActiveSheet
         Dim lastrow As Integer = sh.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
@@ -182,9 +182,9 @@ Partial Public Class frmVersionConversion
             If sh.Rows(i).Visible = False Then
             ElseIf sh.Cells(i, 0).Value = False Then
             Else
-                sVer = sh.Cells(i, 1).Value
+                sSeqNo = sh.Cells(i, 1).Value
                 sh.SetActiveCell(i, 2)
-                Select Case Trim(sVer)
+                Select Case Trim(sSeqNo)
                     Case "01"                                           'sugan20220829 테이블에 추가
                         Lbl.Text = "2022년 8월 29일 양방수가(신설) 업데이트..."
                         Call sugaNAdd(svCon, "sugan20220829", "2022년 8월 29일 양방수가(신설)", lblInfo, Bar, "")
@@ -202,7 +202,7 @@ Partial Public Class frmVersionConversion
     ''' </summary>
     Private Sub V10050280Conversion(ByVal svCon As OdbcConnection)
         Dim i As Integer = 0
-        Dim sVer As String
+        Dim sSeqNo As String
 
         ' Drops and creates go through WSREC.DBDir, while the fills below use svCon.
         Call dropTable(WSREC.DBDir, "herbsmed")
@@ -220,9 +220,9 @@ Partial Public Class frmVersionConversion
             If sh.Rows(i).Visible = False Then
             ElseIf sh.Cells(i, 0).Value = False Then
             Else
-                sVer = sh.Cells(i, 1).Value
+                sSeqNo = sh.Cells(i, 1).Value
                 sh.SetActiveCell(i, 2)
-                Select Case Trim(sVer)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "한방첩약 시범사업 테이블1 업데이트..."
                         Call tableDataAddODBC(svCon, "herbsmed", "한방첩약 시범사업 테이블1", lblInfo, Bar, "")
@@ -244,7 +244,7 @@ Partial Public Class frmVersionConversion
     End Sub
     Private Sub V10050290Conversion(ByVal svCon As OdbcConnection)
         Dim i As Integer = 0
-        Dim sVer As String
+        Dim sSeqNo As String
 
         Dim sh As SheetView = sprConvList.ActiveSheet
         Dim lastrow As Integer = sh.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
@@ -253,9 +253,9 @@ Partial Public Class frmVersionConversion
             If sh.Rows(i).Visible = False Then
             ElseIf sh.Cells(i, 0).Value = False Then
             Else
-                sVer = sh.Cells(i, 1).Value
+                sSeqNo = sh.Cells(i, 1).Value
                 sh.SetActiveCell(i, 2)
-                Select Case Trim(sVer)
+                Select Case Trim(sSeqNo)
                     Case "01"                                           'sugad20220901 테이블에 추가
                         Lbl.Text = "2022년 9월 1일 양방수가(삭제) 업데이트..."
                         Call sugaDAdd(svCon, "sugad20220901", "2022년 9월 1일 양방수가(삭제)", lblInfo, Bar, False)
@@ -277,7 +277,7 @@ Partial Public Class frmVersionConversion
     ''' </summary>
     Private Sub V10050380Conversion(ByVal svCon As OdbcConnection)
         Dim i As Integer = 0
-        Dim sVer As String
+        Dim sSeqNo As String
 
         Call dropTable(WSREC.DBDir, "herbsmed")
         Call dropTable(WSREC.DBDir, "herbsmedbasis")
@@ -294,9 +294,9 @@ Partial Public Class frmVersionConversion
             If sh.Rows(i).Visible = False Then
             ElseIf sh.Cells(i, 0).Value = False Then
             Else
-                sVer = sh.Cells(i, 1).Value
+                sSeqNo = sh.Cells(i, 1).Value
                 sh.SetActiveCell(i, 2)
-                Select Case Trim(sVer)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "2022년 10월 1일 한방수가(변경) 업데이트..."
                         ' The herbal change routine takes chkName but not chkBigup.
@@ -329,7 +329,7 @@ Partial Public Class frmVersionConversion
     End Sub
     Private Sub V10050470Conversion(ByVal svCon As OdbcConnection)
         Dim i As Integer = 0
-        Dim sVer As String
+        Dim sSeqNo As String
 
         Dim sh As SheetView = sprConvList.ActiveSheet
         Dim lastrow As Integer = sh.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
@@ -338,9 +338,9 @@ Partial Public Class frmVersionConversion
             If sh.Rows(i).Visible = False Then
             ElseIf sh.Cells(i, 0).Value = False Then
             Else
-                sVer = sh.Cells(i, 1).Value
+                sSeqNo = sh.Cells(i, 1).Value
                 sh.SetActiveCell(i, 2)
-                Select Case Trim(sVer)
+                Select Case Trim(sSeqNo)
                     Case "01"                                           'sugan20221101 테이블에 추가
                         Lbl.Text = "2022년 11월 1일 양방수가(신설) 업데이트..."
                         Call sugaNAdd(svCon, "sugan20221101", "2022년 11월 1일 양방수가(신설)", lblInfo, Bar, "")
@@ -352,7 +352,7 @@ Partial Public Class frmVersionConversion
     End Sub
     Private Sub V10050600Conversion(ByVal svCon As OdbcConnection)
         Dim i As Integer = 0
-        Dim sVer As String
+        Dim sSeqNo As String
 
         Dim sh As SheetView = sprConvList.ActiveSheet
         Dim lastrow As Integer = sh.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
@@ -361,9 +361,9 @@ Partial Public Class frmVersionConversion
             If sh.Rows(i).Visible = False Then
             ElseIf sh.Cells(i, 0).Value = False Then
             Else
-                sVer = sh.Cells(i, 1).Value
+                sSeqNo = sh.Cells(i, 1).Value
                 sh.SetActiveCell(i, 2)
-                Select Case Trim(sVer)
+                Select Case Trim(sSeqNo)
                     Case "01"                                           'sugad20221201 테이블에 추가
                         Lbl.Text = "2022년 12월 1일 양방수가(삭제) 업데이트..."
                         Call sugaDAdd(svCon, "sugad20221201", "2022년 12월 1일 양방수가(삭제)", lblInfo, Bar, False)
@@ -380,7 +380,7 @@ Partial Public Class frmVersionConversion
     End Sub
     Private Sub V10050610Conversion(ByVal svCon As OdbcConnection)
         Dim i As Integer = 0
-        Dim sVer As String
+        Dim sSeqNo As String
 
         Dim sh As SheetView = sprConvList.ActiveSheet
         Dim lastrow As Integer = sh.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
@@ -389,9 +389,9 @@ Partial Public Class frmVersionConversion
             If sh.Rows(i).Visible = False Then
             ElseIf sh.Cells(i, 0).Value = False Then
             Else
-                sVer = sh.Cells(i, 1).Value
+                sSeqNo = sh.Cells(i, 1).Value
                 sh.SetActiveCell(i, 2)
-                Select Case Trim(sVer)
+                Select Case Trim(sSeqNo)
                     Case "01"                                           'sugan20221201_2 테이블에 추가
                         Lbl.Text = "2022년 12월 1일 양방수가(신설) 2차 업데이트..."
                         Call sugaNAdd(svCon, "sugan20221201_2", "2022년 12월 1일 양방수가(신설) 2차", lblInfo, Bar, "")
@@ -403,7 +403,7 @@ Partial Public Class frmVersionConversion
     End Sub
     Private Sub V10050680Conversion(ByVal svCon As OdbcConnection)
         Dim i As Integer = 0
-        Dim sVer As String
+        Dim sSeqNo As String
 
         Dim sh As SheetView = sprConvList.ActiveSheet
         Dim lastrow As Integer = sh.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
@@ -412,9 +412,9 @@ Partial Public Class frmVersionConversion
             If sh.Rows(i).Visible = False Then
             ElseIf sh.Cells(i, 0).Value = False Then
             Else
-                sVer = sh.Cells(i, 1).Value
+                sSeqNo = sh.Cells(i, 1).Value
                 sh.SetActiveCell(i, 2)
-                Select Case Trim(sVer)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "2023년 점수당단가 업데이트..."
                         ' This item takes no connection, unlike every other item in these steps.
@@ -433,7 +433,7 @@ Partial Public Class frmVersionConversion
     ''' </summary>
     Private Sub V10050730Conversion(ByVal svCon As OdbcConnection)
         Dim i As Integer = 0
-        Dim sVer As String
+        Dim sSeqNo As String
 
         Dim sh As SheetView = sprConvList.ActiveSheet
         Dim lastrow As Integer = sh.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
@@ -442,9 +442,9 @@ Partial Public Class frmVersionConversion
             If sh.Rows(i).Visible = False Then
             ElseIf sh.Cells(i, 0).Value = False Then
             Else
-                sVer = sh.Cells(i, 1).Value
+                sSeqNo = sh.Cells(i, 1).Value
                 sh.SetActiveCell(i, 2)
-                Select Case Trim(sVer)
+                Select Case Trim(sSeqNo)
                     Case "01"                                           'sugad20221222 테이블에 추가
                         Lbl.Text = "2022년 12월 22일 양방수가(삭제) 업데이트..."
                         Call sugaDAdd(svCon, "sugad20221222", "2022년 12월 22일 양방수가(삭제)", lblInfo, Bar, False)

@@ -22,10 +22,10 @@ Partial Public Class frmVersionConversion
         Ss1 = sprConvList.ActiveSheet
         ' GetLastNonEmptyRow returns -1 on an empty sheet, so the loop body never runs and nothing
         ' is loaded.
-        Dim stRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+        Dim lastRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
         row = 0
-        For row = 0 To stRow
+        For row = 0 To lastRow
             ' Hidden rows are skipped even when their tick is set.
             If Ss1.Rows(row).Visible = True Then
                 ' The check cell is compared late-bound, so an empty cell (Nothing) counts as
@@ -100,10 +100,10 @@ Partial Public Class frmVersionConversion
         Dim Ss1 As FarPoint.Win.Spread.SheetView
 
         Ss1 = sprConvList.ActiveSheet
-        Dim stRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+        Dim lastRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
         row = 0
-        For row = 0 To stRow
+        For row = 0 To lastRow
             If Ss1.Rows(row).Visible = True Then
                 If Ss1.Cells(row, 0).Value <> False Then
                     Dim strJub As String = Ss1.Cells(row, 1).Value
@@ -141,10 +141,10 @@ Partial Public Class frmVersionConversion
         Dim Ss1 As FarPoint.Win.Spread.SheetView
 
         Ss1 = sprConvList.ActiveSheet
-        Dim stRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+        Dim lastRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
         row = 0
-        For row = 0 To stRow
+        For row = 0 To lastRow
             If Ss1.Rows(row).Visible = True Then
                 If Ss1.Cells(row, 0).Value <> False Then
                     Dim strJub As String = Ss1.Cells(row, 1).Value
@@ -177,10 +177,10 @@ Partial Public Class frmVersionConversion
         Dim Ss1 As FarPoint.Win.Spread.SheetView
 
         Ss1 = sprConvList.ActiveSheet
-        Dim stRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+        Dim lastRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
         row = 0
-        For row = 0 To stRow
+        For row = 0 To lastRow
             If Ss1.Rows(row).Visible = True Then
                 If Ss1.Cells(row, 0).Value <> False Then
                     Dim strJub As String = Ss1.Cells(row, 1).Value
@@ -207,10 +207,10 @@ Partial Public Class frmVersionConversion
         Dim Ss1 As FarPoint.Win.Spread.SheetView
 
         Ss1 = sprConvList.ActiveSheet
-        Dim stRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+        Dim lastRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
         row = 0
-        For row = 0 To stRow
+        For row = 0 To lastRow
             If Ss1.Rows(row).Visible = True Then
                 If Ss1.Cells(row, 0).Value <> False Then
                     Dim strJub As String = Ss1.Cells(row, 1).Value
@@ -256,10 +256,10 @@ Partial Public Class frmVersionConversion
         Dim Ss1 As FarPoint.Win.Spread.SheetView
 
         Ss1 = sprConvList.ActiveSheet
-        Dim stRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+        Dim lastRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
         row = 0
-        For row = 0 To stRow
+        For row = 0 To lastRow
             If Ss1.Rows(row).Visible = True Then
                 If Ss1.Cells(row, 0).Value <> False Then
                     Dim strJub As String = Ss1.Cells(row, 1).Value
@@ -291,10 +291,10 @@ Partial Public Class frmVersionConversion
         Dim Ss1 As FarPoint.Win.Spread.SheetView
 
         Ss1 = sprConvList.ActiveSheet
-        Dim stRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+        Dim lastRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
         row = 0
-        For row = 0 To stRow
+        For row = 0 To lastRow
             If Ss1.Rows(row).Visible = True Then
                 If Ss1.Cells(row, 0).Value <> False Then
                     Dim strJub As String = Ss1.Cells(row, 1).Value
@@ -331,10 +331,10 @@ Partial Public Class frmVersionConversion
         ktTableInsert("kt", "0851", "수술수기료(소아가산변경)", "", "")
 
         Ss1 = sprConvList.ActiveSheet
-        Dim stRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+        Dim lastRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
         row = 0
-        For row = 0 To stRow
+        For row = 0 To lastRow
             If Ss1.Rows(row).Visible = True Then
                 If Ss1.Cells(row, 0).Value <> False Then
                     Dim strJub As String = Ss1.Cells(row, 1).Value
@@ -362,10 +362,10 @@ Partial Public Class frmVersionConversion
         Dim Ss1 As FarPoint.Win.Spread.SheetView
 
         Ss1 = sprConvList.ActiveSheet
-        Dim stRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+        Dim lastRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
         row = 0
-        For row = 0 To stRow
+        For row = 0 To lastRow
             If Ss1.Rows(row).Visible = True Then
                 If Ss1.Cells(row, 0).Value <> False Then
                     Dim strJub As String = Ss1.Cells(row, 1).Value
@@ -398,10 +398,10 @@ Partial Public Class frmVersionConversion
         Dim Ss1 As FarPoint.Win.Spread.SheetView
 
         Ss1 = sprConvList.ActiveSheet
-        Dim stRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+        Dim lastRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
         row = 0
-        For row = 0 To stRow
+        For row = 0 To lastRow
             If Ss1.Rows(row).Visible = True Then
                 If Ss1.Cells(row, 0).Value <> False Then
                     Dim strJub As String = Ss1.Cells(row, 1).Value
@@ -433,10 +433,10 @@ Partial Public Class frmVersionConversion
         Dim Ss1 As FarPoint.Win.Spread.SheetView
 
         Ss1 = sprConvList.ActiveSheet
-        Dim stRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+        Dim lastRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
         row = 0
-        For row = 0 To stRow
+        For row = 0 To lastRow
             If Ss1.Rows(row).Visible = True Then
                 If Ss1.Cells(row, 0).Value <> False Then
                     Dim strJub As String = Ss1.Cells(row, 1).Value
@@ -467,10 +467,10 @@ Partial Public Class frmVersionConversion
         Dim Ss1 As FarPoint.Win.Spread.SheetView
 
         Ss1 = sprConvList.ActiveSheet
-        Dim stRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+        Dim lastRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
         row = 0
-        For row = 0 To stRow
+        For row = 0 To lastRow
             If Ss1.Rows(row).Visible = True Then
                 If Ss1.Cells(row, 0).Value <> False Then
                     Dim strJub As String = Ss1.Cells(row, 1).Value
@@ -517,10 +517,10 @@ Partial Public Class frmVersionConversion
         Dim Ss1 As FarPoint.Win.Spread.SheetView
 
         Ss1 = sprConvList.ActiveSheet
-        Dim stRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+        Dim lastRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
         row = 0
-        For row = 0 To stRow
+        For row = 0 To lastRow
             If Ss1.Rows(row).Visible = True Then
                 If Ss1.Cells(row, 0).Value <> False Then
                     Dim strJub As String = Ss1.Cells(row, 1).Value
@@ -553,10 +553,10 @@ Partial Public Class frmVersionConversion
         If WSREC.HanbangYn = True Then ktTableInsert("hkt", "0179", "비대면진료 시범사업", "", "")
 
         Ss1 = sprConvList.ActiveSheet
-        Dim stRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+        Dim lastRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
         row = 0
-        For row = 0 To stRow
+        For row = 0 To lastRow
             If Ss1.Rows(row).Visible = True Then
                 If Ss1.Cells(row, 0).Value <> False Then
                     Dim strJub As String = Ss1.Cells(row, 1).Value
@@ -604,10 +604,10 @@ Partial Public Class frmVersionConversion
         Dim Ss1 As FarPoint.Win.Spread.SheetView
 
         Ss1 = sprConvList.ActiveSheet
-        Dim stRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
+        Dim lastRow As Integer = Ss1.GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
         row = 0
-        For row = 0 To stRow
+        For row = 0 To lastRow
             If Ss1.Rows(row).Visible = True Then
                 If Ss1.Cells(row, 0).Value <> False Then
                     Dim strJub As String = Ss1.Cells(row, 1).Value

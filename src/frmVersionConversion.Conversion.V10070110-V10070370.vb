@@ -11,10 +11,10 @@ Partial Public Class frmVersionConversion
     ''' </summary>
     Private Sub V10070110Conversion(svCon As OdbcConnection)
         Dim j As Integer = 0
-        Dim T As String = " DELETE FROM medilist "
-        T = T & " WHERE ml_index = '7' "
-        T = T & " AND ml_sungbun IN ( 'COP', 'EAT' ) "
-        My_EXECUTE(myCon, T, WSREC.DBDir)
+        Dim sSql As String = " DELETE FROM medilist "
+        sSql = sSql & " WHERE ml_index = '7' "
+        sSql = sSql & " AND ml_sungbun IN ( 'COP', 'EAT' ) "
+        My_EXECUTE(myCon, sSql, WSREC.DBDir)
 
         With sprConvList.ActiveSheet
             ' Rows past EndRow are never visited.
@@ -78,10 +78,10 @@ Partial Public Class frmVersionConversion
     ''' </summary>
     Private Sub V10070120Conversion(svCon As OdbcConnection)
         Dim j As Integer = 0
-        Dim T As String = " DELETE FROM medilist "
-        T = T & " WHERE ml_index = '7' "
-        T = T & " AND ml_sungbun IN ( 'COP', 'EAT' ) "
-        My_EXECUTE(myCon, T, WSREC.DBDir)
+        Dim sSql As String = " DELETE FROM medilist "
+        sSql = sSql & " WHERE ml_index = '7' "
+        sSql = sSql & " AND ml_sungbun IN ( 'COP', 'EAT' ) "
+        My_EXECUTE(myCon, sSql, WSREC.DBDir)
 
         With sprConvList.ActiveSheet
             Dim EndRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)

@@ -32,14 +32,14 @@ Partial Public Class frmVersionConversion
 
                 ' Column 1 holds the step code. Trim lets padded codes still match, and Trim of an
                 ' empty value gives "", which matches no Case.
-                Dim sVerNo As String = mySpr.Cells(intRow, 1).Value
+                Dim sSeqNo As String = mySpr.Cells(intRow, 1).Value
                 ' Moves the active cell to column 2 of the running row, so the grid points at the
                 ' step in progress.
                 mySpr.SetActiveCell(intRow, 2)
 
                 ' Step codes only have meaning inside this method; "01" is a different update in
                 ' each version method. A code with no matching Case is silently ignored.
-                Select Case Trim(sVerNo)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         ' Lbl names the step before the call; lblInfo and Bar are handed to the
                         ' update for its own progress output.
@@ -75,10 +75,10 @@ Partial Public Class frmVersionConversion
                     Continue For
                 End If
 
-                Dim sVerNo As String = mySpr.Cells(intRow, 1).Value
+                Dim sSeqNo As String = mySpr.Cells(intRow, 1).Value
                 mySpr.SetActiveCell(intRow, 2)
 
-                Select Case Trim(sVerNo)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "2024년 3월 27일 한방수가(신설) 업데이트..."
                         ' Herbal new fee codes go through hSugaNAdd, not sugaNAdd.
@@ -117,10 +117,10 @@ Partial Public Class frmVersionConversion
                     Continue For
                 End If
 
-                Dim sVerNo As String = mySpr.Cells(intRow, 1).Value
+                Dim sSeqNo As String = mySpr.Cells(intRow, 1).Value
                 mySpr.SetActiveCell(intRow, 2)
 
-                Select Case Trim(sVerNo)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "2024년 4월 1일 양방수가(신설) 업데이트..."
                         sugaNAdd(svCon, "sugan20240401", "2024년 4월 1일 양방수가(신설)", lblInfo, Bar, "")
@@ -149,10 +149,10 @@ Partial Public Class frmVersionConversion
                     Continue For
                 End If
 
-                Dim sVerNo As String = mySpr.Cells(intRow, 1).Value
+                Dim sSeqNo As String = mySpr.Cells(intRow, 1).Value
                 mySpr.SetActiveCell(intRow, 2)
 
-                Select Case Trim(sVerNo)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "2024년 4월 1일 한약제 업데이트..."
                         ' hYakjaeAdd takes no check box, so no user choice affects this load.
@@ -204,10 +204,10 @@ Partial Public Class frmVersionConversion
                     Continue For
                 End If
 
-                Dim sVerNo As String = mySpr.Cells(intRow, 1).Value
+                Dim sSeqNo As String = mySpr.Cells(intRow, 1).Value
                 mySpr.SetActiveCell(intRow, 2)
 
-                Select Case Trim(sVerNo)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "2024년 4월 17일 양방수가(신설) 업데이트..."
                         sugaNAdd(svCon, "sugan20240417", "2024년 4월 17일 양방수가(신설)", lblInfo, Bar, "")
@@ -261,10 +261,10 @@ Partial Public Class frmVersionConversion
                     Continue For
                 End If
 
-                Dim sVerNo As String = mySpr.Cells(intRow, 1).Value
+                Dim sSeqNo As String = mySpr.Cells(intRow, 1).Value
                 mySpr.SetActiveCell(intRow, 2)
 
-                Select Case Trim(sVerNo)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "2024년 4월 29일 한방수가(변경) 업데이트..."
                         hSugaUAdd(svCon, "hsugau20240429", "2024년 4월 29일 한방수가(변경)", lblInfo, Bar, chkName)
@@ -298,10 +298,10 @@ Partial Public Class frmVersionConversion
                     Continue For
                 End If
 
-                Dim sVerNo As String = mySpr.Cells(intRow, 1).Value
+                Dim sSeqNo As String = mySpr.Cells(intRow, 1).Value
                 mySpr.SetActiveCell(intRow, 2)
 
-                Select Case Trim(sVerNo)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "건강보험 한방첩약 첩약세부약제코드 업데이트..."
                         ' Same source and target tables as step 07 of V10070700Conversion, but
@@ -329,10 +329,10 @@ Partial Public Class frmVersionConversion
                     Continue For
                 End If
 
-                Dim sVerNo As String = mySpr.Cells(intRow, 1).Value
+                Dim sSeqNo As String = mySpr.Cells(intRow, 1).Value
                 mySpr.SetActiveCell(intRow, 2)
 
-                Select Case Trim(sVerNo)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "2024년 5월 1일 양방수가(삭제) 2차 업데이트..."
                         ' The _2 source tables are distinct from the first batch's tables read in
@@ -365,10 +365,10 @@ Partial Public Class frmVersionConversion
                     Continue For
                 End If
 
-                Dim sVerNo As String = mySpr.Cells(intRow, 1).Value
+                Dim sSeqNo As String = mySpr.Cells(intRow, 1).Value
                 mySpr.SetActiveCell(intRow, 2)
 
-                Select Case Trim(sVerNo)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "2024년 6월 1일 한방첩약약재 제품코드 업데이트..."
                         tableDataAddODBCNew(svCon, "herbsmedbasis20240601", "2024년 6월 1일 한방첩약약재 제품코드", lblInfo, Bar, "herbsmedbasis", False)
@@ -402,10 +402,10 @@ Partial Public Class frmVersionConversion
                     Continue For
                 End If
 
-                Dim sVerNo As String = mySpr.Cells(intRow, 1).Value
+                Dim sSeqNo As String = mySpr.Cells(intRow, 1).Value
                 mySpr.SetActiveCell(intRow, 2)
 
-                Select Case Trim(sVerNo)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "2024년 6월 1일 한약제제 업데이트..."
                         ' hYakgaAdd reads chkName but not chkBigup.
@@ -431,10 +431,10 @@ Partial Public Class frmVersionConversion
                     Continue For
                 End If
 
-                Dim sVerNo As String = mySpr.Cells(intRow, 1).Value
+                Dim sSeqNo As String = mySpr.Cells(intRow, 1).Value
                 mySpr.SetActiveCell(intRow, 2)
 
-                Select Case Trim(sVerNo)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "2024년 7월 1일 양방수가(삭제) 업데이트..."
                         sugaDAdd(svCon, "sugad20240701", "2024년 7월 1일 양방수가(삭제)", lblInfo, Bar, False)
@@ -465,10 +465,10 @@ Partial Public Class frmVersionConversion
                     Continue For
                 End If
 
-                Dim sVerNo As String = mySpr.Cells(intRow, 1).Value
+                Dim sSeqNo As String = mySpr.Cells(intRow, 1).Value
                 mySpr.SetActiveCell(intRow, 2)
 
-                Select Case Trim(sVerNo)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "2024년 7월 1일 한방첩약약재 제품코드 업데이트..."
                         tableDataAddODBCNew(svCon, "herbsmedbasis20240701", "2024년 7월 1일 한방첩약약재 제품코드", lblInfo, Bar, "herbsmedbasis", False)
@@ -497,10 +497,10 @@ Partial Public Class frmVersionConversion
                     Continue For
                 End If
 
-                Dim sVerNo As String = mySpr.Cells(intRow, 1).Value
+                Dim sSeqNo As String = mySpr.Cells(intRow, 1).Value
                 mySpr.SetActiveCell(intRow, 2)
 
-                Select Case Trim(sVerNo)
+                Select Case Trim(sSeqNo)
                     Case "01"
                         Lbl.Text = "2024년 7월 6일 양방수가(신설) 업데이트..."
                         sugaNAdd(svCon, "sugan20240706", "2024년 7월 6일 양방수가(신설)", lblInfo, Bar, "")

@@ -12,7 +12,7 @@ Partial Public Class frmVersionConversion
     ''' top to bottom, so the work runs in grid row order rather than in the order of the Case list.
     ''' </summary>
     Private Sub V10080550Conversion(ByVal svCon As OdbcConnection)
-        Dim nCount As Integer = 0
+        Dim nRow As Integer = 0
         ' These inserts come before the row loop and run on every call, even when no row is
         ' ticked.
         ktTableInsert("kt", "0115", "초진-토요가산", "", "")
@@ -27,24 +27,24 @@ Partial Public Class frmVersionConversion
             ' If no cell holds data this index is negative and the loop body never runs.
             Dim nEndRow As Integer = .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
 
-            nCount = 0
+            nRow = 0
             ' The bound is inclusive. For example, with data in rows 0 to 4, nEndRow is 4 and five
             ' rows are examined.
-            While nCount <= nEndRow
+            While nRow <= nEndRow
                 ' Hidden rows are passed over even when their tick box is set.
-                If .Rows(nCount).Visible = True Then
+                If .Rows(nRow).Visible = True Then
                     ' An empty tick cell compares equal to False here, so unset rows are skipped
                     ' as well. The jump lands on the increment, so skipped rows still advance the
                     ' index.
-                    If .Cells(nCount, 0).Value = False Then GoTo nextExcel
+                    If .Cells(nRow, 0).Value = False Then GoTo nextRow
                     ' Column 1 holds the step code. Trim lets padded codes still match, and a code
                     ' with no matching Case does nothing.
-                    Dim sUpGubun As String = .Cells(nCount, 1).Value
+                    Dim sUpGubun As String = .Cells(nRow, 1).Value
                     Dim sTitle As String
 
                     ' Moves the active cell to the row being processed so the user can see which
                     ' step is running.
-                    .SetActiveCell(nCount, 2)
+                    .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
                         Case "01"
                             Lbl.Text = "2025년 1월 1일 약국수가(변경) 업데이트..."
@@ -70,8 +70,8 @@ Partial Public Class frmVersionConversion
                 End If
 ' This label must stay inside the While. Every path, including the skip, has to reach the
 ' increment, or the loop would never end.
-nextExcel:
-                nCount += 1
+nextRow:
+                nRow += 1
             End While
         End With
     End Sub
@@ -80,19 +80,19 @@ nextExcel:
     ''' call, whatever is ticked.
     ''' </summary>
     Private Sub V10080580Conversion(ByVal svCon As OdbcConnection)
-        Dim nCount As Integer = 0
+        Dim nRow As Integer = 0
         ktTableInsert("kt", "1607", "심장혈관흉부외과", "", "")
         With sprConvList.ActiveSheet
             Dim nEndRow As Integer = .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
 
-            nCount = 0
-            While nCount <= nEndRow
-                If .Rows(nCount).Visible = True Then
-                    If .Cells(nCount, 0).Value = False Then GoTo nextExcel
-                    Dim sUpGubun As String = .Cells(nCount, 1).Value
+            nRow = 0
+            While nRow <= nEndRow
+                If .Rows(nRow).Visible = True Then
+                    If .Cells(nRow, 0).Value = False Then GoTo nextRow
+                    Dim sUpGubun As String = .Cells(nRow, 1).Value
                     Dim sTitle As String
 
-                    .SetActiveCell(nCount, 2)
+                    .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
                         Case "01"
                             Lbl.Text = "2025년 공휴일 업데이트..."
@@ -103,8 +103,8 @@ nextExcel:
                     End Select
 
                 End If
-nextExcel:
-                nCount += 1
+nextRow:
+                nRow += 1
             End While
         End With
     End Sub
@@ -113,19 +113,19 @@ nextExcel:
     ''' changes nothing.
     ''' </summary>
     Private Sub V10080590Conversion(ByVal svCon As OdbcConnection)
-        Dim nCount As Integer = 0
+        Dim nRow As Integer = 0
 
         With sprConvList.ActiveSheet
             Dim nEndRow As Integer = .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
 
-            nCount = 0
-            While nCount <= nEndRow
-                If .Rows(nCount).Visible = True Then
-                    If .Cells(nCount, 0).Value = False Then GoTo nextExcel
-                    Dim sUpGubun As String = .Cells(nCount, 1).Value
+            nRow = 0
+            While nRow <= nEndRow
+                If .Rows(nRow).Visible = True Then
+                    If .Cells(nRow, 0).Value = False Then GoTo nextRow
+                    Dim sUpGubun As String = .Cells(nRow, 1).Value
                     Dim sTitle As String
 
-                    .SetActiveCell(nCount, 2)
+                    .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
                         Case "01"
                             Lbl.Text = "2025년 1월 1일 주진단불가 상병 업데이트..."
@@ -165,8 +165,8 @@ nextExcel:
                     End Select
 
                 End If
-nextExcel:
-                nCount += 1
+nextRow:
+                nRow += 1
             End While
         End With
     End Sub
@@ -176,19 +176,19 @@ nextExcel:
     ''' over each of them.
     ''' </summary>
     Private Sub V10080670Conversion(ByVal svCon As OdbcConnection)
-        Dim nCount As Integer = 0
+        Dim nRow As Integer = 0
 
         With sprConvList.ActiveSheet
             Dim nEndRow As Integer = .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
 
-            nCount = 0
-            While nCount <= nEndRow
-                If .Rows(nCount).Visible = True Then
-                    If .Cells(nCount, 0).Value = False Then GoTo nextExcel
-                    Dim sUpGubun As String = .Cells(nCount, 1).Value
+            nRow = 0
+            While nRow <= nEndRow
+                If .Rows(nRow).Visible = True Then
+                    If .Cells(nRow, 0).Value = False Then GoTo nextRow
+                    Dim sUpGubun As String = .Cells(nRow, 1).Value
                     Dim sTitle As String
 
-                    .SetActiveCell(nCount, 2)
+                    .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
                         Case "01"
                             Lbl.Text = "2025년 1월 25일 한방수가(신설) 업데이트..."
@@ -233,8 +233,8 @@ nextExcel:
                     End Select
 
                 End If
-nextExcel:
-                nCount += 1
+nextRow:
+                nRow += 1
             End While
         End With
     End Sub
@@ -242,19 +242,19 @@ nextExcel:
     ''' Cases 01 and 02 load the same tables as Cases 01 and 02 of V10080670Conversion.
     ''' </summary>
     Private Sub V10080680Conversion(ByVal svCon As OdbcConnection)
-        Dim nCount As Integer = 0
+        Dim nRow As Integer = 0
 
         With sprConvList.ActiveSheet
             Dim nEndRow As Integer = .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
 
-            nCount = 0
-            While nCount <= nEndRow
-                If .Rows(nCount).Visible = True Then
-                    If .Cells(nCount, 0).Value = False Then GoTo nextExcel
-                    Dim sUpGubun As String = .Cells(nCount, 1).Value
+            nRow = 0
+            While nRow <= nEndRow
+                If .Rows(nRow).Visible = True Then
+                    If .Cells(nRow, 0).Value = False Then GoTo nextRow
+                    Dim sUpGubun As String = .Cells(nRow, 1).Value
                     Dim sTitle As String
 
-                    .SetActiveCell(nCount, 2)
+                    .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
                         Case "01"
                             Lbl.Text = "2025년 1월 25일 한방수가(신설) 업데이트..."
@@ -265,8 +265,8 @@ nextExcel:
                     End Select
 
                 End If
-nextExcel:
-                nCount += 1
+nextRow:
+                nRow += 1
             End While
         End With
     End Sub
@@ -275,19 +275,19 @@ nextExcel:
     ''' tables.
     ''' </summary>
     Private Sub V10080690Conversion(ByVal svCon As OdbcConnection)
-        Dim nCount As Integer = 0
+        Dim nRow As Integer = 0
 
         With sprConvList.ActiveSheet
             Dim nEndRow As Integer = .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
 
-            nCount = 0
-            While nCount <= nEndRow
-                If .Rows(nCount).Visible = True Then
-                    If .Cells(nCount, 0).Value = False Then GoTo nextExcel
-                    Dim sUpGubun As String = .Cells(nCount, 1).Value
+            nRow = 0
+            While nRow <= nEndRow
+                If .Rows(nRow).Visible = True Then
+                    If .Cells(nRow, 0).Value = False Then GoTo nextRow
+                    Dim sUpGubun As String = .Cells(nRow, 1).Value
                     Dim sTitle As String
 
-                    .SetActiveCell(nCount, 2)
+                    .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
                         Case "01"
                             Lbl.Text = "2025년 2월 1일 한방수가(삭제) 업데이트..."
@@ -315,8 +315,8 @@ nextExcel:
                     End Select
 
                 End If
-nextExcel:
-                nCount += 1
+nextRow:
+                nRow += 1
             End While
         End With
     End Sub
@@ -325,19 +325,19 @@ nextExcel:
     ''' V10080590Conversion.
     ''' </summary>
     Private Sub V10080700Conversion(ByVal svCon As OdbcConnection)
-        Dim nCount As Integer = 0
+        Dim nRow As Integer = 0
 
         With sprConvList.ActiveSheet
             Dim nEndRow As Integer = .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
 
-            nCount = 0
-            While nCount <= nEndRow
-                If .Rows(nCount).Visible = True Then
-                    If .Cells(nCount, 0).Value = False Then GoTo nextExcel
-                    Dim sUpGubun As String = .Cells(nCount, 1).Value
+            nRow = 0
+            While nRow <= nEndRow
+                If .Rows(nRow).Visible = True Then
+                    If .Cells(nRow, 0).Value = False Then GoTo nextRow
+                    Dim sUpGubun As String = .Cells(nRow, 1).Value
                     Dim sTitle As String
 
-                    .SetActiveCell(nCount, 2)
+                    .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
                         Case "01"
                             Lbl.Text = "2025년 2월 1일 한방첩약약재 제품코드 업데이트..."
@@ -353,8 +353,8 @@ nextExcel:
                     End Select
 
                 End If
-nextExcel:
-                nCount += 1
+nextRow:
+                nRow += 1
             End While
         End With
     End Sub
@@ -363,19 +363,19 @@ nextExcel:
     ''' Only code 01 is handled; any other ticked row is passed over.
     ''' </summary>
     Private Sub V10080720Conversion(ByVal svCon As OdbcConnection)
-        Dim nCount As Integer = 0
+        Dim nRow As Integer = 0
 
         With sprConvList.ActiveSheet
             Dim nEndRow As Integer = .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
 
-            nCount = 0
-            While nCount <= nEndRow
-                If .Rows(nCount).Visible = True Then
-                    If .Cells(nCount, 0).Value = False Then GoTo nextExcel
-                    Dim sUpGubun As String = .Cells(nCount, 1).Value
+            nRow = 0
+            While nRow <= nEndRow
+                If .Rows(nRow).Visible = True Then
+                    If .Cells(nRow, 0).Value = False Then GoTo nextRow
+                    Dim sUpGubun As String = .Cells(nRow, 1).Value
                     Dim sTitle As String
 
-                    .SetActiveCell(nCount, 2)
+                    .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
                         Case "01"
                             Lbl.Text = "2025년 1월 1일 한방수가(변경) 단가 첫번째 업데이트..."
@@ -383,8 +383,8 @@ nextExcel:
                     End Select
 
                 End If
-nextExcel:
-                nCount += 1
+nextRow:
+                nRow += 1
             End While
         End With
     End Sub
@@ -393,19 +393,19 @@ nextExcel:
     ''' first only when their rows come first in the grid.
     ''' </summary>
     Private Sub V10080730Conversion(ByVal svCon As OdbcConnection)
-        Dim nCount As Integer = 0
+        Dim nRow As Integer = 0
 
         With sprConvList.ActiveSheet
             Dim nEndRow As Integer = .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
 
-            nCount = 0
-            While nCount <= nEndRow
-                If .Rows(nCount).Visible = True Then
-                    If .Cells(nCount, 0).Value = False Then GoTo nextExcel
-                    Dim sUpGubun As String = .Cells(nCount, 1).Value
+            nRow = 0
+            While nRow <= nEndRow
+                If .Rows(nRow).Visible = True Then
+                    If .Cells(nRow, 0).Value = False Then GoTo nextRow
+                    Dim sUpGubun As String = .Cells(nRow, 1).Value
                     Dim sTitle As String
 
-                    .SetActiveCell(nCount, 2)
+                    .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
                         Case "01"
                             Lbl.Text = "2025년 2월 6일 한방수가(삭제) 업데이트..."
@@ -420,8 +420,8 @@ nextExcel:
                     End Select
 
                 End If
-nextExcel:
-                nCount += 1
+nextRow:
+                nRow += 1
             End While
         End With
     End Sub
