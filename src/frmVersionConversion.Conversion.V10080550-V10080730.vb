@@ -40,7 +40,6 @@ Partial Public Class frmVersionConversion
                     ' Column 1 holds the step code. Trim lets padded codes still match, and a code
                     ' with no matching Case does nothing.
                     Dim sUpGubun As String = .Cells(nRow, 1).Value
-                    Dim sTitle As String
 
                     ' Moves the active cell to the row being processed so the user can see which
                     ' step is running.
@@ -90,7 +89,6 @@ nextRow:
                 If .Rows(nRow).Visible = True Then
                     If .Cells(nRow, 0).Value = False Then GoTo nextRow
                     Dim sUpGubun As String = .Cells(nRow, 1).Value
-                    Dim sTitle As String
 
                     .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
@@ -123,7 +121,6 @@ nextRow:
                 If .Rows(nRow).Visible = True Then
                     If .Cells(nRow, 0).Value = False Then GoTo nextRow
                     Dim sUpGubun As String = .Cells(nRow, 1).Value
-                    Dim sTitle As String
 
                     .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
@@ -186,7 +183,6 @@ nextRow:
                 If .Rows(nRow).Visible = True Then
                     If .Cells(nRow, 0).Value = False Then GoTo nextRow
                     Dim sUpGubun As String = .Cells(nRow, 1).Value
-                    Dim sTitle As String
 
                     .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
@@ -252,7 +248,6 @@ nextRow:
                 If .Rows(nRow).Visible = True Then
                     If .Cells(nRow, 0).Value = False Then GoTo nextRow
                     Dim sUpGubun As String = .Cells(nRow, 1).Value
-                    Dim sTitle As String
 
                     .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
@@ -285,7 +280,6 @@ nextRow:
                 If .Rows(nRow).Visible = True Then
                     If .Cells(nRow, 0).Value = False Then GoTo nextRow
                     Dim sUpGubun As String = .Cells(nRow, 1).Value
-                    Dim sTitle As String
 
                     .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
@@ -335,7 +329,6 @@ nextRow:
                 If .Rows(nRow).Visible = True Then
                     If .Cells(nRow, 0).Value = False Then GoTo nextRow
                     Dim sUpGubun As String = .Cells(nRow, 1).Value
-                    Dim sTitle As String
 
                     .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
@@ -373,7 +366,6 @@ nextRow:
                 If .Rows(nRow).Visible = True Then
                     If .Cells(nRow, 0).Value = False Then GoTo nextRow
                     Dim sUpGubun As String = .Cells(nRow, 1).Value
-                    Dim sTitle As String
 
                     .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
@@ -403,7 +395,6 @@ nextRow:
                 If .Rows(nRow).Visible = True Then
                     If .Cells(nRow, 0).Value = False Then GoTo nextRow
                     Dim sUpGubun As String = .Cells(nRow, 1).Value
-                    Dim sTitle As String
 
                     .SetActiveCell(nRow, 2)
                     Select Case Trim(sUpGubun)
