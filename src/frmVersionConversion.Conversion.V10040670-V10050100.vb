@@ -204,7 +204,7 @@ Partial Public Class frmVersionConversion
                     Select Case Trim(ConvType)
                         Case "01"
                             Lbl.Text = "2022년 4월 15일 한방수가(삭제) 업데이트..."
-                            hSugaDAdd(svCon, "hsugad20220415", "2022년 4월 15일 한방수가(삭제)", Me.lblInfo, Me.Bar, False)
+                            hsugaDAdd(svCon, "hsugad20220415", "2022년 4월 15일 한방수가(삭제)", Me.lblInfo, Me.Bar, False)
                         Case "02"
                             Lbl.Text = "2022년 4월 15일 한방수가(신설) 업데이트..."
                             hSugaNAdd(svCon, "hsugan20220415", "2022년 4월 15일 한방수가(신설)", Me.lblInfo, Me.Bar, "")
@@ -257,9 +257,9 @@ Partial Public Class frmVersionConversion
                     Select Case Trim(ConvType)
                         Case "01"
                             Lbl.Text = "2022년 4월 20일 DRG별도보상항목 업데이트..."
-                            ' medilistAdd takes no check boxes. It is the only DRG update in
+                            ' mediListAdd takes no check boxes. It is the only DRG update in
                             ' this file.
-                            medilistAdd(svCon, "medilist20220420", "2022년 4월 20일 DRG별도보상항목", Me.lblInfo, Me.Bar, "")
+                            mediListAdd(svCon, "medilist20220420", "2022년 4월 20일 DRG별도보상항목", Me.lblInfo, Me.Bar, "")
                     End Select
                 End If
             Next
@@ -350,8 +350,6 @@ Partial Public Class frmVersionConversion
                     Select Case Trim(ConvType)
                         Case "01"
                             Lbl.Text = "2022년 6월 6일 한방수가(삭제) 업데이트..."
-                            ' VB names are case-insensitive, so hsugaDAdd is the same routine
-                            ' as the hSugaDAdd called elsewhere.
                             hsugaDAdd(svCon, "hsugad20220606", "2022년 6월 6일 한방수가(삭제)", Me.lblInfo, Me.Bar, False)
                         Case "02"
                             Lbl.Text = "2022년 6월 6일 양방수가(삭제) 업데이트..."
