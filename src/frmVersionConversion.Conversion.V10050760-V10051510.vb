@@ -235,7 +235,7 @@ Partial Public Class frmVersionConversion
                         Case "04"
                             With Me
                                 .Lbl.Text = "2023년 01월 01일 중복상병 업데이트..."
-                                ' Unlike the call at 174, which passes "", this step passes a
+                                ' Unlike the call in V10050790Conversion, which passes "", this step passes a
                                 ' statement that deletes the vcodeinsk rows whose vis_gubun is
                                 ' '2'. What vCodeInSkAdd does with it is decided there.
                                 vCodeInSkAdd(svCon, "vcodeinsk_2_20230101", "2023년 01월 01일 중복상병", .lblInfo, .Bar, " DELETE FROM vcodeinsk WHERE vis_gubun = '2' ", False)

@@ -337,8 +337,6 @@ Partial Public Class frmVersionConversion
 
                         .SetActiveCell(i, 2)
 
-                        ' Unlike V10080250Conversion's neighbours, this method runs no insert or
-                        ' alter before the loop. Only the ticked rows change the database.
                         Select Case Trim(strBuCode)
                             Case "01"
                                 Lbl.Text = "2024년 10월 1일 한방첩약약재 제품코드 업데이트..."
