@@ -39,7 +39,7 @@ Partial Module modVersionConverio
 
         ' Older sources may lack su_delete. Without that column every row is updated and none is
         ' deleted.
-        If feieldExistFromDt(sdr, "su_delete") = True Then deleteExit = True
+        If fieldExistFromDt(sdr, "su_delete") = True Then deleteExit = True
 
         rowsCount = sdr.Rows.Count
 

@@ -148,7 +148,7 @@ Partial Module modVersionConverio
         End If
 
         ' Old tables without su_delete never delete; deleteFlag stays "0".
-        If feieldExistFromDt(dataDt, "su_delete") = True Then deleteCheck = True
+        If fieldExistFromDt(dataDt, "su_delete") = True Then deleteCheck = True
 
         maxCnt = dataDt.Rows.Count
 

@@ -133,7 +133,7 @@ Partial Module modVersionConverio
     ''' <summary>
     ''' Checks the DataTable's own column names, ignoring case, not the rows of a schema table.
     ''' </summary>
-    Private Function feieldExistFromDt(ByVal dT As DataTable, ByVal FieldName As String) As Boolean
+    Private Function fieldExistFromDt(ByVal dT As DataTable, ByVal FieldName As String) As Boolean
         Dim j As Integer = 0
         For j = 0 To dT.Columns.Count - 1
             If UCase(dT.Columns(j).ColumnName) = UCase(FieldName) Then Return True
