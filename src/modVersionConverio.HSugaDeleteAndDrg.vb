@@ -16,7 +16,7 @@ Partial Module modVersionConverio
 
         Dim etcf1 As String = ""
         Dim deleteFlag As String = "0"
-        Dim deleteExit As Boolean = False
+        Dim deleteCheck As Boolean = False
 
         lblInfo.Text = ""
         Bar.Value = 0
@@ -39,7 +39,7 @@ Partial Module modVersionConverio
 
         ' Older sources may lack su_delete. Without that column every row is updated and none is
         ' deleted.
-        If fieldExistFromDt(sdr, "su_delete") = True Then deleteExit = True
+        If fieldExistFromDt(sdr, "su_delete") = True Then deleteCheck = True
 
         rowsCount = sdr.Rows.Count
 
@@ -57,7 +57,7 @@ Partial Module modVersionConverio
 
             ' Reset on each row so a delete flag does not carry over to the next code.
             deleteFlag = 0
-            If deleteExit = True Then deleteFlag = Trim(dr!su_delete & "")
+            If deleteCheck = True Then deleteFlag = Trim(dr!su_delete & "")
 
             msgTxt = ""
             ' A notice is built only when messageAdd is set or su_add is "1", and su_bigo is not

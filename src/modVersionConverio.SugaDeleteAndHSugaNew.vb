@@ -19,8 +19,8 @@ Partial Module modVersionConverio
         Dim sSql As String = ""
         Dim jkR As New jkRecord
         Dim ysR As New ysRecord
-        Dim dDanga As Double = 0
-        Dim oDanga As Double = 0
+        Dim oldDanga As Double = 0
+        Dim newDanga As Double = 0
         Dim jCode As String = "", jCodeOne As String = ""
 
         jCodeOne = ""
@@ -53,29 +53,29 @@ Partial Module modVersionConverio
                     If Mid(ysR.Etc3, 16, 1) = "1" Then Continue For
 
                     ' A non-numeric stored price counts as 0, so any nonzero new price is written.
-                    dDanga = 0
-                    If IsNumerics(jkR.BoDanga) = True Then dDanga = CDbl(jkR.BoDanga)
+                    oldDanga = 0
+                    If IsNumerics(jkR.BoDanga) = True Then oldDanga = CDbl(jkR.BoDanga)
 
-                    oDanga = getDanga(suR, ysR.Yakgu, ysR.Etc4)
+                    newDanga = getDanga(suR, ysR.Yakgu, ysR.Etc4)
 
                     ' Removes the pctPlus markup, except when the 8th character of the code is
                     ' "6". For example, pctPlus 10 turns 1100 into 1000.
                     If pctPlus > 0 And Mid(jCode, 8, 1) <> "6" Then
-                        oDanga /= (1 + (pctPlus / 100))
-                        oDanga = RoundD(oDanga)
+                        newDanga /= (1 + (pctPlus / 100))
+                        newDanga = RoundD(newDanga)
                     End If
 
                     ' The item's own AddPct is removed after pctPlus, so both markups are taken
                     ' out in turn.
                     If Val(jkR.AddPct) > 0 Then
-                        oDanga /= 1 + (jkR.AddPct / 100)
-                        oDanga = RoundD(oDanga)
+                        newDanga /= 1 + (jkR.AddPct / 100)
+                        newDanga = RoundD(newDanga)
                     End If
 
                     ' When the price is unchanged, both UPDATEs are skipped.
-                    If oDanga = dDanga Then Continue For
+                    If newDanga = oldDanga Then Continue For
 
-                    jkR.BoDanga = oDanga
+                    jkR.BoDanga = newDanga
                     ' ZZZ codes copy the base price as it is; other codes scale it by JaboII and
                     ' IlII.
                     If Left(jCode, 3) = "ZZZ" Then
@@ -124,7 +124,7 @@ Partial Module modVersionConverio
         Dim tcnt As Long = 0
         Dim maxCnt As Long
 
-        Dim sugaCode As String = "", jungJi As String = "", InfoName As String = "", tgbn As String = ""
+        Dim sugaCode As String = "", jungJi As String = "", InfoName As String = "", suBigo As String = ""
         Dim MessageAdds As String = "", messages As String = ""
         Dim ysCode As String = ""
         Dim deleteFlag As String = "0"
@@ -162,7 +162,7 @@ Partial Module modVersionConverio
             sugaCode = Trim(ix.Item("su_code") & "")
             jungJi = Trim(ix.Item("su_ymd") & "")
             InfoName = Trim(ix.Item("su_kormyung") & "")
-            tgbn = GetStr(Trim(ix.Item("su_bigo") & ""), 0)
+            suBigo = GetStr(Trim(ix.Item("su_bigo") & ""), 0)
             MessageAdds = Trim(ix.Item("su_add") & "")
             deleteFlag = "0"
 
@@ -172,8 +172,8 @@ Partial Module modVersionConverio
             ' When no message is built, ys_etc7 is overwritten with an empty string. The format
             ' turns 12345678 into "1234년 56월 78일".
             If messageAdd Or Trim(MessageAdds) = "1" Then
-                If Trim(tgbn) <> "" Then
-                    messages = Format(myVal(jungJi), "0000년 00월 00일") & "부터 " & tgbn & " 되었습니다.!"
+                If Trim(suBigo) <> "" Then
+                    messages = Format(myVal(jungJi), "0000년 00월 00일") & "부터 " & suBigo & " 되었습니다.!"
                 End If
             End If
 

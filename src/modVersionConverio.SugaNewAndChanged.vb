@@ -272,13 +272,13 @@ Partial Module modVersionConverio
         End If
 
         Dim NpChk As Boolean
-        Dim BunChk As Boolean
+        Dim ChildChk As Boolean
         Dim HemoChk As Boolean
         ' These columns are checked once per reader so that source tables without them still
         ' convert. When a column is absent, Np, Hemo or Child keep whatever sugaReadFromRd set.
         NpChk = fieldExistFromReader(osRd, "su_np")
         HemoChk = fieldExistFromReader(osRd, "su_hemo")
-        BunChk = fieldExistFromReader(osRd, "su_child")
+        ChildChk = fieldExistFromReader(osRd, "su_child")
 
         Do Until osRd.Read = False
             sRec.Initialize()
@@ -342,7 +342,7 @@ Partial Module modVersionConverio
                 If Trim(sRec.Hemo) <> "1" Then sRec.Hemo = "0"
             End If
 
-            If BunChk = True Then
+            If ChildChk = True Then
                 sRec.Child = Trim(osRd("su_child") & "")
             End If
 

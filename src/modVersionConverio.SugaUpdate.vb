@@ -26,7 +26,7 @@ Partial Module modVersionConverio
 
         Dim suCode As String
         Dim newCode As String
-        Dim sdi As String
+        Dim xrayCheck As String
 
         Dim nPer As Long
 
@@ -49,13 +49,13 @@ Partial Module modVersionConverio
                 nPer = 0
 
                 suCode = Microsoft.VisualBasic.Left(Suga.Code, 1)
-                sdi = "N"
+                xrayCheck = "N"
 
                 If Len(Suga.Code) = 8 Then
                     Select Case UCase(suCode)
                         Case "B", "C", "D"
                             If Mid(Suga.Code, 8, 1) = "6" Then
-                                sdi = "Y"
+                                xrayCheck = "Y"
                                 ' The 8th character becomes "0", and if characters 6 to 8 are then
                                 ' "000" only the first 5 are kept. For example, "B1234006" becomes
                                 ' "B1234000", which becomes "B1234".
@@ -67,9 +67,9 @@ Partial Module modVersionConverio
                                 nPer = 10
 
                                 If onlyDangaChange Then
-                                    Call updateDanga(Suga, newCode, IlI, IlII, JaboI, JaboII, chkName, chkBigup, sdi, nPer)
+                                    Call updateDanga(Suga, newCode, IlI, IlII, JaboI, JaboII, chkName, chkBigup, xrayCheck, nPer)
                                 Else
-                                    Call updateSuga(Suga, newCode, IlI, IlII, JaboI, JaboII, chkName, chkBigup, sdi, nPer)
+                                    Call updateSuga(Suga, newCode, IlI, IlII, JaboI, JaboII, chkName, chkBigup, xrayCheck, nPer)
                                 End If
                             End If
                         Case Else

@@ -66,7 +66,7 @@ Partial Module modVersionConverio
     End Sub
 
     Private Sub updateSusulSuga(ByVal suR As sugaRecord, ByVal yCode As String, IlI As Single, IlII As Single, JaboI As Single, JaboII As Single)
-        Dim dataRow As DataTable = Nothing
+        Dim jkDt As DataTable = Nothing
         Dim sqlstr As String = ""
         Dim bfCode As String = ""
         Dim iR As jkRecord = Nothing
@@ -88,14 +88,14 @@ Partial Module modVersionConverio
         ' version before suR.Ymd. The bfCode check below keeps only that row.
         sqlstr += " ORDER BY jk_code ASC, jk_ymd DESC "
 
-        dataRow = My_SELECT(myCon, sqlstr, WSREC.DBDir)
+        jkDt = My_SELECT(myCon, sqlstr, WSREC.DBDir)
 
-        If dataRow.Rows.Count = 0 Then
-            dataRow = Nothing
+        If jkDt.Rows.Count = 0 Then
+            jkDt = Nothing
             Exit Sub
         End If
 
-        For Each dr4 As DataRow In dataRow.Rows
+        For Each dr4 As DataRow In jkDt.Rows
             Code = Trim(dr4("jk_code") & "")
             If UCase(bfCode) <> UCase(Code) Then
                 bfCode = Trim(Code)
@@ -123,7 +123,7 @@ Partial Module modVersionConverio
                 Call My_EXECUTE(myCon, sqlstr, WSREC.DBDir)
             End If
         Next
-        dataRow = Nothing
+        jkDt = Nothing
 
     End Sub
 
@@ -241,7 +241,7 @@ Partial Module modVersionConverio
     ''' Writes the point prices for Ymd, then the surcharge rows for all years plus Ymd.
     ''' </summary>
     Public Sub pointPerPriceAdd(Ymd As String, pJumdan As Double, lJumdan As Double, mJumdan As Double, bJumdan As Double, hJumdan As Double, Optional ysJumdan As Double = 0R)
-        Dim ttmp As String = ""
+        Dim hanbangLocal As String = ""
 
         baseJkInsert("ZZZ90031", Ymd, "ZZZ90031", "약국 점수당단가", pJumdan, "", "", "", -1.0R, -1.0R, False)
 
@@ -270,13 +270,13 @@ Partial Module modVersionConverio
         End If
 
         If WSREC.HanbangYn Then
-            Dim isHanbang As Boolean = hanbangHospitalCheck(ttmp)
+            Dim isHanbang As Boolean = hanbangHospitalCheck(hanbangLocal)
             Dim hLocal As String = Mid(ServerSetupRead("00", "003"), 3, 1)
 
             If isHanbang Then
                 ' The 114 price codes written above with lJumdan and mJumdan are written again
                 ' here with hJumdan. These calls must stay after the regular ones.
-                If UCase(hLocal) = "Y" And UCase(ttmp) = "M" Then
+                If UCase(hLocal) = "Y" And UCase(hanbangLocal) = "M" Then
                     '지방에 한방 병원이 있을 경우에만
                     baseJkInsert("ZZZ91114", Ymd, "ZZZ91114", "의원 점수당단가", hJumdan, "", "", "", -1.0R, -1.0R, False)
                     baseJkInsert("ZZZ92114", Ymd, "ZZZ92114", "병원 점수당단가", hJumdan, "", "", "", -1.0R, -1.0R, False)
