@@ -18,10 +18,10 @@ Partial Module modVersionConverio
     End Function
 
     Private Sub hNewSugaAdd(ByVal suR As sugaRecord, ByVal IlI As Single, ByVal IlII As Single, ByVal JaboI As Single, ByVal JaboII As Single)
-        Dim Job As String = ""
+        Dim sSql As String = ""
         Dim hysR As hysRecord = New hysRecord
         Dim hjkR As hjkRecord = New hjkRecord
-        Dim mCode As String
+        Dim xrayCheck As String
         Dim qty As Long
         Dim pos As String = "0"
 
@@ -47,9 +47,9 @@ Partial Module modVersionConverio
         End If
         qty = 0
 
-        mCode = Left(hysR.Code, 1)
+        xrayCheck = Left(hysR.Code, 1)
         ' New items always get XrayCheck "N".
-        mCode = "N"
+        xrayCheck = "N"
 
         hysR.hmCode = suR.hCode & suR.mCode
         hysR.Yakgu = "1"
@@ -72,22 +72,22 @@ Partial Module modVersionConverio
 
         ' REPLACE replaces any row with the same key, so running the conversion again overwrites
         ' rather than fails. The column list and the value list must stay in the same order.
-        Job = " REPLACE INTO hys "
-        Job = Job & " ( ys_code, ys_hmcode, ys_yakgu, ys_sutakgu, ys_yoyangno, ys_bunryu, ys_danwi, ys_dcode, ys_haesu, ys_ilto, ys_day, ys_bucode, ys_skcode, ys_jungji, ys_yewe, "
-        Job = Job & " ys_gmcode, ys_amp, ys_daycheck, ys_haesucheck, ys_yongbup, ys_jobang, ys_chamgo, ys_sungbun, ys_username, ys_minwg, ys_maxwg, ys_addwg, ys_minilto, ys_addilto, "
-        Job = Job & " ys_wechk, ys_spcode, ys_hchk, ys_notldrg, ys_bigup, ys_bohoon, ys_jinchal, ys_maxilto, ys_notjumsu, ys_childilto1, ys_childilto2, ys_childilto3, ys_childilto4, "
-        Job = Job & " ys_subchk, ys_basis, ys_etc1, ys_etc2, ys_etc3, ys_etc4, ys_etc5, ys_class, ys_lclass, ys_mclass, ys_sclass ) "
-        Job = Job & " VALUES ( "
-        Job = Job & " '" & sqlValue(hysR.Code) & "', '" & sqlValue(hysR.hmCode) & "', '" & sqlValue(hysR.Yakgu) & "', '" & sqlValue(hysR.sutakGu) & "', '" & sqlValue(hysR.Yoyangno) & "', '" & sqlValue(hysR.Bunryu) & "', '" & sqlValue(hysR.Danwi) & "', '" & sqlValue(hysR.DCode) & "', "
-        Job = Job & " '" & sqlValue(hysR.Haesu) & "', '" & sqlValue(hysR.Ilto) & "', '" & sqlValue(hysR.Day) & "', '" & sqlValue(hysR.buCode) & "', '" & sqlValue(hysR.skCode) & "', '" & sqlValue(hysR.Jungji) & "', '" & sqlValue(hysR.Yewe) & "', '" & sqlValue(hysR.gmCode) & "', "
-        Job = Job & " '" & sqlValue(hysR.Amp) & "', '" & sqlValue(hysR.DayCheck) & "', '" & sqlValue(hysR.HaesuCheck) & "', '" & sqlValue(hysR.Yongbup) & "', '" & sqlValue(hysR.Jobang) & "', '" & sqlValue(hysR.Chamgo) & "', '" & sqlValue(hysR.Sungbun) & "', '" & sqlValue(hysR.Username) & "', "
-        Job = Job & " '" & sqlValue(hysR.Minwg) & "', '" & sqlValue(hysR.Maxwg) & "', '" & sqlValue(hysR.Addwg) & "', '" & sqlValue(hysR.MinIlto) & "', '" & sqlValue(hysR.AddIlto) & "', '" & sqlValue(hysR.WeChk) & "', '" & sqlValue(hysR.spCode) & "', '" & sqlValue(hysR.hChk) & "', "
+        sSql = " REPLACE INTO hys "
+        sSql = sSql & " ( ys_code, ys_hmcode, ys_yakgu, ys_sutakgu, ys_yoyangno, ys_bunryu, ys_danwi, ys_dcode, ys_haesu, ys_ilto, ys_day, ys_bucode, ys_skcode, ys_jungji, ys_yewe, "
+        sSql = sSql & " ys_gmcode, ys_amp, ys_daycheck, ys_haesucheck, ys_yongbup, ys_jobang, ys_chamgo, ys_sungbun, ys_username, ys_minwg, ys_maxwg, ys_addwg, ys_minilto, ys_addilto, "
+        sSql = sSql & " ys_wechk, ys_spcode, ys_hchk, ys_notldrg, ys_bigup, ys_bohoon, ys_jinchal, ys_maxilto, ys_notjumsu, ys_childilto1, ys_childilto2, ys_childilto3, ys_childilto4, "
+        sSql = sSql & " ys_subchk, ys_basis, ys_etc1, ys_etc2, ys_etc3, ys_etc4, ys_etc5, ys_class, ys_lclass, ys_mclass, ys_sclass ) "
+        sSql = sSql & " VALUES ( "
+        sSql = sSql & " '" & sqlValue(hysR.Code) & "', '" & sqlValue(hysR.hmCode) & "', '" & sqlValue(hysR.Yakgu) & "', '" & sqlValue(hysR.sutakGu) & "', '" & sqlValue(hysR.Yoyangno) & "', '" & sqlValue(hysR.Bunryu) & "', '" & sqlValue(hysR.Danwi) & "', '" & sqlValue(hysR.DCode) & "', "
+        sSql = sSql & " '" & sqlValue(hysR.Haesu) & "', '" & sqlValue(hysR.Ilto) & "', '" & sqlValue(hysR.Day) & "', '" & sqlValue(hysR.buCode) & "', '" & sqlValue(hysR.skCode) & "', '" & sqlValue(hysR.Jungji) & "', '" & sqlValue(hysR.Yewe) & "', '" & sqlValue(hysR.gmCode) & "', "
+        sSql = sSql & " '" & sqlValue(hysR.Amp) & "', '" & sqlValue(hysR.DayCheck) & "', '" & sqlValue(hysR.HaesuCheck) & "', '" & sqlValue(hysR.Yongbup) & "', '" & sqlValue(hysR.Jobang) & "', '" & sqlValue(hysR.Chamgo) & "', '" & sqlValue(hysR.Sungbun) & "', '" & sqlValue(hysR.Username) & "', "
+        sSql = sSql & " '" & sqlValue(hysR.Minwg) & "', '" & sqlValue(hysR.Maxwg) & "', '" & sqlValue(hysR.Addwg) & "', '" & sqlValue(hysR.MinIlto) & "', '" & sqlValue(hysR.AddIlto) & "', '" & sqlValue(hysR.WeChk) & "', '" & sqlValue(hysR.spCode) & "', '" & sqlValue(hysR.hChk) & "', "
         ' MaxIlto and the childIlto values go in unquoted, so they must hold plain numbers.
-        Job = Job & " '" & sqlValue(hysR.notLDRG) & "', '" & sqlValue(hysR.Bigup) & "', '" & sqlValue(hysR.boHoon) & "', '" & sqlValue(hysR.Jinchal) & "', " & hysR.MaxIlto & ", '" & sqlValue(hysR.notJumsu) & "', " & hysR.childIlto1 & ", " & hysR.childIlto2 & ", "
-        Job = Job & " " & hysR.childIlto3 & ", " & hysR.childIlto4 & ", '" & sqlValue(hysR.subChk) & "', '" & sqlValue(hysR.Basis) & "', '" & sqlValue(hysR.Etc1) & "', '" & sqlValue(hysR.Etc2) & "', '" & sqlValue(hysR.Etc3) & "', '" & sqlValue(hysR.Etc4) & "', "
-        Job = Job & " '" & sqlValue(hysR.Etc5) & "', '" & sqlValue(hysR.nClass) & "', '" & sqlValue(hysR.lClass) & "', '" & sqlValue(hysR.mClass) & "', '" & sqlValue(hysR.sClass) & "' ) "
+        sSql = sSql & " '" & sqlValue(hysR.notLDRG) & "', '" & sqlValue(hysR.Bigup) & "', '" & sqlValue(hysR.boHoon) & "', '" & sqlValue(hysR.Jinchal) & "', " & hysR.MaxIlto & ", '" & sqlValue(hysR.notJumsu) & "', " & hysR.childIlto1 & ", " & hysR.childIlto2 & ", "
+        sSql = sSql & " " & hysR.childIlto3 & ", " & hysR.childIlto4 & ", '" & sqlValue(hysR.subChk) & "', '" & sqlValue(hysR.Basis) & "', '" & sqlValue(hysR.Etc1) & "', '" & sqlValue(hysR.Etc2) & "', '" & sqlValue(hysR.Etc3) & "', '" & sqlValue(hysR.Etc4) & "', "
+        sSql = sSql & " '" & sqlValue(hysR.Etc5) & "', '" & sqlValue(hysR.nClass) & "', '" & sqlValue(hysR.lClass) & "', '" & sqlValue(hysR.mClass) & "', '" & sqlValue(hysR.sClass) & "' ) "
 
-        Call My_EXECUTE(myCon, Job, WSREC.DBDir)
+        Call My_EXECUTE(myCon, sSql, WSREC.DBDir)
 
         hjkR.Code = hysR.Code
         hjkR.Ymd = suR.Ymd
@@ -100,7 +100,7 @@ Partial Module modVersionConverio
         hjkR.boGasan = suR.Gasan
         hjkR.jbGasan = suR.Gasan
         hjkR.sjGasan = suR.Gasan
-        hjkR.XrayCheck = mCode
+        hjkR.XrayCheck = xrayCheck
         hjkR.BoDanga = 0
         hjkR.BoKDanga = 0
         hjkR.BoSDanga = 0
@@ -129,30 +129,30 @@ Partial Module modVersionConverio
             hjkR.IlDanga = RoundD(hjkR.BoDanga * IlI, 0, False, "")
         End If
 
-        Job = " REPLACE INTO hjk "
-        Job = Job & " ( jk_code, jk_ymd, jk_ycode, jk_kormyung, jk_engmyung, jk_tejang, jk_bogu, jk_bogasan, jk_jbgu, jk_jbgasan, jk_sjgu, jk_sjgasan, jk_gHcheck, jk_smcheck, "
-        Job = Job & " jk_naicheck, jk_xraycheck, jk_macheck, jk_ycodecheck, jk_bodanga, jk_bokdanga, jk_bosdanga, jk_jbdanga, jk_jbkdanga, jk_jbsdanga, jk_ildanga, "
-        Job = Job & " jk_noincheck, jk_extend, jk_daeche, jk_username, jk_addPct, jk_minusPct, jk_dur, jk_age, jk_agedanwi, jk_etc1, jk_etc2, jk_etc3 ) "
-        Job = Job & " VALUES ( "
-        Job = Job & " '" & sqlValue(hjkR.Code) & "', '" & sqlValue(hjkR.Ymd) & "', '" & sqlValue(hjkR.yCode) & "', '" & sqlValue(hjkR.korMyung) & "', '" & sqlValue(hjkR.engMyung) & "', '" & sqlValue(hjkR.Tejang) & "', '" & sqlValue(hjkR.boGu) & "', '" & sqlValue(hjkR.boGasan) & "', "
-        Job = Job & " '" & sqlValue(hjkR.jbGu) & "', '" & sqlValue(hjkR.jbGasan) & "', '" & sqlValue(hjkR.sjGu) & "', '" & sqlValue(hjkR.sjGasan) & "', '" & sqlValue(hjkR.GhCheck) & "', '" & sqlValue(hjkR.SmCheck) & "', '" & sqlValue(hjkR.NaiCheck) & "', "
+        sSql = " REPLACE INTO hjk "
+        sSql = sSql & " ( jk_code, jk_ymd, jk_ycode, jk_kormyung, jk_engmyung, jk_tejang, jk_bogu, jk_bogasan, jk_jbgu, jk_jbgasan, jk_sjgu, jk_sjgasan, jk_gHcheck, jk_smcheck, "
+        sSql = sSql & " jk_naicheck, jk_xraycheck, jk_macheck, jk_ycodecheck, jk_bodanga, jk_bokdanga, jk_bosdanga, jk_jbdanga, jk_jbkdanga, jk_jbsdanga, jk_ildanga, "
+        sSql = sSql & " jk_noincheck, jk_extend, jk_daeche, jk_username, jk_addPct, jk_minusPct, jk_dur, jk_age, jk_agedanwi, jk_etc1, jk_etc2, jk_etc3 ) "
+        sSql = sSql & " VALUES ( "
+        sSql = sSql & " '" & sqlValue(hjkR.Code) & "', '" & sqlValue(hjkR.Ymd) & "', '" & sqlValue(hjkR.yCode) & "', '" & sqlValue(hjkR.korMyung) & "', '" & sqlValue(hjkR.engMyung) & "', '" & sqlValue(hjkR.Tejang) & "', '" & sqlValue(hjkR.boGu) & "', '" & sqlValue(hjkR.boGasan) & "', "
+        sSql = sSql & " '" & sqlValue(hjkR.jbGu) & "', '" & sqlValue(hjkR.jbGasan) & "', '" & sqlValue(hjkR.sjGu) & "', '" & sqlValue(hjkR.sjGasan) & "', '" & sqlValue(hjkR.GhCheck) & "', '" & sqlValue(hjkR.SmCheck) & "', '" & sqlValue(hjkR.NaiCheck) & "', "
         ' The K and S price columns are always written as 0, whatever the record holds.
-        Job = Job & " '" & sqlValue(hjkR.XrayCheck) & "', '" & sqlValue(hjkR.MaCheck) & "', '" & sqlValue(hjkR.yCodeCheck) & "', '" & sqlValue(hjkR.BoDanga) & "', '0', '0', '" & sqlValue(hjkR.jbDanga) & "', '0', '0', '" & sqlValue(hjkR.IlDanga) & "', "
-        Job = Job & " '" & sqlValue(hjkR.NoinCheck) & "', '" & sqlValue(hjkR.Extend) & "', '" & sqlValue(hjkR.Daeche) & "', '" & sqlValue(hjkR.Username) & "', '" & sqlValue(hjkR.AddPct) & "', '" & sqlValue(hjkR.MinusPct) & "', '" & sqlValue(hjkR.Dur) & "', "
-        Job = Job & " '" & sqlValue(hjkR.Age) & "', '" & sqlValue(hjkR.ageDanwi) & "', '" & sqlValue(hjkR.Etc1) & "', '" & sqlValue(hjkR.Etc2) & "', '" & sqlValue(hjkR.Etc3) & "' ) "
-        Call My_EXECUTE(myCon, Job, WSREC.DBDir)
+        sSql = sSql & " '" & sqlValue(hjkR.XrayCheck) & "', '" & sqlValue(hjkR.MaCheck) & "', '" & sqlValue(hjkR.yCodeCheck) & "', '" & sqlValue(hjkR.BoDanga) & "', '0', '0', '" & sqlValue(hjkR.jbDanga) & "', '0', '0', '" & sqlValue(hjkR.IlDanga) & "', "
+        sSql = sSql & " '" & sqlValue(hjkR.NoinCheck) & "', '" & sqlValue(hjkR.Extend) & "', '" & sqlValue(hjkR.Daeche) & "', '" & sqlValue(hjkR.Username) & "', '" & sqlValue(hjkR.AddPct) & "', '" & sqlValue(hjkR.MinusPct) & "', '" & sqlValue(hjkR.Dur) & "', "
+        sSql = sSql & " '" & sqlValue(hjkR.Age) & "', '" & sqlValue(hjkR.ageDanwi) & "', '" & sqlValue(hjkR.Etc1) & "', '" & sqlValue(hjkR.Etc2) & "', '" & sqlValue(hjkR.Etc3) & "' ) "
+        Call My_EXECUTE(myCon, sSql, WSREC.DBDir)
 
-        Job = " REPLACE INTO hyj "
-        Job = Job & " ( ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga, jk_tejang, ys_yewe, jk_bogu, jk_bogasan, jk_ymd, ys_jungji, ys_bunryu, ys_yakgu, ys_wechk, ys_hchk, "
-        Job = Job & " ys_notldrg, ys_bigup, ys_bohoon, ys_jinchal, ys_notjumsu, ys_basis, ys_etc1, ys_etc2, ys_etc3, ys_class, ys_lclass, ys_mclass, ys_sclass ) "
-        Job = Job & " VALUES ( "
+        sSql = " REPLACE INTO hyj "
+        sSql = sSql & " ( ys_code, jk_ycode, jk_kormyung, ys_hcode, ys_mcode, jk_bodanga, jk_tejang, ys_yewe, jk_bogu, jk_bogasan, jk_ymd, ys_jungji, ys_bunryu, ys_yakgu, ys_wechk, ys_hchk, "
+        sSql = sSql & " ys_notldrg, ys_bigup, ys_bohoon, ys_jinchal, ys_notjumsu, ys_basis, ys_etc1, ys_etc2, ys_etc3, ys_class, ys_lclass, ys_mclass, ys_sclass ) "
+        sSql = sSql & " VALUES ( "
         ' The stored hmCode is split back into two-character parts. This recovers hCode and mCode
         ' only when suR.hCode is exactly two characters long.
-        Job = Job & " '" & sqlValue(hysR.Code) & "', '" & sqlValue(hjkR.yCode) & "', '" & sqlValue(hjkR.korMyung) & "', '" & sqlValue(Left(hysR.hmCode, 2)) & "', '" & sqlValue(Mid(hysR.hmCode, 3, 2)) & "', '" & sqlValue(hjkR.BoDanga) & "', "
-        Job = Job & " '" & sqlValue(hjkR.Tejang) & "', '" & sqlValue(hysR.Yewe) & "', '" & sqlValue(hjkR.boGu) & "', '" & sqlValue(hjkR.boGasan) & "', '" & sqlValue(hjkR.Ymd) & "', '" & sqlValue(hysR.Jungji) & "', '" & sqlValue(hysR.Bunryu) & "', "
-        Job = Job & " '" & sqlValue(hysR.Yakgu) & "', '" & sqlValue(hysR.WeChk) & "', '" & sqlValue(hysR.hChk) & "', '" & sqlValue(hysR.notLDRG) & "', '" & sqlValue(hysR.Bigup) & "', '" & sqlValue(hysR.boHoon) & "', '" & sqlValue(hysR.Jinchal) & "', "
-        Job = Job & " '" & sqlValue(hysR.notJumsu) & "', '" & sqlValue(hysR.Basis) & "', '', '', '', '" & sqlValue(hysR.nClass) & "', '" & sqlValue(hysR.lClass) & "', '" & sqlValue(hysR.mClass) & "', '" & sqlValue(hysR.sClass) & "' ) "
-        Call My_EXECUTE(myCon, Job, WSREC.DBDir)
+        sSql = sSql & " '" & sqlValue(hysR.Code) & "', '" & sqlValue(hjkR.yCode) & "', '" & sqlValue(hjkR.korMyung) & "', '" & sqlValue(Left(hysR.hmCode, 2)) & "', '" & sqlValue(Mid(hysR.hmCode, 3, 2)) & "', '" & sqlValue(hjkR.BoDanga) & "', "
+        sSql = sSql & " '" & sqlValue(hjkR.Tejang) & "', '" & sqlValue(hysR.Yewe) & "', '" & sqlValue(hjkR.boGu) & "', '" & sqlValue(hjkR.boGasan) & "', '" & sqlValue(hjkR.Ymd) & "', '" & sqlValue(hysR.Jungji) & "', '" & sqlValue(hysR.Bunryu) & "', "
+        sSql = sSql & " '" & sqlValue(hysR.Yakgu) & "', '" & sqlValue(hysR.WeChk) & "', '" & sqlValue(hysR.hChk) & "', '" & sqlValue(hysR.notLDRG) & "', '" & sqlValue(hysR.Bigup) & "', '" & sqlValue(hysR.boHoon) & "', '" & sqlValue(hysR.Jinchal) & "', "
+        sSql = sSql & " '" & sqlValue(hysR.notJumsu) & "', '" & sqlValue(hysR.Basis) & "', '', '', '', '" & sqlValue(hysR.nClass) & "', '" & sqlValue(hysR.lClass) & "', '" & sqlValue(hysR.mClass) & "', '" & sqlValue(hysR.sClass) & "' ) "
+        Call My_EXECUTE(myCon, sSql, WSREC.DBDir)
 
     End Sub
     Public Sub hSugaUAdd(ByVal tbCon As System.Data.Odbc.OdbcConnection, ByVal tblName As String, ByVal dispMessage As String, ByVal lblInfo As Object, ByVal Bar As Object, ByVal chkName As Object)
@@ -222,25 +222,25 @@ Partial Module modVersionConverio
     Private Sub updateSugaH(ByVal suR As sugaRecord, ByVal yCode As String, ByVal IlI As Single, ByVal IlII As Single, ByVal JaboI As Single, ByVal JaboII As Single, ByVal chkName As Object,
                    Optional ByVal XrayCheck As String = "", Optional pctPlus As Long = 0)
         Dim dt As DataTable
-        Dim Job As String
-        Dim Job1 As String
-        Dim bogasanCode As String = ""
+        Dim sSql As String
+        Dim updSql As String
+        Dim lastCode As String = ""
         Dim hjkR As hjkRecord = New hjkRecord
         Dim hysR As hysRecord = New hysRecord
         Dim oldDanga As Double
         Dim newDanga As Double
 
-        Job = " SELECT * FROM hys y, hjk j "
-        Job = Job & " WHERE ys_code = jk_code "
-        Job = Job & " AND ys_yakgu = '1' "
-        Job = Job & " AND jk_ycode = '" & sqlValue(yCode) & "' "
-        Job = Job & " AND jk_ymd < '" & sqlValue(suR.Ymd) & "' "
-        Job = Job & " AND LEFT(jk_code, 5) <> 'ZZZ90' "
-        ' Rows come per item code with the newest earlier-dated price row first. bogasanCode keeps
+        sSql = " SELECT * FROM hys y, hjk j "
+        sSql = sSql & " WHERE ys_code = jk_code "
+        sSql = sSql & " AND ys_yakgu = '1' "
+        sSql = sSql & " AND jk_ycode = '" & sqlValue(yCode) & "' "
+        sSql = sSql & " AND jk_ymd < '" & sqlValue(suR.Ymd) & "' "
+        sSql = sSql & " AND LEFT(jk_code, 5) <> 'ZZZ90' "
+        ' Rows come per item code with the newest earlier-dated price row first. lastCode keeps
         ' only that first row for each code, so older price rows of the same item are never
         ' rewritten.
-        Job = Job & " ORDER BY jk_code ASC, jk_ymd DESC "
-        dt = My_SELECT(myCon, Job, WSREC.DBDir)
+        sSql = sSql & " ORDER BY jk_code ASC, jk_ymd DESC "
+        dt = My_SELECT(myCon, sSql, WSREC.DBDir)
 
         ' An item is created only when no earlier-dated link exists, the fee's Index is not "1"
         ' and it has an hCode.
@@ -250,13 +250,13 @@ Partial Module modVersionConverio
             End If
         Else
             For Each rows As DataRow In dt.Rows
-                Dim yCode1 As String = Trim(rows("jk_code") & "")
-                If IsNumerics(yCode1) Then
-                    yCode1 = Format(myVal(yCode1), "00000000")
+                Dim jkCode As String = Trim(rows("jk_code") & "")
+                If IsNumerics(jkCode) Then
+                    jkCode = Format(myVal(jkCode), "00000000")
                 End If
 
-                If UCase(bogasanCode) <> UCase(yCode1) Then
-                    bogasanCode = Trim(yCode1)
+                If UCase(lastCode) <> UCase(jkCode) Then
+                    lastCode = Trim(jkCode)
 
                     hysR.Initialize()
                     hjkR.Initialize()
@@ -265,30 +265,30 @@ Partial Module modVersionConverio
                     hjkR = hjkReadFromDr(rows)
 
                     ' Items flagged with "1" in the seventh character of ys_etc3 keep their prices
-                    ' and names. bogasanCode is already set here, so their older rows are skipped
+                    ' and names. lastCode is already set here, so their older rows are skipped
                     ' as well.
                     If Mid(hysR.Etc3, 7, 1) = "1" Then Continue For
 
-                    Job = yCode
-                    If IsNumeric(Job) Then
-                        Job = Format(Val(Job), "00000000")
+                    sSql = yCode
+                    If IsNumeric(sSql) Then
+                        sSql = Format(Val(sSql), "00000000")
                     End If
 
                     ' Only the item whose own code equals the fee code has its ys_jungji cleared.
-                    If Trim(hysR.Jungji) <> "" And UCase(Job) = UCase(hysR.Code) Then
-                        Job1 = " UPDATE hys SET "
-                        Job1 = Job1 & " ys_jungji = '' "
-                        Job1 = Job1 & " WHERE ys_code = '" & sqlValue(hysR.Code) & "' "
-                        Call My_EXECUTE(myCon, Job1, WSREC.DBDir)
+                    If Trim(hysR.Jungji) <> "" And UCase(sSql) = UCase(hysR.Code) Then
+                        updSql = " UPDATE hys SET "
+                        updSql = updSql & " ys_jungji = '' "
+                        updSql = updSql & " WHERE ys_code = '" & sqlValue(hysR.Code) & "' "
+                        Call My_EXECUTE(myCon, updSql, WSREC.DBDir)
                     End If
 
                     If Trim(suR.gIndex) = "1" Then
                         hysR.Etc3 = ysCheckSeek(hysR.Etc3, 8)
                         hysR.Etc3 = Left(hysR.Etc3, 5) & suR.gIndex & Mid(hysR.Etc3, 7)
-                        Job1 = " UPDATE hys SET "
-                        Job1 = Job1 & " ys_etc3 = '" & sqlValue(hysR.Etc3) & "' "
-                        Job1 = Job1 & " WHERE ys_code = '" & sqlValue(hysR.Code) & "' "
-                        Call My_EXECUTE(myCon, Job1, WSREC.DBDir)
+                        updSql = " UPDATE hys SET "
+                        updSql = updSql & " ys_etc3 = '" & sqlValue(hysR.Etc3) & "' "
+                        updSql = updSql & " WHERE ys_code = '" & sqlValue(hysR.Code) & "' "
+                        Call My_EXECUTE(myCon, updSql, WSREC.DBDir)
                     End If
 
                     oldDanga = 0
@@ -325,7 +325,7 @@ Partial Module modVersionConverio
 
                     hjkR.BoDanga = newDanga
 
-                    If Left(yCode1, 3) = "ZZZ" Then
+                    If Left(jkCode, 3) = "ZZZ" Then
                         hjkR.jbDanga = hjkR.BoDanga
                         hjkR.IlDanga = hjkR.BoDanga
                     Else
@@ -359,28 +359,28 @@ Partial Module modVersionConverio
                         hjkR.XrayCheck = XrayCheck
                     End If
 
-                    Job = " REPLACE INTO hjk "
-                    Job = Job & " ( jk_code, jk_ymd, jk_ycode, jk_kormyung, jk_engmyung, jk_tejang, jk_bogu, jk_bogasan, jk_jbgu, jk_jbgasan, jk_sjgu, jk_sjgasan, jk_gHcheck, jk_smcheck, "
-                    Job = Job & " jk_naicheck, jk_xraycheck, jk_macheck, jk_ycodecheck, jk_bodanga, jk_bokdanga, jk_bosdanga, jk_jbdanga, jk_jbkdanga, jk_jbsdanga, jk_ildanga, "
-                    Job = Job & " jk_noincheck, jk_extend, jk_daeche, jk_username, jk_addPct, jk_minusPct, jk_dur, jk_age, jk_agedanwi, jk_etc1, jk_etc2, jk_etc3 ) "
-                    Job = Job & " VALUES ( "
+                    sSql = " REPLACE INTO hjk "
+                    sSql = sSql & " ( jk_code, jk_ymd, jk_ycode, jk_kormyung, jk_engmyung, jk_tejang, jk_bogu, jk_bogasan, jk_jbgu, jk_jbgasan, jk_sjgu, jk_sjgasan, jk_gHcheck, jk_smcheck, "
+                    sSql = sSql & " jk_naicheck, jk_xraycheck, jk_macheck, jk_ycodecheck, jk_bodanga, jk_bokdanga, jk_bosdanga, jk_jbdanga, jk_jbkdanga, jk_jbsdanga, jk_ildanga, "
+                    sSql = sSql & " jk_noincheck, jk_extend, jk_daeche, jk_username, jk_addPct, jk_minusPct, jk_dur, jk_age, jk_agedanwi, jk_etc1, jk_etc2, jk_etc3 ) "
+                    sSql = sSql & " VALUES ( "
                     ' The rewritten row takes the new fee's date, while the row it came from had
                     ' an earlier date.
-                    Job = Job & " '" & sqlValue(hjkR.Code) & "', '" & sqlValue(suR.Ymd) & "', '" & sqlValue(hjkR.yCode) & "', '" & sqlValue(hjkR.korMyung) & "', '" & sqlValue(hjkR.engMyung) & "', '" & sqlValue(hjkR.Tejang) & "', '" & sqlValue(hjkR.boGu) & "', '" & sqlValue(hjkR.boGasan) & "', "
-                    Job = Job & " '" & sqlValue(hjkR.jbGu) & "', '" & sqlValue(hjkR.jbGasan) & "', '" & sqlValue(hjkR.sjGu) & "', '" & sqlValue(hjkR.sjGasan) & "', '" & sqlValue(hjkR.GhCheck) & "', '" & sqlValue(hjkR.SmCheck) & "', '" & sqlValue(hjkR.NaiCheck) & "', "
-                    Job = Job & " '" & sqlValue(hjkR.XrayCheck) & "', '" & sqlValue(hjkR.MaCheck) & "', '" & sqlValue(hjkR.yCodeCheck) & "', '" & sqlValue(hjkR.BoDanga) & "', '0', '0', '" & sqlValue(hjkR.jbDanga) & "', '0', '0', '" & sqlValue(hjkR.IlDanga) & "', "
-                    Job = Job & " '" & sqlValue(hjkR.NoinCheck) & "', '" & sqlValue(hjkR.Extend) & "', '" & sqlValue(hjkR.Daeche) & "', '" & sqlValue(hjkR.Username) & "', '" & sqlValue(hjkR.AddPct) & "', '" & sqlValue(hjkR.MinusPct) & "', '" & sqlValue(hjkR.Dur) & "', "
-                    Job = Job & " '" & sqlValue(hjkR.Age) & "', '" & sqlValue(hjkR.ageDanwi) & "', '" & sqlValue(hjkR.Etc1) & "', '" & sqlValue(hjkR.Etc2) & "', '" & sqlValue(hjkR.Etc3) & "' ) "
-                    Call My_EXECUTE(myCon, Job, WSREC.DBDir)
+                    sSql = sSql & " '" & sqlValue(hjkR.Code) & "', '" & sqlValue(suR.Ymd) & "', '" & sqlValue(hjkR.yCode) & "', '" & sqlValue(hjkR.korMyung) & "', '" & sqlValue(hjkR.engMyung) & "', '" & sqlValue(hjkR.Tejang) & "', '" & sqlValue(hjkR.boGu) & "', '" & sqlValue(hjkR.boGasan) & "', "
+                    sSql = sSql & " '" & sqlValue(hjkR.jbGu) & "', '" & sqlValue(hjkR.jbGasan) & "', '" & sqlValue(hjkR.sjGu) & "', '" & sqlValue(hjkR.sjGasan) & "', '" & sqlValue(hjkR.GhCheck) & "', '" & sqlValue(hjkR.SmCheck) & "', '" & sqlValue(hjkR.NaiCheck) & "', "
+                    sSql = sSql & " '" & sqlValue(hjkR.XrayCheck) & "', '" & sqlValue(hjkR.MaCheck) & "', '" & sqlValue(hjkR.yCodeCheck) & "', '" & sqlValue(hjkR.BoDanga) & "', '0', '0', '" & sqlValue(hjkR.jbDanga) & "', '0', '0', '" & sqlValue(hjkR.IlDanga) & "', "
+                    sSql = sSql & " '" & sqlValue(hjkR.NoinCheck) & "', '" & sqlValue(hjkR.Extend) & "', '" & sqlValue(hjkR.Daeche) & "', '" & sqlValue(hjkR.Username) & "', '" & sqlValue(hjkR.AddPct) & "', '" & sqlValue(hjkR.MinusPct) & "', '" & sqlValue(hjkR.Dur) & "', "
+                    sSql = sSql & " '" & sqlValue(hjkR.Age) & "', '" & sqlValue(hjkR.ageDanwi) & "', '" & sqlValue(hjkR.Etc1) & "', '" & sqlValue(hjkR.Etc2) & "', '" & sqlValue(hjkR.Etc3) & "' ) "
+                    Call My_EXECUTE(myCon, sSql, WSREC.DBDir)
 
-                    Job = " UPDATE hyj SET "
-                    Job = Job & " jk_kormyung = '" & sqlValue(hjkR.korMyung) & "', "
-                    Job = Job & " jk_bodanga = '" & sqlValue(hjkR.BoDanga) & "', "
-                    Job = Job & " jk_bogu = '" & sqlValue(hjkR.boGu) & "', "
-                    Job = Job & " jk_bogasan = '" & sqlValue(hjkR.boGasan) & "', "
-                    Job = Job & " jk_ymd = '" & sqlValue(suR.Ymd) & "' "
-                    Job = Job & " WHERE ys_code = '" & sqlValue(yCode1) & "' "
-                    Call My_EXECUTE(myCon, Job, WSREC.DBDir)
+                    sSql = " UPDATE hyj SET "
+                    sSql = sSql & " jk_kormyung = '" & sqlValue(hjkR.korMyung) & "', "
+                    sSql = sSql & " jk_bodanga = '" & sqlValue(hjkR.BoDanga) & "', "
+                    sSql = sSql & " jk_bogu = '" & sqlValue(hjkR.boGu) & "', "
+                    sSql = sSql & " jk_bogasan = '" & sqlValue(hjkR.boGasan) & "', "
+                    sSql = sSql & " jk_ymd = '" & sqlValue(suR.Ymd) & "' "
+                    sSql = sSql & " WHERE ys_code = '" & sqlValue(jkCode) & "' "
+                    Call My_EXECUTE(myCon, sSql, WSREC.DBDir)
                 End If
             Next
         End If
