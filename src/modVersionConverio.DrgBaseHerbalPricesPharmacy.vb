@@ -72,11 +72,11 @@ Partial Module modVersionConverio
             MsgBox("변환할 " & dispMessage & " 데이터가 없습니다.!!", MsgBoxStyle.Information, "한 빛 정 보 (주)")
             Exit Sub
         End If
-        Dim gbGasan As Single
-        Dim skGasan As Single
-        Dim juGasan As Single
-        Dim ypGasan As Single
-        Call baseAddGasanSeek(gbGasan, skGasan, juGasan, ypGasan)
+        Dim IlI As Single
+        Dim IlII As Single
+        Dim JaboI As Single
+        Dim JaboII As Single
+        Call baseAddGasanSeek(IlI, IlII, JaboI, JaboII)
 
         dt = dataTableSelect(tbCon, "suga", tblName, " ya_code ASC, ya_ymd ASC ", "", "")
         If dt.Rows.Count < 1 Then
@@ -129,8 +129,8 @@ Partial Module modVersionConverio
                         Call My_EXECUTE(myCon, sqlstr, WSREC.DBDir)
                         If hjkR.BoDanga <> hyR.Danga Then
                             hjkR.BoDanga = hyR.Danga
-                            hjkR.jbDanga = Round(CSng(hjkR.BoDanga * juGasan), 0, False, "")
-                            hjkR.IlDanga = Round(CSng(hjkR.BoDanga * gbGasan), 0, False, "")
+                            hjkR.jbDanga = Round(CSng(hjkR.BoDanga * JaboI), 0, False, "")
+                            hjkR.IlDanga = Round(CSng(hjkR.BoDanga * IlI), 0, False, "")
                             If chkName.Checked Then
                                 hjkR.korMyung = hyR.Myung
                                 hjkR.engMyung = hyR.Myung
@@ -197,7 +197,7 @@ HYAKGAADD_NEXT:
         Dim JaeCode As String
         Dim JaeYmd As String
         Dim ypCode As String
-        Dim hhCode As String
+        Dim suMyung As String
         Dim jdga As Double
         Dim pwga As Double
         Dim bdga As Double
@@ -213,7 +213,7 @@ HYAKGAADD_NEXT:
             Jjno = Trim(dr("su_bunryu") & "")
             jdga = CDec(dr("su_danga"))
             pwga = CDec(dr("su_jumsu"))
-            hhCode = GetStr(Trim(dr("su_kormyung") & ""), 0)
+            suMyung = GetStr(Trim(dr("su_kormyung") & ""), 0)
             hhcd = Trim(dr("su_hcode") & "")
             mmcd = Trim(dr("su_mcode") & "")
             If pwga <> 0 Then
@@ -221,8 +221,8 @@ HYAKGAADD_NEXT:
             Else
                 bdga = jdga
             End If
-            lblInfo.Text = dispMessage & " ( " & Counting & "/" & Counts & ") ==> " & ypCode & "-" & hhCode
-            Call baseInsert(JaeCode, JaeYmd, ypCode, hhCode, bdga, hhcd, mmcd, "0")
+            lblInfo.Text = dispMessage & " ( " & Counting & "/" & Counts & ") ==> " & ypCode & "-" & suMyung
+            Call baseInsert(JaeCode, JaeYmd, ypCode, suMyung, bdga, hhcd, mmcd, "0")
             Bar.Value = CLng(Counting / Counts * 100)
             Bar.Text = Bar.Value & " %"
         Next
@@ -241,11 +241,11 @@ HYAKGAADD_NEXT:
             MsgBox("변환할 " & dispMessage & " 데이터가 없습니다.!!", MsgBoxStyle.Information, "한 빛 정 보 (주)")
             Exit Sub
         End If
-        Dim gbGasan As Single
-        Dim skGasan As Single
-        Dim juGasan As Single
-        Dim ypGasan As Single
-        Call baseAddGasanSeek(gbGasan, skGasan, juGasan, ypGasan)
+        Dim IlI As Single
+        Dim IlII As Single
+        Dim JaboI As Single
+        Dim JaboII As Single
+        Call baseAddGasanSeek(IlI, IlII, JaboI, JaboII)
         dt = dataTableSelect(tbCon, "suga", tblName, " su_code ASC, su_ymd ASC ", "", "")
         If dt.Rows.Count < 1 Then
             dt.Dispose()
@@ -261,15 +261,15 @@ HYAKGAADD_NEXT:
         Dim pwga As Single
         Dim sdga As Single
         Dim bdga As Single
-        Dim Jjno As String
-        Dim hhCode As String
-        Dim hhcd As String
+        Dim newKorMyung As String
+        Dim suMyung As String
+        Dim newEngMyung As String
         Dim ysycd As String
         Dim ynCode As String
         Dim yjCode As String
         Dim ypCode As String
-        Dim origin As Single
-        Dim limit_ As Single
+        Dim newJbDanga As Single
+        Dim newIlDanga As Single
         For Each dr As DataRow In dt.Rows
             Application.DoEvents()
             fCount += 1
@@ -277,13 +277,13 @@ HYAKGAADD_NEXT:
             JaeYmd = Trim(dr("su_ymd") & "")
             jdga = CDec(dr("su_danga"))
             pwga = CDec(dr("su_jumsu"))
-            hhCode = GetStr(Trim(dr("su_kormyung") & ""), 0)
+            suMyung = GetStr(Trim(dr("su_kormyung") & ""), 0)
             If pwga <> 0 Then
                 bdga = pwga
             Else
                 bdga = jdga
             End If
-            lblInfo.Text = dispMessage & " ( " & fCount & "/" & fTotCount & ") ==> " & JaeCode & "-" & hhCode
+            lblInfo.Text = dispMessage & " ( " & fCount & "/" & fTotCount & ") ==> " & JaeCode & "-" & suMyung
             yjCode = Left(JaeCode, 1)
             ynCode = "N"
             ysycd = ""
@@ -310,18 +310,18 @@ HYAKGAADD_NEXT:
                     If bdga <> sdga Then
                         sdga = bdga
                         If Left(ypCode, 3) = "ZZZ" Then
-                            origin = sdga
-                            limit_ = sdga
+                            newJbDanga = sdga
+                            newIlDanga = sdga
                         Else
-                            origin = Round(CSng(sdga * ypGasan), 2, False, "")
-                            limit_ = Round(CSng(sdga * skGasan), 2, False, "")
+                            newJbDanga = Round(CSng(sdga * JaboII), 2, False, "")
+                            newIlDanga = Round(CSng(sdga * IlII), 2, False, "")
                         End If
                         If Not chkName.Checked Then
-                            Jjno = jkR.korMyung
-                            hhcd = jkR.korMyung
+                            newKorMyung = jkR.korMyung
+                            newEngMyung = jkR.korMyung
                         Else
-                            Jjno = hhCode
-                            hhcd = hhCode
+                            newKorMyung = suMyung
+                            newEngMyung = suMyung
                         End If
                         If Trim(spyg) = "1" And Trim(jkR.boGasan) <> "1" Then
                             jkR.boGasan = spyg
@@ -345,12 +345,12 @@ HYAKGAADD_NEXT:
                         sqlstr += " @etc2, @etc3 ) "
                         Call My_EXECUTE(myCon, sqlstr, WSREC.DBDir,
                                         sqlParameter("@code", jkR.Code), sqlParameter("@ymd", JaeYmd), sqlParameter("@ycode", jkR.yCode),
-                                        sqlParameter("@kormyung", Jjno), sqlParameter("@engmyung", hhcd), sqlParameter("@tejang", jkR.Tejang),
+                                        sqlParameter("@kormyung", newKorMyung), sqlParameter("@engmyung", newEngMyung), sqlParameter("@tejang", jkR.Tejang),
                                         sqlParameter("@bogu", jkR.boGu), sqlParameter("@bogasan", jkR.boGasan), sqlParameter("@jbgu", jkR.jbGu),
                                         sqlParameter("@jbgasan", jkR.jbGasan), sqlParameter("@sjgu", jkR.sjGu), sqlParameter("@sjgasan", jkR.sjGasan),
                                         sqlParameter("@ghcheck", jkR.GhCheck), sqlParameter("@smcheck", jkR.SmCheck), sqlParameter("@naicheck", jkR.NaiCheck),
                                         sqlParameter("@xraycheck", jkR.XrayCheck), sqlParameter("@macheck", jkR.MaCheck), sqlParameter("@ycodecheck", jkR.yCodeCheck),
-                                        sqlParameter("@bodanga", sdga), sqlParameter("@jbdanga", origin), sqlParameter("@ildanga", limit_),
+                                        sqlParameter("@bodanga", sdga), sqlParameter("@jbdanga", newJbDanga), sqlParameter("@ildanga", newIlDanga),
                                         sqlParameter("@noincheck", jkR.NoinCheck), sqlParameter("@extend", jkR.Extend), sqlParameter("@daeche", jkR.Daeche),
                                         sqlParameter("@username", jkR.Username), sqlParameter("@addpct", jkR.AddPct), sqlParameter("@minuspct", jkR.MinusPct),
                                         sqlParameter("@dur", jkR.Dur), sqlParameter("@age", jkR.Age), sqlParameter("@agedanwi", jkR.ageDanwi),
@@ -362,7 +362,7 @@ HYAKGAADD_NEXT:
                         sqlstr += " jk_ymd = @ymd "
                         sqlstr += " WHERE ys_code = @code "
                         Call My_EXECUTE(myCon, sqlstr, WSREC.DBDir,
-                                        sqlParameter("@kormyung", Jjno), sqlParameter("@bodanga", sdga), sqlParameter("@bogasan", jkR.boGasan),
+                                        sqlParameter("@kormyung", newKorMyung), sqlParameter("@bodanga", sdga), sqlParameter("@bogasan", jkR.boGasan),
                                         sqlParameter("@ymd", JaeYmd), sqlParameter("@code", ypCode))
                     End If
                 End If

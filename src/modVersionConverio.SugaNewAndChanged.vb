@@ -14,10 +14,10 @@ Partial Module modVersionConverio
         Dim i As Integer = 0
         Dim sRec As New sugaRecord
 
-        Dim myGasan As Single
-        Dim bGasan As Single, sGasan As Single, gGasan As Single
+        Dim IlI As Single
+        Dim IlII As Single, JaboI As Single, JaboII As Single
         ' The surcharge factors are read once and shared by every item in the batch.
-        Call baseAddGasanSeek(myGasan, bGasan, sGasan, gGasan)
+        Call baseAddGasanSeek(IlI, IlII, JaboI, JaboII)
 
         For ii As Integer = 0 To ix - 1
             ' DoEvents keeps the form repainting, but it also lets other UI events run in the
@@ -31,9 +31,9 @@ Partial Module modVersionConverio
             ' items still advance the progress bar.
             If Trim(sRec.Index) <> "1" AndAlso Not (Trim(sRec.hCode) = "" Or Trim(sRec.mCode) = "") Then
                 If tHanbang = True Then
-                    Call hNewSugaAdd(sRec, myGasan, bGasan, sGasan, gGasan)
+                    Call hNewSugaAdd(sRec, IlI, IlII, JaboI, JaboII)
                 Else
-                    Call newSugaAdd(sRec, myGasan, bGasan, sGasan, gGasan)
+                    Call newSugaAdd(sRec, IlI, IlII, JaboI, JaboII)
                 End If
             End If
 
@@ -45,8 +45,8 @@ Partial Module modVersionConverio
     End Sub
 
     ''' <summary>
-    ''' The four gasan factors arrive in the order newSugaBatch passes them: myGasan, bGasan,
-    ''' sGasan, gGasan. The method writes one row each to ys, jk and yj, and REPLACE INTO overwrites
+    ''' The four gasan factors arrive in the order baseAddGasanSeek fills them: IlI, IlII,
+    ''' JaboI, JaboII. The method writes one row each to ys, jk and yj, and REPLACE INTO overwrites
     ''' any row already holding the same unique key.
     ''' </summary>
     Public Sub newSugaAdd(ByVal suR As sugaRecord, ByVal IlI As Single, ByVal IlII As Single, ByVal JaboI As Single, ByVal JaboII As Single)
