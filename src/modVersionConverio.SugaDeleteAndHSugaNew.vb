@@ -54,7 +54,7 @@ Partial Module modVersionConverio
 
                     ' A non-numeric stored price counts as 0, so any nonzero new price is written.
                     oldDanga = 0
-                    If IsNumerics(jkR.BoDanga) = True Then oldDanga = CDbl(jkR.BoDanga)
+                    If IsNumerics(jkR.BoDanga) = True Then oldDanga = jkR.BoDanga
 
                     newDanga = getDanga(suR, ysR.Yakgu, ysR.Etc4)
 
@@ -84,10 +84,10 @@ Partial Module modVersionConverio
                         ' set; otherwise the value read from the row is written back unchanged.
                         If chkBigup.Checked Or bigupDangaChange Then jkR.IlDanga = jkR.BoDanga
                     Else
-                        jkR.jbDanga = CDbl(RoundD(jkR.BoDanga * JaboII))
+                        jkR.jbDanga = RoundD(jkR.BoDanga * JaboII)
 
                         If chkBigup.Checked Or bigupDangaChange Then
-                            jkR.IlDanga = CDbl(RoundD(jkR.BoDanga * IlII))
+                            jkR.IlDanga = RoundD(jkR.BoDanga * IlII)
                         End If
                     End If
 

@@ -114,7 +114,6 @@ Partial Module modVersionConverio
     ''' each other's rows.
     ''' </summary>
     Private Function TableSchema_SetDataTable(ByVal myCon As MySql.Data.MySqlClient.MySqlConnection, ByVal DbName As String, ByVal tbName As String) As DataTable
-        Dim rTable As New DataTable
         Dim reStr As String
         reStr = " SELECT * FROM ( "
         reStr += " SELECT COLUMN_NAME 필드명, COLUMN_TYPE 타입, '' AS 인덱스명 "
@@ -125,9 +124,7 @@ Partial Module modVersionConverio
         reStr += " FROM INFORMATION_SCHEMA.STATISTICS "
         reStr += " WHERE TABLE_SCHEMA = '" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(DbName & "") & "' AND TABLE_NAME = '" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(tbName & "") & "') SchemaInfo "
 
-        rTable = modCommon.My_SELECT(myCon, reStr, DbName)
-
-        Return rTable
+        Return modCommon.My_SELECT(myCon, reStr, DbName)
     End Function
 
     ''' <summary>
@@ -209,12 +206,11 @@ Partial Module modVersionConverio
         Dim dtCol As DataColumn
         Dim reStr As String = ""
         For Each dtCol In dR.Table.Columns
-            Dim colType As Type = dtCol.DataType
             ' The column is skipped when its upper-cased name appears anywhere inside exField. An
             ' exField of "SU_CODE,SU_YMD" drops su_code and su_ymd, and would also drop a column
             ' named "code".
             If Trim(exField) = "" OrElse InStr(1, UCase(exField), UCase(dtCol.ColumnName)) <= 0 Then
-                Select Case colType.Name
+                Select Case dtCol.DataType.Name
                     Case "Int16", "Int32", "Int64", "Single", "Double", "Decimal", "UInt16", "UInt32", "UInt64"
                         If Trim(reStr) = "" Then
                             reStr = " " & If(IsDBNull(dR(dtCol.ColumnName)), "NULL", dR(dtCol.ColumnName)) & " "
