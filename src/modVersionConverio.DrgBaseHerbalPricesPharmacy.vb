@@ -266,7 +266,6 @@ HYAKGAADD_NEXT:
         Dim newEngMyung As String
         Dim ysycd As String
         Dim ynCode As String
-        Dim yjCode As String
         Dim ypCode As String
         Dim newJbDanga As Single
         Dim newIlDanga As Single
@@ -284,7 +283,6 @@ HYAKGAADD_NEXT:
                 bdga = jdga
             End If
             lblInfo.Text = dispMessage & " ( " & fCount & "/" & fTotCount & ") ==> " & JaeCode & "-" & suMyung
-            yjCode = Left(JaeCode, 1)
             ynCode = "N"
             ysycd = ""
             sqlstr = " SELECT * FROM ys y, jk j "

@@ -47,7 +47,6 @@ Partial Module modVersionConverio
         End If
         qty = 0
 
-        xrayCheck = Left(hysR.Code, 1)
         ' New items always get XrayCheck "N".
         xrayCheck = "N"
 

@@ -88,7 +88,6 @@ Partial Module modVersionConverio
         Dim myCon As New MySql.Data.MySqlClient.MySqlConnection
         ' Nothing is recorded on either side when the central connection fails.
         If mySqlConnection(myCon, My.Settings.CentralServer, "3108", "root", My.Settings.CentralRootPassword, "4") Then
-            Dim nowDate = Format(Now, "yyyyMMddHHmmss")
             Dim svrCode As String = modCommon.ServerSetupRead("01", "001")
             Dim svrJumin As String = modCommon.ServerSetupRead("01", "005")
 
