@@ -467,7 +467,7 @@ Partial Module modVersionConverio
                 ' A batch is sent once it holds more than 3000 statements; the rest, if any, is
                 ' sent after the loop.
                 If upLists.Count > 3000 Then
-                    Transaction(myCon, Sub() batchSqlExcecute(upLists))
+                    Transaction(myCon, Sub() batchSqlExecute(upLists))
                     upLists.Clear()
                 End If
             End If
@@ -478,7 +478,7 @@ Partial Module modVersionConverio
         Next
 
         If upLists.Count > 0 Then
-            Transaction(myCon, Sub() batchSqlExcecute(upLists))
+            Transaction(myCon, Sub() batchSqlExecute(upLists))
             upLists.Clear()
         End If
     End Sub
@@ -489,7 +489,7 @@ Partial Module modVersionConverio
         Return MySqlHelper.EscapeString(If(value, ""))
     End Function
 
-    Private Sub batchSqlExcecute(ByVal upLists As List(Of String))
+    Private Sub batchSqlExecute(ByVal upLists As List(Of String))
         ' The statements are joined with a space and sent as one command.
         Dim joins As String = Join(upLists.ToArray(), " ")
 

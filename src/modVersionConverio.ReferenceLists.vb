@@ -29,7 +29,7 @@ Partial Module modVersionConverio
 
         ' Runs before the source check, so the target table is prepared even when nothing is
         ' copied.
-        Call vCodeInSkTalbeChange()
+        Call vCodeInSkTableChange()
 
         lblInfo.Text = ""
         Bar.Value = 0

@@ -444,7 +444,7 @@ Partial Module modVersionConverio
         Return MySqlHelper.EscapeString(Convert.ToString(value))
     End Function
 
-    Public Sub vCodeInSkTalbeChange()
+    Public Sub vCodeInSkTableChange()
         ' Both columns are added in one statement. On a second run it fails on the existing
         ' columns, the error is ignored, and the table stays as is.
         On Error Resume Next
