@@ -7,7 +7,7 @@ Partial Module modVersionConverio
         Dim xCode As String, yCode As String, xGubun As String, pctPlus As Long
         Dim rowNumber As Long, tI As Long
         Dim sugaInsList As New List(Of String)
-        Dim Np_syn As Boolean = False, rd As Odbc.OdbcDataReader
+        Dim npExist As Boolean = False, rd As Odbc.OdbcDataReader
         lblInfo.Text = ""
         Bar.Value = 0
         If tableCheck(tbCon, "suga", tblName) = False Then
@@ -24,7 +24,7 @@ Partial Module modVersionConverio
         End If
         ' The su_np column may be absent from older tables, so its presence is checked once for
         ' the whole read.
-        Np_syn = fieldExistFromReader(rd, "su_np")
+        npExist = fieldExistFromReader(rd, "su_np")
         While rd.Read
 
             sR.Initialize()
@@ -64,7 +64,7 @@ Partial Module modVersionConverio
             If Val(sR.hmChange) < 1 Or Val(sR.hmChange) > 2 Then sR.hmChange = "0"
             sR.Xray = Trim(rd("su_xray") & "")
             sR.spCode = Trim(rd("su_spcode") & "")
-            If Np_syn Then
+            If npExist Then
                 sR.Np = Trim(rd("su_np") & "")
                 If Trim(sR.Np) <> "1" Then sR.Np = "0"
             End If

@@ -93,11 +93,11 @@ Partial Module modVersionConverio
         Dim hjkR As hjkRecord = New hjkRecord
         Dim hysR As hysRecord = New hysRecord
 
-        Dim chodeK As String
+        Dim paddedYCode As String
         Dim nDanga As Double
-        Dim lastIndex As String
+        Dim lastCode As String
 
-        lastIndex = ""
+        lastCode = ""
         iSQL = " SELECT * FROM hys y, hjk j "
         iSQL = iSQL & " WHERE ys_code = jk_code "
         iSQL = iSQL & " AND ys_yakgu = '1' "
@@ -107,7 +107,7 @@ Partial Module modVersionConverio
         iSQL = iSQL & " AND jk_ymd < '" & sqlText(suR.Ymd) & "' "
         iSQL = iSQL & " AND LEFT(jk_code, 5) <> 'ZZZ90' "
         ' Newest date first within each code, so the first row seen for a code is the latest
-        ' earlier price; the lastIndex check below skips the older rows.
+        ' earlier price; the lastCode check below skips the older rows.
         iSQL = iSQL & " ORDER BY jk_code ASC, jk_ymd DESC "
         dataJ = My_SELECT(myCon, iSQL, WSREC.DBDir)
 
@@ -127,19 +127,19 @@ Partial Module modVersionConverio
                 ' same item matches however its code was stored.
                 bgCode = Format(myVal(bgCode), "00000000")
             End If
-            If UCase(lastIndex) <> UCase(bgCode) Then
-                lastIndex = Trim(bgCode)
+            If UCase(lastCode) <> UCase(bgCode) Then
+                lastCode = Trim(bgCode)
                 hysR.Initialize()
                 hjkR.Initialize()
                 hysR = hysReadFromDr(dataJRow)
                 hjkR = hjkReadFromDr(dataJRow)
                 If Mid(hysR.Etc3, 7, 1) <> "1" Then
                     '초음파항목은 제외
-                    chodeK = yCode
-                    If IsNumeric(chodeK) = True Then
-                        chodeK = Format(Val(chodeK), "00000000")
+                    paddedYCode = yCode
+                    If IsNumeric(paddedYCode) = True Then
+                        paddedYCode = Format(Val(paddedYCode), "00000000")
                     End If
-                    If Trim(hysR.Jungji) <> "" And UCase(chodeK) = UCase(hysR.Code) Then
+                    If Trim(hysR.Jungji) <> "" And UCase(paddedYCode) = UCase(hysR.Code) Then
                         uSQL = " UPDATE hys SET "
                         uSQL = uSQL & " ys_jungji = '' "
                         uSQL = uSQL & " WHERE ys_code = '" & sqlText(hysR.Code) & "' "

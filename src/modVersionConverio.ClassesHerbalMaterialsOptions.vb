@@ -8,11 +8,11 @@ Imports cspModCommon
 Partial Module modVersionConverio
 
     ''' <summary>
-    ''' ysCodes goes into the IN list as given, so it must already be a quoted, comma-separated list
+    ''' yCodes goes into the IN list as given, so it must already be a quoted, comma-separated list
     ''' such as '11','12'.
     ''' </summary>
-    Public Sub ysHmChange(ByVal ysCodes As String, ByVal ohmCode As String, ByVal hmCode As String, Optional tHanbang As Boolean = False)
-        Dim dbName As String = IIf(tHanbang, "hys", "ys")
+    Public Sub ysHmChange(ByVal yCodes As String, ByVal ohmCode As String, ByVal hmCode As String, Optional tHanbang As Boolean = False)
+        Dim ysName As String = IIf(tHanbang, "hys", "ys")
         Dim jkName As String = IIf(tHanbang, "hjk", "jk")
         Dim yjName As String = IIf(tHanbang, "hyj", "yj")
 
@@ -25,9 +25,9 @@ Partial Module modVersionConverio
 
         ' DISTINCT is needed because one drug can join several jk rows. Only drugs still holding
         ' the old code are changed.
-        sSql = " SELECT DISTINCT ys_code FROM " & dbName & ", " & jkName & " "
+        sSql = " SELECT DISTINCT ys_code FROM " & ysName & ", " & jkName & " "
         sSql = sSql & vbLf & " WHERE ys_code = jk_code "
-        sSql = sSql & vbLf & " AND jk_ycode IN ( " & ysCodes & " ) "
+        sSql = sSql & vbLf & " AND jk_ycode IN ( " & yCodes & " ) "
         sSql = sSql & vbLf & " AND ys_hmcode = '" & EscapeSql(ohmCode) & "' "
         sSql = sSql & vbLf & " ORDER BY ys_code ASC "
 
@@ -41,7 +41,7 @@ Partial Module modVersionConverio
         For Each dRow As DataRow In dT.Rows
             ys_Code = Trim(dRow("ys_code") & "")
 
-            upSql = " UPDATE " & dbName & " SET "
+            upSql = " UPDATE " & ysName & " SET "
             upSql = upSql & " ys_hmcode = '" & EscapeSql(hmCode) & "' "
             upSql = upSql & " WHERE ys_code = '" & EscapeSql(ys_Code) & "' "
 
@@ -71,14 +71,14 @@ Partial Module modVersionConverio
         Dim ys_Code As String
 
         Dim ml_code As String
-        Dim ml_dosu As String
+        Dim ml_ymd As String
         Dim ml_kor As String
-        Dim ml_bae As String
+        Dim ml_bunryu As String
         Dim ml_lclass As String
         Dim ml_mclass As String
         Dim ml_sclass As String
 
-        Dim dbName As String = If(tHanbang, "hys", "ys")
+        Dim ysName As String = If(tHanbang, "hys", "ys")
         Dim jkName As String = If(tHanbang, "hjk", "jk")
         Dim yjName As String = If(tHanbang, "hyj", "yj")
 
@@ -113,24 +113,24 @@ Partial Module modVersionConverio
             nowCount = nowCount + 1
 
             ml_code = Trim(dRow("sc_code") & "")
-            ml_dosu = Trim(dRow("sc_ymd") & "")
+            ml_ymd = Trim(dRow("sc_ymd") & "")
 
             ml_kor = Trim(dRow("sc_kormyung") & "")
-            ml_bae = GetStr(Trim(dRow("sc_bunryu") & ""), 0)
+            ml_bunryu = GetStr(Trim(dRow("sc_bunryu") & ""), 0)
             ml_lclass = GetStr(Trim(dRow("sc_lclass") & ""), 0)
             ml_mclass = GetStr(Trim(dRow("sc_mclass") & ""), 0)
             ml_sclass = GetStr(Trim(dRow("sc_sclass") & ""), 0)
 
-            lblInfo.Text = dispMessage & "  ( " & nowCount & "/" & toCount & ") ==> " & ml_code & "-" & ml_dosu & " " & ml_kor
+            lblInfo.Text = dispMessage & "  ( " & nowCount & "/" & toCount & ") ==> " & ml_code & "-" & ml_ymd & " " & ml_kor
 
-            sSql = " SELECT DISTINCT ys_code FROM " & dbName & " y, " & jkName & " j "
+            sSql = " SELECT DISTINCT ys_code FROM " & ysName & " y, " & jkName & " j "
             sSql = sSql & " WHERE ys_code = jk_code "
             ' Only drugs with ys_yakgu '1' are classed, and codes beginning with ZZZ90 are left
             ' out.
             sSql = sSql & " AND ys_yakgu = '1' "
             sSql = sSql & " AND jk_ycode = '" & EscapeSql(ml_code) & "' "
             ' Dates are compared as text, so jk_ymd and sc_ymd must share one fixed-width format.
-            sSql = sSql & " AND jk_ymd <= '" & EscapeSql(ml_dosu) & "' "
+            sSql = sSql & " AND jk_ymd <= '" & EscapeSql(ml_ymd) & "' "
             sSql = sSql & " AND LEFT(jk_code, 5) <> 'ZZZ90' "
 
             dT2 = My_SELECT(myCon, sSql, WSREC.DBDir)
@@ -140,8 +140,8 @@ Partial Module modVersionConverio
 
                     ys_Code = Trim(dRow2("ys_code") & "")
 
-                    upSql = " UPDATE " & dbName & " SET "
-                    upSql = upSql & " ys_class = '" & EscapeSql(ml_bae) & "', "
+                    upSql = " UPDATE " & ysName & " SET "
+                    upSql = upSql & " ys_class = '" & EscapeSql(ml_bunryu) & "', "
                     upSql = upSql & " ys_lclass = '" & EscapeSql(ml_lclass) & "', "
                     upSql = upSql & " ys_mclass = '" & EscapeSql(ml_mclass) & "', "
                     upSql = upSql & " ys_sclass = '" & EscapeSql(ml_sclass) & "' "
@@ -150,7 +150,7 @@ Partial Module modVersionConverio
                     My_EXECUTE(myCon, upSql, WSREC.DBDir)
 
                     upSql = " UPDATE " & yjName & " SET "
-                    upSql = upSql & " ys_class = '" & EscapeSql(ml_bae) & "', "
+                    upSql = upSql & " ys_class = '" & EscapeSql(ml_bunryu) & "', "
                     upSql = upSql & " ys_lclass = '" & EscapeSql(ml_lclass) & "', "
                     upSql = upSql & " ys_mclass = '" & EscapeSql(ml_mclass) & "', "
                     upSql = upSql & " ys_sclass = '" & EscapeSql(ml_sclass) & "' "

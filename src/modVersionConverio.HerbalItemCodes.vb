@@ -13,7 +13,7 @@ Partial Module modVersionConverio
     ''' </summary>
     Public Sub hmUpdate(ByVal tbCon As Odbc.OdbcConnection, ByVal tblName As String, ByVal dispMessage As String, ByVal lblInfo As Object, ByVal Bar As Object)
 
-        Dim sWhere As String = ""
+        Dim upSql As String = ""
 
         Dim suRec As New sugaRecord
         suRec = New sugaRecord
@@ -118,15 +118,15 @@ Partial Module modVersionConverio
 
             suRec = arrSuga.Item(jj)
 
-            sWhere = " UPDATE suga SET "
-            sWhere = sWhere & " su_hcode = '" & MySqlHelper.EscapeString(suRec.hCode) & "', "
-            sWhere = sWhere & " su_mcode = '" & MySqlHelper.EscapeString(suRec.mCode) & "' "
-            sWhere = sWhere & " WHERE su_code = '" & MySqlHelper.EscapeString(suRec.Code) & "' "
+            upSql = " UPDATE suga SET "
+            upSql = upSql & " su_hcode = '" & MySqlHelper.EscapeString(suRec.hCode) & "', "
+            upSql = upSql & " su_mcode = '" & MySqlHelper.EscapeString(suRec.mCode) & "' "
+            upSql = upSql & " WHERE su_code = '" & MySqlHelper.EscapeString(suRec.Code) & "' "
 
             ' Rows are read in su_code, su_ymd ascending order, so every dated row of one code
             ' rewrites the same rows here, and the last (latest su_ymd) record's hCode/mCode is
             ' what remains.
-            Call My_EXECUTE(myCon, sWhere, WSREC.DBDir)
+            Call My_EXECUTE(myCon, upSql, WSREC.DBDir)
 
             lblInfo.Text = dispMessage & " 업데이트 :  " & Format(I, "000000") & " / " & Format(tcnt, "000000") & "  ===> 코드 : " & suRec.Code & "(" & suRec.korMyung & ")"
 
@@ -149,20 +149,20 @@ Partial Module modVersionConverio
                     Dim sPcode As String = Trim(row("ys_code") & "")
                     Dim sPHmcode As String = Trim(row("ys_hmcode") & "")
 
-                    sWhere = " UPDATE ys SET "
+                    upSql = " UPDATE ys SET "
                     ' The current ys_hmcode is kept in ys_etc15 before being overwritten with
                     ' hCode and mCode joined. If a drug matches several fee records, only the first
                     ' keeps it, so ys_etc15 holds the drug's code from before the run.
-                    If keptHmcode.Add(sPcode) Then sWhere = sWhere & " ys_etc15 = '" & MySqlHelper.EscapeString(sPHmcode) & "', "
-                    sWhere = sWhere & " ys_hmcode = '" & MySqlHelper.EscapeString(suRec.hCode & suRec.mCode) & "' "
-                    sWhere = sWhere & " WHERE ys_code = '" & MySqlHelper.EscapeString(sPcode) & "' "
-                    Call My_EXECUTE(myCon, sWhere, WSREC.DBDir)
+                    If keptHmcode.Add(sPcode) Then upSql = upSql & " ys_etc15 = '" & MySqlHelper.EscapeString(sPHmcode) & "', "
+                    upSql = upSql & " ys_hmcode = '" & MySqlHelper.EscapeString(suRec.hCode & suRec.mCode) & "' "
+                    upSql = upSql & " WHERE ys_code = '" & MySqlHelper.EscapeString(sPcode) & "' "
+                    Call My_EXECUTE(myCon, upSql, WSREC.DBDir)
 
-                    sWhere = " UPDATE yj SET "
-                    sWhere = sWhere & " ys_hcode = '" & MySqlHelper.EscapeString(suRec.hCode) & "', "
-                    sWhere = sWhere & " ys_mcode = '" & MySqlHelper.EscapeString(suRec.mCode) & "' "
-                    sWhere = sWhere & " WHERE ys_code = '" & MySqlHelper.EscapeString(sPcode) & "' "
-                    Call My_EXECUTE(myCon, sWhere, WSREC.DBDir)
+                    upSql = " UPDATE yj SET "
+                    upSql = upSql & " ys_hcode = '" & MySqlHelper.EscapeString(suRec.hCode) & "', "
+                    upSql = upSql & " ys_mcode = '" & MySqlHelper.EscapeString(suRec.mCode) & "' "
+                    upSql = upSql & " WHERE ys_code = '" & MySqlHelper.EscapeString(sPcode) & "' "
+                    Call My_EXECUTE(myCon, upSql, WSREC.DBDir)
                 Next
             End If
 

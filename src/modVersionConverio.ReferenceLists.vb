@@ -19,7 +19,7 @@ Partial Module modVersionConverio
         Dim DtTable As DataTable
 
         Dim layoutStr, InsertDataNew, InsertQuery As String
-        Dim aDupCount, aRecordCount As Integer
+        Dim totalCount, aRecordCount As Integer
         Dim aRecordList As New List(Of String)
 
         Dim gubun As String
@@ -54,7 +54,7 @@ Partial Module modVersionConverio
                 My_EXECUTE(myCon, deleteStr, WSREC.DBDir)
             End If
 
-            aDupCount = DtTable.Rows.Count
+            totalCount = DtTable.Rows.Count
             aRecordCount = 0
             ' The column list comes from the first row. All rows of a DataTable share its columns,
             ' so it fits every batch.
@@ -89,14 +89,14 @@ Partial Module modVersionConverio
                 ' and brAdd get parentheses added. The two formats are not interchangeable.
                 InsertDataNew = TableInsertNew(DtRow, "")
 
-                lblInfo.Text = dispMessage & " ( " & aRecordCount & " / " & aDupCount & " ) "
+                lblInfo.Text = dispMessage & " ( " & aRecordCount & " / " & totalCount & " ) "
 
                 aRecordList.Add(InsertDataNew)
 
                 ' Rows are flushed as one multi-row REPLACE every 3000 rows, and once more at the
                 ' last row so a partial batch is not lost. For example, 7,500 rows flush at 3000,
                 ' 6000 and 7500.
-                If aRecordCount Mod 3000 = 0 OrElse aRecordCount = aDupCount Then
+                If aRecordCount Mod 3000 = 0 OrElse aRecordCount = totalCount Then
                     InsertQuery = " REPLACE INTO vcodeinsk " & layoutStr & " VALUES " & Join(aRecordList.ToArray(), ",")
 
                     My_EXECUTE(myCon, InsertQuery, WSREC.DBDir)
@@ -105,7 +105,7 @@ Partial Module modVersionConverio
 
                 ' Rows.Count is at least 1 here, so this never divides by zero. The "/" operator
                 ' gives a fractional result, so 1500 of 3000 becomes 50.
-                Bar.Value = CLng((aRecordCount / aDupCount) * 100)
+                Bar.Value = CLng((aRecordCount / totalCount) * 100)
             Next
             DtTable = Nothing
         End If
@@ -116,7 +116,7 @@ Partial Module modVersionConverio
         Dim DtTable As DataTable
 
         Dim layoutStr, InsertDataNew, InsertQuery As String
-        Dim aDupCount, aRecordCount As Integer
+        Dim totalCount, aRecordCount As Integer
         Dim aRecordList As New List(Of String)
 
         ' The target table is ensured before the source check, as in vCodeInSkAdd.
@@ -143,7 +143,7 @@ Partial Module modVersionConverio
                 My_EXECUTE(myCon, deleteStr, WSREC.DBDir)
             End If
 
-            aDupCount = DtTable.Rows.Count
+            totalCount = DtTable.Rows.Count
             aRecordCount = 0
             layoutStr = TableLayout(DtTable.Rows.Item(0))
 
@@ -152,11 +152,11 @@ Partial Module modVersionConverio
                 aRecordCount = aRecordCount + 1
                 InsertDataNew = TableInsertNew(DtRow, "")
 
-                lblInfo.Text = dispMessage & " ( " & aRecordCount & " / " & aDupCount & " ) "
+                lblInfo.Text = dispMessage & " ( " & aRecordCount & " / " & totalCount & " ) "
 
                 aRecordList.Add(InsertDataNew)
 
-                If aRecordCount Mod 3000 = 0 OrElse aRecordCount = aDupCount Then
+                If aRecordCount Mod 3000 = 0 OrElse aRecordCount = totalCount Then
                     InsertQuery = " REPLACE INTO jh " & layoutStr & " VALUES " & Join(aRecordList.ToArray(), ",")
 
                     My_EXECUTE(myCon, InsertQuery, WSREC.DBDir)
@@ -164,7 +164,7 @@ Partial Module modVersionConverio
                     aRecordList.Clear()
                 End If
 
-                Bar.Value = CLng((aRecordCount / aDupCount) * 100)
+                Bar.Value = CLng((aRecordCount / totalCount) * 100)
             Next
             DtTable = Nothing
         End If
@@ -179,7 +179,7 @@ Partial Module modVersionConverio
         Dim DtTable As DataTable
 
         Dim layoutStr, InsertDataNew, InsertQuery As String
-        Dim aDupCount, aRecordCount As Integer
+        Dim totalCount, aRecordCount As Integer
 
 
         lblInfo.Text = ""
@@ -197,7 +197,7 @@ Partial Module modVersionConverio
             DtTable = Nothing
             Exit Sub
         Else
-            aDupCount = DtTable.Rows.Count
+            totalCount = DtTable.Rows.Count
             aRecordCount = 0
             layoutStr = TableLayout(DtTable.Rows.Item(0))
 
@@ -206,7 +206,7 @@ Partial Module modVersionConverio
                 aRecordCount = aRecordCount + 1
                 InsertDataNew = TableInsert(DtRow)
 
-                lblInfo.Text = dispMessage & " ( " & aRecordCount & " / " & aDupCount & " ) "
+                lblInfo.Text = dispMessage & " ( " & aRecordCount & " / " & totalCount & " ) "
 
                 InsertQuery = " REPLACE INTO gh "
                 InsertQuery = InsertQuery & layoutStr
@@ -214,7 +214,7 @@ Partial Module modVersionConverio
 
                 My_EXECUTE(myCon, InsertQuery, WSREC.DBDir)
 
-                Bar.Value = CLng((aRecordCount / aDupCount) * 100)
+                Bar.Value = CLng((aRecordCount / totalCount) * 100)
             Next
             DtTable.Dispose()
             DtTable = Nothing
@@ -229,7 +229,7 @@ Partial Module modVersionConverio
         Dim DtTable As DataTable
 
         Dim layoutStr, InsertDataNew, InsertQuery As String
-        Dim aDupCount, aRecordCount As Integer
+        Dim totalCount, aRecordCount As Integer
 
 
         lblInfo.Text = ""
@@ -247,7 +247,7 @@ Partial Module modVersionConverio
             DtTable = Nothing
             Exit Sub
         Else
-            aDupCount = DtTable.Rows.Count
+            totalCount = DtTable.Rows.Count
             aRecordCount = 0
             layoutStr = TableLayout(DtTable.Rows.Item(0))
 
@@ -256,7 +256,7 @@ Partial Module modVersionConverio
                 aRecordCount = aRecordCount + 1
                 InsertDataNew = TableInsert(DtRow)
 
-                lblInfo.Text = dispMessage & " ( " & aRecordCount & " / " & aDupCount & " ) "
+                lblInfo.Text = dispMessage & " ( " & aRecordCount & " / " & totalCount & " ) "
 
                 InsertQuery = " REPLACE INTO br "
                 InsertQuery = InsertQuery & layoutStr
@@ -264,7 +264,7 @@ Partial Module modVersionConverio
 
                 My_EXECUTE(myCon, InsertQuery, WSREC.DBDir)
 
-                Bar.Value = CLng((aRecordCount / aDupCount) * 100)
+                Bar.Value = CLng((aRecordCount / totalCount) * 100)
             Next
             DtTable = Nothing
         End If
@@ -282,7 +282,7 @@ Partial Module modVersionConverio
         Dim insertLayout1 As String
 
         Dim InsertDataNew, InsertData, InsertQuery As String
-        Dim aDupCount, aRecordCount As Integer
+        Dim totalCount, aRecordCount As Integer
         Dim aDupSk As String
         Dim aDup As Integer
         Dim aRecordList As New List(Of String)
@@ -308,7 +308,7 @@ Partial Module modVersionConverio
 
             insertLayout = " ( sk_code, sk_ymd, sk_kormyung, sk_engmyung, sk_chcode, sk_kwamok, sk_mansung, sk_jungji, sk_username, sk_imperfect, sk_sex, sk_etc1, sk_etc2, sk_etc3, sk_agemax, sk_agemin, sk_notmain, sk_etc4, sk_etc5, sk_etc6 ) "
             insertLayout1 = " ( skn_code, skn_ymd, skn_ilyun, skn_kormyung, skn_engmyung, skn_etc1, skn_etc2, skn_etc3 ) "
-            aDupCount = DtTable.Rows.Count
+            totalCount = DtTable.Rows.Count
             aRecordCount = 0
 
             For Each DtRow As DataRow In DtTable.Rows
@@ -325,7 +325,7 @@ Partial Module modVersionConverio
                 ' sk_dup is inserted unquoted as skn_ilyun, so it must be numeric.
                 InsertData = " ( '" & Replace(Replace(Trim(DtRow.Item("sk_code") & ""), "\", "\\"), "'", "''") & "', '" & Replace(Replace(Trim(DtRow.Item("sk_ymd") & ""), "\", "\\"), "'", "''") & "', " & DtRow.Item("sk_dup") & ", '" & GetStr(Trim(DtRow.Item("sk_kormyung") & ""), 0) & "', '" & GetStr(Trim(DtRow.Item("sk_engmyung") & ""), 0) & "', '', '', '' ) "
 
-                lblInfo.Text = dispMessage & " ( " & aRecordCount & " / " & aDupCount & " ) "
+                lblInfo.Text = dispMessage & " ( " & aRecordCount & " / " & totalCount & " ) "
                 ' sk_yh "Y" sends the row to sk only and "H" to hsk only. Any other value,
                 ' including empty, sends it to both.
                 If aDup = 1 Then
@@ -342,7 +342,7 @@ Partial Module modVersionConverio
 
                 aRecordList1.Add(InsertData)
 
-                If aRecordCount Mod 3000 = 0 OrElse aRecordCount = aDupCount Then
+                If aRecordCount Mod 3000 = 0 OrElse aRecordCount = totalCount Then
                     InsertQuery = " REPLACE INTO sk " & insertLayout & " VALUES " & Join(aRecordList.ToArray(), ",")
 
                     ' A batch with no row for sk (or hsk) sends nothing there: an empty VALUES
@@ -366,7 +366,7 @@ Partial Module modVersionConverio
                     aRecordList1.Clear()
                 End If
 
-                Bar.Value = CLng((aRecordCount / aDupCount) * 100)
+                Bar.Value = CLng((aRecordCount / totalCount) * 100)
             Next
             DtTable = Nothing
 
@@ -383,7 +383,7 @@ Partial Module modVersionConverio
         Dim DtTable As DataTable
 
         Dim InsertQuery As String
-        Dim aDupCount, aRecordCount As Integer
+        Dim totalCount, aRecordCount As Integer
         Dim sk_code, sk_ymd As String
 
 
@@ -402,7 +402,7 @@ Partial Module modVersionConverio
             DtTable = Nothing
             Exit Sub
         Else
-            aDupCount = DtTable.Rows.Count
+            totalCount = DtTable.Rows.Count
             aRecordCount = 0
 
             For Each DtRow As DataRow In DtTable.Rows
@@ -411,7 +411,7 @@ Partial Module modVersionConverio
 
                 sk_code = Trim(DtRow.Item("sk_code") & "") : sk_ymd = Trim(DtRow.Item("sk_ymd") & "")
 
-                lblInfo.Text = dispMessage & " ( " & aRecordCount & " / " & aDupCount & " ) "
+                lblInfo.Text = dispMessage & " ( " & aRecordCount & " / " & totalCount & " ) "
 
 
                 InsertQuery = " UPDATE sk SET "
@@ -430,7 +430,7 @@ Partial Module modVersionConverio
                     My_EXECUTE(myCon, InsertQuery, WSREC.DBDir)
                 End If
 
-                Bar.Value = CLng((aRecordCount / aDupCount) * 100)
+                Bar.Value = CLng((aRecordCount / totalCount) * 100)
             Next
             DtTable = Nothing
 
@@ -471,7 +471,7 @@ Partial Module modVersionConverio
         Dim DtTable As DataTable
 
         Dim layoutStr, InsertDataNew, InsertQuery As String
-        Dim aDupCount, aRecordCount As Integer
+        Dim totalCount, aRecordCount As Integer
         Dim aRecordList As New List(Of String)
 
 
@@ -494,7 +494,7 @@ Partial Module modVersionConverio
             DtTable = Nothing
             Exit Sub
         Else
-            aDupCount = DtTable.Rows.Count
+            totalCount = DtTable.Rows.Count
             aRecordCount = 0
             layoutStr = TableLayout(DtTable.Rows.Item(0))
 
@@ -504,18 +504,18 @@ Partial Module modVersionConverio
 
                 InsertDataNew = TableInsertNew(DtRow, "")
 
-                lblInfo.Text = dispMessage & " ( " & aRecordCount & " / " & aDupCount & " ) "
+                lblInfo.Text = dispMessage & " ( " & aRecordCount & " / " & totalCount & " ) "
 
                 aRecordList.Add(InsertDataNew)
 
-                If aRecordCount Mod 3000 = 0 OrElse aRecordCount = aDupCount Then
+                If aRecordCount Mod 3000 = 0 OrElse aRecordCount = totalCount Then
                     InsertQuery = " REPLACE INTO icd " & layoutStr & " VALUES " & Join(aRecordList.ToArray(), ",")
 
                     My_EXECUTE(myCon, InsertQuery, WSREC.DBDir)
                     aRecordList.Clear()
                 End If
 
-                Bar.Value = CLng((aRecordCount / aDupCount) * 100)
+                Bar.Value = CLng((aRecordCount / totalCount) * 100)
             Next
             DtTable = Nothing
 

@@ -18,13 +18,13 @@ Partial Module modVersionConverio
         Dim upSql As String
         Dim ysCode As String
         Dim etc3 As String
-        Dim sugaTable As String = If(tHanbang, "hys", "ys")
-        Dim jubsuTable As String = If(tHanbang, "hjk", "jk")
+        Dim ysTable As String = If(tHanbang, "hys", "ys")
+        Dim jkTable As String = If(tHanbang, "hjk", "jk")
 
 
         ' Selects ingredient codes of suR.Code with ys_yakgu '1' dated on or before suR.Ymd,
         ' skipping codes starting 'ZZZ90'.
-        sqlQuery = $" SELECT DISTINCT ys_code, ys_etc3 FROM {sugaTable} y, {jubsuTable} j 
+        sqlQuery = $" SELECT DISTINCT ys_code, ys_etc3 FROM {ysTable} y, {jkTable} j 
     WHERE ys_code = jk_code
     AND ys_yakgu = '1'
     AND jk_ycode = '{Replace(suR.Code & "", "'", "''")}'
@@ -51,7 +51,7 @@ Partial Module modVersionConverio
                 etc3 = ysCheckSeek(etc3, 18)
                 etc3 = Left(etc3, 17) + "1" + Mid(Trim(dr("ys_etc3") & ""), 19)
             End If
-            upSql = $" UPDATE {sugaTable} SET "
+            upSql = $" UPDATE {ysTable} SET "
             upSql = upSql + " ys_etc3 = '" & Replace(etc3, "'", "''") & "' "
             upSql = upSql + " WHERE ys_code = '" & Replace(ysCode, "'", "''") & "' ; "
 

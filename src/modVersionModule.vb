@@ -26,10 +26,10 @@ Module modVersionModule
             Exit Sub
         End If
 
-        Dim suAddPct As Single, Gasan As Single
-        Dim Gyohwan As Single, Insa As Single
+        Dim IlI As Single, IlII As Single
+        Dim JaboI As Single, JaboII As Single
 
-        baseAddGasanSeek(suAddPct, Gasan, Gyohwan, Insa)
+        baseAddGasanSeek(IlI, IlII, JaboI, JaboII)
 
         odr = dataTableSelect(tbCon, "suga", tblName, " su_code ASC, su_ymd ASC ", " su_code LIKE 'AR%' ", "")
         If odr.Rows.Count < 1 Then
@@ -218,8 +218,8 @@ Module modVersionModule
 
         Dim odr As DataTable
         Dim i As Long, cnt As Long
-        Dim suAddPct As Single, Gasan As Single
-        Dim Gyohwan As Single, Insa As Single
+        Dim IlI As Single, IlII As Single
+        Dim JaboI As Single, JaboII As Single
         Dim nCode As String
         Dim NR As sugaRecord = Nothing
         Dim s As String
@@ -235,7 +235,7 @@ Module modVersionModule
             Exit Sub
         End If
 
-        baseAddGasanSeek(suAddPct, Gasan, Gyohwan, Insa)
+        baseAddGasanSeek(IlI, IlII, JaboI, JaboII)
 
         odr = dataTableSelect(tbCon, "suga", tblName, " su_code ASC, su_ymd ASC ", "", "")
         If odr.Rows.Count < 1 Then
@@ -305,7 +305,7 @@ Module modVersionModule
                         s = Left(NR.Code, 5)
                     End If
 
-                    newSugaAdd(NR, suAddPct, Gasan, Gyohwan, Insa)
+                    newSugaAdd(NR, IlI, IlII, JaboI, JaboII)
 
                 End If
 
@@ -325,10 +325,10 @@ Module modVersionModule
     Private Sub jkUpdate(ByVal yCode As String, ByVal Neuro As String)
 
         Dim odr As DataTable
-        Dim Sql As String, w1 As String, w2 As String, w3 As String
+        Dim Sql As String, lastCode As String, jkCode As String, jkYmd As String
         Dim sql2 As String, sql3 As String
 
-        w1 = ""
+        lastCode = ""
 
         Sql = " SELECT DISTINCT jk_code, jk_ymd FROM jk "
         Sql = Sql & " WHERE jk_ycode = '" & sqlText(yCode) & "' "
@@ -342,18 +342,18 @@ Module modVersionModule
 
         For Each r As DataRow In odr.Rows
 
-            w2 = Trim(r.Item("jk_code") & "")
-            w3 = Trim(r.Item("jk_ymd") & "")
+            jkCode = Trim(r.Item("jk_code") & "")
+            jkYmd = Trim(r.Item("jk_ymd") & "")
 
-            If Trim(w1) <> Trim(w2) Then
+            If Trim(lastCode) <> Trim(jkCode) Then
 
                 sql2 = " UPDATE jk SET "
                 sql2 = sql2 & " jk_etc5 = '" & sqlText(Neuro) & "' "
-                sql2 = sql2 & " WHERE jk_code = '" & sqlText(w2) & "' "
-                sql2 = sql2 & " AND jk_ymd = '" & sqlText(w3) & "' "
+                sql2 = sql2 & " WHERE jk_code = '" & sqlText(jkCode) & "' "
+                sql2 = sql2 & " AND jk_ymd = '" & sqlText(jkYmd) & "' "
                 My_EXECUTE(myCon, sql2, WSREC.DBDir)
 
-                w1 = w2
+                lastCode = jkCode
 
             End If
 
@@ -369,11 +369,11 @@ Module modVersionModule
         Dim Sql As String, sql2 As String
         Dim hjR As hjkRecord = Nothing
 
-        Dim suAddPct As Single, Gasan As Single
-        Dim Gyohwan As Single, Insa As Single
+        Dim IlI As Single, IlII As Single
+        Dim JaboI As Single, JaboII As Single
 
 
-        baseAddGasanSeek(suAddPct, Gasan, Gyohwan, Insa)
+        baseAddGasanSeek(IlI, IlII, JaboI, JaboII)
 
         Sql = " SELECT * FROM hjk "
         Sql = Sql & " WHERE jk_ymd >= '20170701' "
@@ -397,8 +397,8 @@ Module modVersionModule
                 hjR.BoDanga = Val(hjR.BoDanga) * (1 + (Val(hjR.AddPct) / 100))
             End If
 
-            hjR.jbDanga = RoundD(hjR.BoDanga * Insa, 2, False, "")
-            hjR.IlDanga = RoundD(hjR.BoDanga * Gasan, 2, False, "")
+            hjR.jbDanga = RoundD(hjR.BoDanga * JaboII, 2, False, "")
+            hjR.IlDanga = RoundD(hjR.BoDanga * IlII, 2, False, "")
 
             sql2 = " UPDATE hjk SET "
             sql2 = sql2 & " jk_bodanga = '" & hjR.BoDanga & "', "
@@ -418,7 +418,7 @@ Module modVersionModule
     Sub vCodeInSkAdd20190111(ByVal tbCon As Odbc.OdbcConnection, ByVal tblName As String, ByVal dispMessage As String, lblInfo As Object, Bar As Object)
 
         Dim odr As DataTable, Sql As String
-        Dim GetStr As String, GetValue As String
+        Dim layoutStr As String, dataRec As String
         Dim g As String, v As String, old As String
         Dim totCnt As Integer, Tcnt As Integer
 
@@ -443,7 +443,7 @@ Module modVersionModule
         totCnt = odr.Rows.Count
         Tcnt = 0
 
-        GetStr = TableLayout(odr.Rows(0))
+        layoutStr = TableLayout(odr.Rows(0))
 
         For Each r As DataRow In odr.Rows
 
@@ -461,13 +461,13 @@ Module modVersionModule
                 old = Trim(v)
             End If
 
-            GetValue = TableInsert(r)
+            dataRec = TableInsert(r)
 
             lblInfo.Text = dispMessage & " ( " & Tcnt & " / " & totCnt & " ) "
 
             Sql = " REPLACE INTO vcodeinsk "
-            Sql = Sql & GetStr
-            Sql = Sql & " VALUES ( " & GetValue & ") "
+            Sql = Sql & layoutStr
+            Sql = Sql & " VALUES ( " & dataRec & ") "
             My_EXECUTE(myCon, Sql, WSREC.DBDir)
 
             Bar.Value = CLng((Tcnt / totCnt) * 100)
