@@ -289,7 +289,7 @@ Partial Module modVersionConverio
 
             ' This label shows the total before the current count, the reverse of the other
             ' routines.
-            lblInfo.Text = dispMessage & " ( " & CStr(toCount) & " / " & CStr(nowCount) & " ) " & hyjRecord.Code & "  " & hyjRecord.Myung
+            lblInfo.Text = dispMessage & " ( " & toCount & " / " & nowCount & " ) " & hyjRecord.Code & "  " & hyjRecord.Myung
 
             ' REPLACE removes any row with the same (hyj_gubun, hyj_code) before inserting, so
             ' running this again overwrites instead of failing.
@@ -491,8 +491,6 @@ Partial Module modVersionConverio
 
     Private Sub batchSqlExecute(ByVal upLists As List(Of String))
         ' The statements are joined with a space and sent as one command.
-        Dim joins As String = Join(upLists.ToArray(), " ")
-
-        My_EXECUTE(myCon, joins, WSREC.DBDir)
+        My_EXECUTE(myCon, Join(upLists.ToArray(), " "), WSREC.DBDir)
     End Sub
 End Module

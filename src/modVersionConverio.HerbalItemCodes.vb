@@ -16,7 +16,6 @@ Partial Module modVersionConverio
         Dim upSql As String = ""
 
         Dim suRec As New sugaRecord
-        suRec = New sugaRecord
 
         Dim arrSuga As New List(Of sugaRecord)
         Dim listJeyoung As New List(Of String)
@@ -29,8 +28,7 @@ Partial Module modVersionConverio
             Exit Sub
         End If
 
-        Dim adoReader As Odbc.OdbcDataReader = Nothing
-        adoReader = modVersionStructure.dataReaderSelect(tbCon, "suga", tblName, " su_code ASC, su_ymd ASC ", "", "")
+        Dim adoReader As Odbc.OdbcDataReader = modVersionStructure.dataReaderSelect(tbCon, "suga", tblName, " su_code ASC, su_ymd ASC ", "", "")
         ' An existing but empty table returns silently, after the label and bar were already
         ' reset.
         If adoReader.HasRows = False Then adoReader.Close() : adoReader.Dispose() : Exit Sub
@@ -40,59 +38,59 @@ Partial Module modVersionConverio
             suRec = modVersionStructure.sugaReadFromRd(adoReader)
 
             ' Appending "" turns a DBNull column into an empty string before trimming.
-            suRec.hCode = Trim((adoReader("su_hcode") & "").ToString)
-            suRec.mCode = Trim((adoReader("su_mcode") & "").ToString)
-            suRec.Gu = Trim((adoReader("su_gu") & "").ToString)
-            suRec.Multiple = Trim((adoReader("su_multiple") & "").ToString)
+            suRec.hCode = Trim(adoReader("su_hcode") & "")
+            suRec.mCode = Trim(adoReader("su_mcode") & "")
+            suRec.Gu = Trim(adoReader("su_gu") & "")
+            suRec.Multiple = Trim(adoReader("su_multiple") & "")
 
-            suRec.Index = Trim((adoReader("su_index") & "").ToString)
-            suRec.gIndex = Trim((adoReader("su_gindex") & "").ToString)
+            suRec.Index = Trim(adoReader("su_index") & "")
+            suRec.gIndex = Trim(adoReader("su_gindex") & "")
 
-            suRec.Gonghyu = Trim((adoReader("su_gonghyu") & "").ToString)
-            suRec.Simya = Trim((adoReader("su_simya") & "").ToString)
-            suRec.Ilban = Trim((adoReader("su_ilban") & "").ToString)
-            suRec.Nai = Trim((adoReader("su_nai") & "").ToString)
-            suRec.Noin = Trim((adoReader("su_noin") & "").ToString)
-            suRec.Hyungbu = Trim((adoReader("su_hyungbu") & "").ToString)
-            suRec.Sunghyung = Trim((adoReader("su_sunghyung") & "").ToString)
+            suRec.Gonghyu = Trim(adoReader("su_gonghyu") & "")
+            suRec.Simya = Trim(adoReader("su_simya") & "")
+            suRec.Ilban = Trim(adoReader("su_ilban") & "")
+            suRec.Nai = Trim(adoReader("su_nai") & "")
+            suRec.Noin = Trim(adoReader("su_noin") & "")
+            suRec.Hyungbu = Trim(adoReader("su_hyungbu") & "")
+            suRec.Sunghyung = Trim(adoReader("su_sunghyung") & "")
             ' Textual comparison. It only orders versions correctly while they share the
             ' fixed-width "V" plus eight digits form. Below this version su_neuro is never read.
             If UCase(modVersionStructure.Version) >= "V00010405" Then
-                suRec.Neuro = Trim((adoReader("su_neuro") & "").ToString)
+                suRec.Neuro = Trim(adoReader("su_neuro") & "")
             End If
 
-            suRec.Check = Trim((adoReader("su_check") & "").ToString)
+            suRec.Check = Trim(adoReader("su_check") & "")
 
-            suRec.lDrg = Trim((adoReader("su_ldrg") & "").ToString)
+            suRec.lDrg = Trim(adoReader("su_ldrg") & "")
             ' Any value other than "1", including empty, is stored as "0".
             If Trim(suRec.lDrg) <> "1" Then suRec.lDrg = "0"
 
-            suRec.wDrg = Trim((adoReader("su_wdrg") & "").ToString)
+            suRec.wDrg = Trim(adoReader("su_wdrg") & "")
             If Trim(suRec.wDrg) <> "1" Then suRec.wDrg = "0"
 
-            suRec.Change = Trim((adoReader("su_change") & "").ToString)
+            suRec.Change = Trim(adoReader("su_change") & "")
 
-            suRec.ER = Trim((adoReader("su_er") & "").ToString)
+            suRec.ER = Trim(adoReader("su_er") & "")
             If Trim(suRec.ER) <> "1" Then suRec.ER = "0"
 
-            suRec.Drg = Trim((adoReader("su_drg") & "").ToString)
+            suRec.Drg = Trim(adoReader("su_drg") & "")
             ' Val gives 0 for empty or non-numeric text, so those become "0".
             If Val(suRec.Drg) = 0 Then suRec.Drg = "0"
 
-            suRec.jaboNot = Trim((adoReader("su_notjabo") & "").ToString)
+            suRec.jaboNot = Trim(adoReader("su_notjabo") & "")
             If Trim(suRec.jaboNot) <> "1" Then suRec.jaboNot = "0"
 
-            suRec.Quality = Trim((adoReader("su_quality") & "").ToString)
+            suRec.Quality = Trim(adoReader("su_quality") & "")
             If Trim(suRec.Quality) <> "1" Then suRec.Quality = "0"
 
-            suRec.hmChange = Trim((adoReader("su_hmchange") & "").ToString)
+            suRec.hmChange = Trim(adoReader("su_hmchange") & "")
             ' Only values whose Val lies between 1 and 2 survive. For example, "3" or empty
             ' becomes "0".
             If Val(suRec.hmChange) < 1 Or Val(suRec.hmChange) > 2 Then suRec.hmChange = "0"
 
-            suRec.Xray = Trim((adoReader("su_xray") & "").ToString)
+            suRec.Xray = Trim(adoReader("su_xray") & "")
 
-            suRec.spCode = Trim((adoReader("su_spcode") & "").ToString)
+            suRec.spCode = Trim(adoReader("su_spcode") & "")
 
 
             arrSuga.Add(suRec)
@@ -186,7 +184,6 @@ Partial Module modVersionConverio
 
 
         Dim suRec As New sugaRecord
-        suRec = New sugaRecord
 
         Dim sDupCode As String = ""
 
@@ -199,9 +196,8 @@ Partial Module modVersionConverio
             Exit Sub
         End If
 
-        Dim adoReader As Odbc.OdbcDataReader = Nothing
         ' Groups to one row per 5-character prefix and date before the per-prefix filter below.
-        adoReader = modVersionStructure.dataReaderSelect(tbCon, "suga", tblName, " su_code ASC, su_ymd ASC ", "", " LEFT(su_code, 5), su_ymd ")
+        Dim adoReader As Odbc.OdbcDataReader = modVersionStructure.dataReaderSelect(tbCon, "suga", tblName, " su_code ASC, su_ymd ASC ", "", " LEFT(su_code, 5), su_ymd ")
         If adoReader.HasRows = False Then
             adoReader.Close()
             adoReader.Dispose()
@@ -215,55 +211,55 @@ Partial Module modVersionConverio
             suRec.Initialize()
             suRec = modVersionStructure.sugaReadFromRd(adoReader)
 
-            suRec.hCode = Trim((adoReader("su_hcode") & "").ToString)
-            suRec.mCode = Trim((adoReader("su_mcode") & "").ToString)
-            suRec.Gu = Trim((adoReader("su_gu") & "").ToString)
-            suRec.Multiple = Trim((adoReader("su_multiple") & "").ToString)
+            suRec.hCode = Trim(adoReader("su_hcode") & "")
+            suRec.mCode = Trim(adoReader("su_mcode") & "")
+            suRec.Gu = Trim(adoReader("su_gu") & "")
+            suRec.Multiple = Trim(adoReader("su_multiple") & "")
 
-            suRec.Index = Trim((adoReader("su_index") & "").ToString)
-            suRec.gIndex = Trim((adoReader("su_gindex") & "").ToString)
+            suRec.Index = Trim(adoReader("su_index") & "")
+            suRec.gIndex = Trim(adoReader("su_gindex") & "")
 
-            suRec.Gonghyu = Trim((adoReader("su_gonghyu") & "").ToString)
-            suRec.Simya = Trim((adoReader("su_simya") & "").ToString)
-            suRec.Ilban = Trim((adoReader("su_ilban") & "").ToString)
-            suRec.Nai = Trim((adoReader("su_nai") & "").ToString)
-            suRec.Noin = Trim((adoReader("su_noin") & "").ToString)
-            suRec.Hyungbu = Trim((adoReader("su_hyungbu") & "").ToString)
-            suRec.Sunghyung = Trim((adoReader("su_sunghyung") & "").ToString)
+            suRec.Gonghyu = Trim(adoReader("su_gonghyu") & "")
+            suRec.Simya = Trim(adoReader("su_simya") & "")
+            suRec.Ilban = Trim(adoReader("su_ilban") & "")
+            suRec.Nai = Trim(adoReader("su_nai") & "")
+            suRec.Noin = Trim(adoReader("su_noin") & "")
+            suRec.Hyungbu = Trim(adoReader("su_hyungbu") & "")
+            suRec.Sunghyung = Trim(adoReader("su_sunghyung") & "")
             If UCase(modVersionStructure.Version) >= "V00010405" Then
-                suRec.Neuro = Trim((adoReader("su_neuro") & "").ToString)
+                suRec.Neuro = Trim(adoReader("su_neuro") & "")
             End If
 
-            suRec.Check = Trim((adoReader("su_check") & "").ToString)
+            suRec.Check = Trim(adoReader("su_check") & "")
 
-            suRec.lDrg = Trim((adoReader("su_ldrg") & "").ToString)
+            suRec.lDrg = Trim(adoReader("su_ldrg") & "")
             If Trim(suRec.lDrg) <> "1" Then suRec.lDrg = "0"
 
-            suRec.wDrg = Trim((adoReader("su_wdrg") & "").ToString)
+            suRec.wDrg = Trim(adoReader("su_wdrg") & "")
             If Trim(suRec.wDrg) <> "1" Then suRec.wDrg = "0"
 
-            suRec.Change = Trim((adoReader("su_change") & "").ToString)
+            suRec.Change = Trim(adoReader("su_change") & "")
 
-            suRec.ER = Trim((adoReader("su_er") & "").ToString)
+            suRec.ER = Trim(adoReader("su_er") & "")
             If Trim(suRec.ER) <> "1" Then suRec.ER = "0"
 
-            suRec.Drg = Trim((adoReader("su_drg") & "").ToString)
+            suRec.Drg = Trim(adoReader("su_drg") & "")
             If Val(suRec.Drg) = 0 Then suRec.Drg = "0"
 
-            suRec.jaboNot = Trim((adoReader("su_notjabo") & "").ToString)
+            suRec.jaboNot = Trim(adoReader("su_notjabo") & "")
             If Trim(suRec.jaboNot) <> "1" Then suRec.jaboNot = "0"
 
-            suRec.Quality = Trim((adoReader("su_quality") & "").ToString)
+            suRec.Quality = Trim(adoReader("su_quality") & "")
             If Trim(suRec.Quality) <> "1" Then suRec.Quality = "0"
 
-            suRec.hmChange = Trim((adoReader("su_hmchange") & "").ToString)
+            suRec.hmChange = Trim(adoReader("su_hmchange") & "")
             If Val(suRec.hmChange) < 1 Or Val(suRec.hmChange) > 2 Then suRec.hmChange = "0"
 
-            suRec.Xray = Trim((adoReader("su_xray") & "").ToString)
+            suRec.Xray = Trim(adoReader("su_xray") & "")
 
-            suRec.spCode = Trim((adoReader("su_spcode") & "").ToString)
+            suRec.spCode = Trim(adoReader("su_spcode") & "")
             If bHasChildField = True Then
-                suRec.Child = Trim((adoReader("su_child") & "").ToString)
+                suRec.Child = Trim(adoReader("su_child") & "")
             End If
 
 

@@ -72,8 +72,7 @@ Partial Module modVersionConverio
     ''' executed here.
     ''' </summary>
     Private Sub sugaInsertMaking(suR As sugaRecord, sqlList As List(Of String))
-        Dim sSql As String = ""
-        sSql = " ( '" & sqlLiteralText(suR.Code) & "', '" & sqlLiteralText(suR.Ymd) & "', '" & sqlLiteralText(suR.Bunryu) & "', '" & sqlLiteralText(suR.korMyung) & "', '" & sqlLiteralText(suR.engMyung) & "', '" & sqlLiteralText(suR.Gasan) & "', '" & sqlLiteralText(suR.Susul) & "', " & suR.lDanga & ", " & suR.Danga & ", " & suR.yDanga & ", " & suR.Jumsu & ", "
+        Dim sSql As String = " ( '" & sqlLiteralText(suR.Code) & "', '" & sqlLiteralText(suR.Ymd) & "', '" & sqlLiteralText(suR.Bunryu) & "', '" & sqlLiteralText(suR.korMyung) & "', '" & sqlLiteralText(suR.engMyung) & "', '" & sqlLiteralText(suR.Gasan) & "', '" & sqlLiteralText(suR.Susul) & "', " & suR.lDanga & ", " & suR.Danga & ", " & suR.yDanga & ", " & suR.Jumsu & ", "
         sSql = sSql & " '" & sqlLiteralText(suR.Sanmyung) & "', '" & sqlLiteralText(suR.Jang) & "', '" & sqlLiteralText(suR.Subs) & "', '" & sqlLiteralText(suR.sBunryu) & "', '" & sqlLiteralText(suR.Gu) & "', '', '" & sqlLiteralText(suR.hCode) & "', '" & sqlLiteralText(suR.mCode) & "', '" & sqlLiteralText(suR.Multiple) & "', '" & sqlLiteralText(suR.Gonghyu) & "', '" & sqlLiteralText(suR.Simya) & "', "
         sSql = sSql & " '" & sqlLiteralText(suR.Nai) & "', '" & sqlLiteralText(suR.Noin) & "', '" & sqlLiteralText(suR.Ilban) & "', '" & sqlLiteralText(suR.Hyungbu) & "', '" & sqlLiteralText(suR.Sunghyung) & "', '" & sqlLiteralText(suR.Neuro) & "', '" & sqlLiteralText(suR.lDrg) & "', '" & sqlLiteralText(suR.wDrg) & "', '" & sqlLiteralText(suR.ER) & "', '" & sqlLiteralText(suR.Drg) & "', "
         sSql = sSql & " '" & sqlLiteralText(suR.jaboNot) & "', '" & sqlLiteralText(suR.Quality) & "', '" & sqlLiteralText(suR.Xray) & "', '" & sqlLiteralText(suR.spCode) & "', '" & sqlLiteralText(suR.Np) & "', '" & sqlLiteralText(suR.Hemo) & "', '" & sqlLiteralText(suR.Child) & "' ) "
@@ -102,9 +101,7 @@ Partial Module modVersionConverio
 
         For i = 0 To sqlList.Count - 1
             rowCount = rowCount + 1
-            Dim percent As Integer = CInt(rowCount / MaxRow * 100)
-            Dim bundleBuff As String = sqlList(i)
-            bundleList.Add(bundleBuff)
+            bundleList.Add(sqlList(i))
             ' Flushes at i = 3000, 6000, … and at the last index, so the first bundle holds 3001
             ' rows and later ones 3000. With 7500 rows the bundles are 3001, 3000 and 1499. An
             ' empty list never enters the loop, so nothing runs and MaxRow is never divided by.
@@ -138,8 +135,7 @@ Partial Module modVersionConverio
     ''' hsugaTableBatchInsert.
     ''' </summary>
     Private Sub hsugaInsertMaking(suR As sugaRecord, sqlList As List(Of String))
-        Dim sSql As String = ""
-        sSql = " ( '" & sqlLiteralText(suR.Code) & "', '" & sqlLiteralText(suR.Ymd) & "', '" & sqlLiteralText(suR.Bunryu) & "', '" & sqlLiteralText(suR.korMyung) & "', '" & sqlLiteralText(suR.engMyung) & "', '" & sqlLiteralText(suR.Gasan) & "', '" & sqlLiteralText(suR.Susul) & "', " & suR.lDanga & ", "
+        Dim sSql As String = " ( '" & sqlLiteralText(suR.Code) & "', '" & sqlLiteralText(suR.Ymd) & "', '" & sqlLiteralText(suR.Bunryu) & "', '" & sqlLiteralText(suR.korMyung) & "', '" & sqlLiteralText(suR.engMyung) & "', '" & sqlLiteralText(suR.Gasan) & "', '" & sqlLiteralText(suR.Susul) & "', " & suR.lDanga & ", "
         sSql = sSql & " " & suR.Danga & ", " & suR.yDanga & ", " & suR.Jumsu & ", '" & sqlLiteralText(suR.Sanmyung) & "', '" & sqlLiteralText(suR.Jang) & "', '" & sqlLiteralText(suR.Subs) & "', '" & sqlLiteralText(suR.sBunryu) & "', '" & sqlLiteralText(suR.Gu) & "', '" & sqlLiteralText(suR.Jungji) & "' ) "
         sqlList.Add(sSql)
     End Sub
@@ -164,9 +160,7 @@ Partial Module modVersionConverio
 
         For i = 0 To sqlList.Count - 1
             rowCount = rowCount + 1
-            Dim percent As Integer = CInt(rowCount / MaxRow * 100)
-            Dim bundleBuff As String = sqlList(i)
-            bundleList.Add(bundleBuff)
+            bundleList.Add(sqlList(i))
             ' Same bundling as sugaTableBatchInsert: the first bundle has 3001 rows, later ones
             ' 3000, and the tail carries the rest.
             If (i > 0 AndAlso i Mod 3000 = 0) OrElse i = (sqlList.Count - 1) Then

@@ -13,10 +13,7 @@ Module modVersionModule
 
         Dim odr As DataTable
         Dim i As Long, cnt As Long
-        Dim nCode As String
         Dim NR As sugaRecord = Nothing
-
-        nCode = ""
 
         lblInfo.Text = ""
         Bar.Value = 0
@@ -220,11 +217,9 @@ Module modVersionModule
         Dim i As Long, cnt As Long
         Dim IlI As Single, IlII As Single
         Dim JaboI As Single, JaboII As Single
-        Dim nCode As String
         Dim NR As sugaRecord = Nothing
         Dim s As String
 
-        nCode = ""
         s = ""
 
         lblInfo.Text = ""
@@ -326,7 +321,7 @@ Module modVersionModule
 
         Dim odr As DataTable
         Dim Sql As String, lastCode As String, jkCode As String, jkYmd As String
-        Dim sql2 As String, sql3 As String
+        Dim sql2 As String
 
         lastCode = ""
 
@@ -720,8 +715,6 @@ Module modVersionModule
 
         Dim strGet As String
 
-        strGet = ""
-
         strGet = " ( '" & sqlText(suR.Code) & "', '" & sqlText(suR.Ymd) & "', '" & sqlText(suR.Bunryu) & "', '" & sqlText(suR.korMyung) & "', '" & sqlText(suR.engMyung) & "', '" & sqlText(suR.Gasan) & "', '" & sqlText(suR.Susul) & "', " & suR.lDanga & ", "
         strGet = strGet & " " & suR.Danga & ", " & suR.Jumsu & ", '" & sqlText(suR.Sanmyung) & "', '" & sqlText(suR.Jang) & "', '" & sqlText(suR.Subs) & "', '" & sqlText(suR.sBunryu) & "', '" & sqlText(suR.hCode) & "', '" & sqlText(suR.mCode) & "', '" & sqlText(suR.Gu) & "', "
         strGet = strGet & " '" & sqlText(suR.Multiple) & "', '" & sqlText(suR.Index) & "', '" & sqlText(suR.gIndex) & "', '" & sqlText(suR.Gonghyu) & "', '" & sqlText(suR.Simya) & "', '" & sqlText(suR.Nai) & "', '" & sqlText(suR.Noin) & "', '" & sqlText(suR.Ilban) & "', "
@@ -761,11 +754,7 @@ Module modVersionModule
 
             i = i + 1
 
-            Dim progress As Integer = CInt(i / cnt * 100)
-
-            Dim strGet As String = sqlList(j)
-
-            sSqlValues.Add(strGet)
+            sSqlValues.Add(sqlList(j))
 
             If j > 0 AndAlso j Mod 3000 = 0 OrElse j = sqlList.Count - 1 Then
 
@@ -789,7 +778,6 @@ Module modVersionModule
     Sub sugaEngNameAdd(ByVal tbCon As Odbc.OdbcConnection, ByVal tblName As String, ByVal dispMessage As String, lblInfo As Object, Bar As Object)
 
         Dim odr As Odbc.OdbcDataReader
-        Dim nCode As String
         Dim NR As sugaRecord = Nothing
 
         Dim SUList As New List(Of sugaRecord)
@@ -797,8 +785,6 @@ Module modVersionModule
         Dim yCodeList As New List(Of String)
 
         ysJkYjTableConv()
-
-        nCode = ""
 
         lblInfo.Text = ""
         Bar.Value = 0
@@ -913,9 +899,6 @@ Module modVersionModule
         Dim cnt As Integer = 0
         Dim i As Integer = 0
 
-        Dim sSql2 As String
-        Dim sSql3 As String
-
         Dim sqlList As New List(Of String)
 
         cnt = yCodeList.Count
@@ -924,11 +907,7 @@ Module modVersionModule
 
             i = i + 1
 
-            Dim progress As Integer = CInt(i / cnt * 100)
-
-            Dim strGet As String = yCodeList(j)
-
-            sqlList.Add(strGet)
+            sqlList.Add(yCodeList(j))
 
             If j > 0 AndAlso j Mod 5000 = 0 OrElse j = yCodeList.Count - 1 Then
 
@@ -981,7 +960,6 @@ Module modVersionModule
 
     Private Function yoyangKihoSeek() As String
 
-        Dim Sql As String
         Dim saup As String
 
         saup = saupSeek()
@@ -1088,8 +1066,6 @@ Module modVersionModule
 
         Dim sSql As String
 
-        sSql = ""
-
         sSql = String.Format("
 CREATE TABLE IF NOT EXISTS  `{0}` (
   `hm_sungbun` VARCHAR(9) NOT NULL,
@@ -1104,8 +1080,6 @@ CREATE TABLE IF NOT EXISTS  `{0}` (
     Public Sub HerbsMedBasisCreate(ByVal dbName As String, ByVal tableName As String)
 
         Dim sSql As String
-
-        sSql = ""
 
         sSql = String.Format("
 CREATE TABLE IF NOT EXISTS  `{0}` (
@@ -1137,8 +1111,6 @@ CREATE TABLE IF NOT EXISTS  `{0}` (
 
         Dim sSql As String
 
-        sSql = ""
-
         sSql = String.Format("
 CREATE TABLE IF NOT EXISTS  `{0}` (
   `hp_category` VARCHAR(20) NOT NULL,
@@ -1164,8 +1136,6 @@ CREATE TABLE IF NOT EXISTS  `{0}` (
     Public Sub HerbsPresDetailCreate(ByVal dbName As String, ByVal tableName As String)
 
         Dim sSql As String
-
-        sSql = ""
 
         sSql = String.Format("
 CREATE TABLE IF NOT EXISTS  `{0}` (
