@@ -659,7 +659,7 @@ Module modVersionModule
 
     End Sub
 
-    Public Function ysTableAlter20240124()
+    Public Sub ysTableAlter20240124()
 
         On Error Resume Next
         Dim sSql As String
@@ -709,7 +709,7 @@ Module modVersionModule
 
         On Error GoTo 0
 
-    End Function
+    End Sub
 
     Private Sub sugaTempInsertMaking(ByVal suR As sugaRecord, ByVal sqlList As List(Of String))
 
